@@ -194,7 +194,7 @@ Public Class clsAppUser
     End Function
     ReadOnly Property AllUserFotos() As ArrayList
         Get
-            Dim xdata As ArrayList = lkPersonOfuser.AllFotos.GetAllImagesForRole(clsPersonRole.ePersonRoles.eprUser)
+            Dim xdata As ArrayList = lkPersonOfuser.AllFotos.GetAllImagesForRole(New clsPersonRole(clsPersonRole.ePersonRoles.eprUser))
             If xdata.Count = 0 Then
                 xdata = lkPersonOfuser.AllFotos.GetAllPersonImages
             End If
@@ -205,7 +205,7 @@ Public Class clsAppUser
     End Property
     ReadOnly Property AboutUser() As String
         Get
-            Return lkUserRole.UserRoleName & " " & lkPersonOfuser.Jmeno.Item(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
+            Return lkUserRole.UserRoleName & " " & lkPersonOfuser.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
 
         End Get
     End Property

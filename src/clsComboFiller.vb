@@ -4,6 +4,18 @@
 ''' filled list, not a database id.
 ''' </summary>
 Public Class clsComboFiller
+    ''' <summary>
+    ''' Query of FillComboWith and the column it reads.
+    ''' </summary>
+    Private Const SQLselectAllEmployees As String = "SELECT emp_tblEmployees.idEmployee FROM emp_tblEmployees;"
+    Private Const ItemName As String = "idEmployee"
+
+    ''' <summary>
+    ''' Passed as SelValue of FillComboWithPersonTituls: selects the first title in TitulId order.
+    ''' </summary>
+    Public Enum eSortBy
+        sbPersistentID = 0
+    End Enum
 
 
 #Region " COMBO FILLERS DECLARATION "
@@ -593,3 +605,10 @@ Public Class clsComboFiller
 #End Region
 
 End Class
+
+''' <summary>
+''' Passed as RankValueOnly of FillComboWithTypeOfName: 0 lists the name types of every rank.
+''' </summary>
+Public Enum eEmptyLineType
+    SelectType = 0
+End Enum

@@ -165,7 +165,7 @@ Public Class clsEmployee
             End If
 
             ' The name is taken surname first, and the titles are then wrapped around it.
-            EmployeeFullName = lkPerson.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
+            EmployeeFullName = lkPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
 
             If lkPerson.PersonHasAnyTitul Then
                 ' Titles are applied in list order. A later front title ends up leftmost: front A,

@@ -58,7 +58,7 @@ Public Class clsInvitation
 
     Default Public ReadOnly Property InvitatedPerson(ByVal main As clsPerson) As clsPerson
         Get
-            Return lkInvitatedPersonInRelShip(main)
+            Return lkInvitatedPersonInRelShip.OtherPerson(main)
         End Get
     End Property
 

@@ -291,7 +291,7 @@ Public Class clsPerson
             ' The name is built surname first and written back to tmpName, so later loads and
             ' ToString get it without rebuilding.
             If lkTmpFullName.Length = 0 Then
-                lkTmpFullName = lkPersonName.Name(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
+                lkTmpFullName = lkPersonName.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
                 SavePersonTempName(lkTmpFullName)
             End If
             Return lkTmpFullName

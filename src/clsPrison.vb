@@ -164,7 +164,7 @@ Public Class clsPrison
         Get
             On Error Resume Next
             ' The name is given surname first.
-            Return PersonOfPrison.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
+            Return PersonOfPrison.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
             If Err.Number <> 0 Then
                 PrisonName = ""
             End If

@@ -102,7 +102,7 @@ Public Class frmCreateNewPrison
         ' prs, Nothing included.
         If (Not (prs Is Nothing)) Then
             With prs
-                lblInfo.Text = "Je vybrána osoba " & .Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
+                lblInfo.Text = "Je vybrána osoba " & .Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
             End With
             btnOK.Enabled = True
 

@@ -56,7 +56,7 @@ Public Class frmCreateRelationShip
             If prs.HasAnyAdress Then
                 ' The first stored address is preselected; a person without any address leaves the
                 ' field empty, which ValidateData rejects.
-                UcPersonAdress1.AdressofPerson = prs.AllPersonAdress.Item(0)
+                UcPersonAdress1.AdressofPerson = prs.AllPersonAdress.AdressOfPerson(0)
             Else
                 UcPersonAdress1.AdressofPerson = Nothing
             End If
@@ -93,15 +93,15 @@ Public Class frmCreateRelationShip
         If ValidateData() Then
             ' ValidateData has already ensured the prison, person and selected relation type are
             ' non-null, so these casts and dereferences run only on a complete selection.
-            lkRelationShip = New clsRelationShip(CType(lkPrison.PersonOfPrison, clsPersonaVazni), _
+            lkRelationShip = New clsRelationShip(CType(lkPrison.PersonOfPrison, clsPerson), _
                                                  lkPerson, _
                                                  CType(cboxRelationShips.SelectedItem, clsRelation), _
                                                  True)
 
             MsgBox("Byl vytořen vztah " _
                 & lkRelationShip.Relation.RelationShipName _
-                & " mezi " & lkRelationShip.FirstPerson.Jmeno.ToString(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno) _
-                & " a " & lkRelationShip.SecondPerson.Jmeno.ToString(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno) & ".", MsgBoxStyle.Information, "Informace")
+                & " mezi " & lkRelationShip.FirstPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno) _
+                & " a " & lkRelationShip.SecondPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno) & ".", MsgBoxStyle.Information, "Informace")
             ' OK tells the caller that the relationship was created.
             Me.DialogResult = Windows.Forms.DialogResult.OK
             CloseMe()

@@ -18,7 +18,7 @@ Public Class frmEditPerson
         UcPersonBirthDate1.Person = forPerson
         ' forPerson must not be Nothing, because the title reads its name. Setting PersonData runs
         ' this as well.
-        Me.Text = "Detail - " & forPerson.Jmeno.JmenoZformatovane(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
+        Me.Text = "Detail - " & forPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
     End Sub
     Property PersonData() As clsPerson
         Get

@@ -29,7 +29,7 @@ Public Class frmEmployers
                 Dim strTmp As String = ""
                 For iTitul As Integer = 0 To obj.Person.PersonTitulsCount - 1
                     ' Titles are joined with ", ", with no separator before the first.
-                    strTmp &= IIf(iTitul > 0, ", ", "") & obj.Person.Tituls(iTitul).Titul.TitulName
+                    strTmp &= IIf(iTitul > 0, ", ", "") & obj.Person.Titul(iTitul).Titul.TitulName
                 Next
                 .SubItems.Add(strTmp)
             Else

@@ -86,7 +86,7 @@ Public Class frmNewVisit
         If ri.RelationShipCount > 0 Then
             ' The relatives are indexed from 0, while the loop counts from 1.
             For i = 1 To ri.RelationShipCount
-                lboxRelatives.Items.Add(ri.Item(i - 1))
+                lboxRelatives.Items.Add(ri.RelationShip(i - 1))
             Next
         End If
 

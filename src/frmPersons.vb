@@ -22,7 +22,7 @@ Public Class frmPersons
         ListBox1.Items.Clear()
         If e.Count > 0 Then
             For i As Integer = 0 To e.Count - 1
-                ListBox1.Items.Add(New clsPerson(e.Item(i)).Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+                ListBox1.Items.Add(New clsPerson(e.Item(i)).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
             Next
         End If
         MsgBox("Výsledek hledání obsahuje " & e.Count & " položek.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Výsledek")
@@ -41,7 +41,7 @@ Public Class frmPersons
         p = VISitorApp.MyGenerator.CreateNewPersonWithDialog("Zadej údaje pro vytvoření nové osoby")
         ' Nothing means no person was created. Staff are told in both cases.
         If Not (p Is Nothing) Then
-            MsgBox("Vytvořeno: " & p.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno), MsgBoxStyle.Information, "Informace")
+            MsgBox("Vytvořeno: " & p.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno), MsgBoxStyle.Information, "Informace")
         Else
             MsgBox("Žádná osoba nebylavytvořena.", MsgBoxStyle.Information, "Informace")
         End If

@@ -100,7 +100,7 @@ Public Class frmPrisonDetail
                 For i As Integer = 0 To PP.Relatives.RelationShipCount - 1
                     ' Items must be clsPerson, because lboxRelatives_SelectedIndexChanged casts
                     ' the selected item back to clsPerson.
-                    .Items.Add(PP.Relatives(i)(PP))
+                    .Items.Add(PP.Relatives.RelationShip(i).OtherPerson(PP))
                 Next
             End If
         End With
@@ -321,9 +321,9 @@ Public Class frmPrisonDetail
         ' addresses, nothing changes.
         If AdressOfPerson.AdressOfPersonCount > 0 Then
             For i As Integer = 0 To AdressOfPerson.AdressOfPersonCount - 1
-                If AdressOfPerson.Item(i).AdressType.AdressTypeId = Adr.AdressTypeId Then
+                If AdressOfPerson.AdressOfPerson(i).AdressType.AdressTypeId = Adr.AdressTypeId Then
                     Fnd = True
-                    Me.UcPersonAdress1.AdressofPerson = AdressOfPerson.Item(i)
+                    Me.UcPersonAdress1.AdressofPerson = AdressOfPerson.AdressOfPerson(i)
                     Me.UcPersonAdress1.GroupBoxTitle = Adr.AdressTypeName
                     Exit For
 
@@ -356,7 +356,7 @@ Public Class frmPrisonDetail
             ' Shows the entry whose address is the person's main address, along with that entry's
             ' address type.
             For i As Integer = 0 To Pp.AllPersonAdress.AdressOfPersonCount - 1
-                Dim tmpAdr As clsAdressOfPerson = Pp.AllPersonAdress.Item(i)
+                Dim tmpAdr As clsAdressOfPerson = Pp.AllPersonAdress.AdressOfPerson(i)
                 If tmpAdr.PersonAdress.AdressId = acPnt.AdressId Then
                     Me.UcPersonAdress1.AdressofPerson = tmpAdr
                     Me.cboxAdressType.Text = tmpAdr.AdressType.AdressTypeName
@@ -377,8 +377,8 @@ Public Class frmPrisonDetail
         If PersonONE.Relatives.RelationShipCount > 0 Then
 
             For i As Integer = 0 To PersonONE.Relatives.RelationShipCount - 1
-                If PersonONE.Relatives(i)(PersonONE).PersonId = PersonTWO.PersonId Then
-                    Rv = PersonONE.Relatives(i)
+                If PersonONE.Relatives.RelationShip(i).OtherPerson(PersonONE).PersonId = PersonTWO.PersonId Then
+                    Rv = PersonONE.Relatives.RelationShip(i)
                     Exit For
                 End If
             Next

@@ -214,7 +214,7 @@ Public Class frmPrisonHouseExplorer
             Dim xRoom As clsPrisonRoom
 
             'byla měněna struktura?
-            If Not (VISitorApp.CurrentAppUser.Item(clsAppUser.uUserActivity.EditPrisonHouseItems)) Then
+            If Not (VISitorApp.CurrentAppUser.CanDoingThis(clsAppUser.uUserActivity.EditPrisonHouseItems)) Then
                 ' Without the EditPrisonHouseItems right the new label is discarded.
                 MsgBox("Nemáte oprávnění provádět změny ve struktůře " & mdlApp.VISitorApp.MyPrisonHouse.VezniceNazev & ".", MsgBoxStyle.Information, "Zamítnutí")
                 e.CancelEdit = True
@@ -513,7 +513,7 @@ Public Class frmPrisonHouseExplorer
         With mdlApp.VISitorApp.CurrentAppUser
             ' Enabled follows the user's rights, and Visible further down follows the node kind.
             ' An item can be used only when both are set.
-            xbool = .Item(clsAppUser.uUserActivity.EditPrisonHouseItems)
+            xbool = .CanDoingThis(clsAppUser.uUserActivity.EditPrisonHouseItems)
 
             'kontextni je trebav promazat od vseho a jen nabehnout pro dany prvek
             cmsitemRenameRoom.Enabled = xbool
@@ -524,15 +524,15 @@ Public Class frmPrisonHouseExplorer
             cmsitmRemoveRoom.Enabled = xbool
             cmsitRemoveDepartment.Enabled = xbool
 
-            cmsitemNewVisit.Enabled = .Item(clsAppUser.uUserActivity.CreateNewVisit)
+            cmsitemNewVisit.Enabled = .CanDoingThis(clsAppUser.uUserActivity.CreateNewVisit)
 
-            xbool = .Item(clsAppUser.uUserActivity.MovePrison)
+            xbool = .CanDoingThis(clsAppUser.uUserActivity.MovePrison)
 
             cmsitemMovingPrison.Enabled = xbool
             cmsitemChangePrisonType.Enabled = xbool
             cmsitemChangePrisonStatus.Enabled = xbool
 
-            xbool = .Item(clsAppUser.uUserActivity.CanWatchPrisonData)
+            xbool = .CanDoingThis(clsAppUser.uUserActivity.CanWatchPrisonData)
             cmsitemShowPrisonDetail.Enabled = xbool
             cmsitemDepartmentReport.Enabled = xbool
             cmsitemDepartmentSeznam.Enabled = xbool

@@ -40,7 +40,7 @@ Public Class frmSelectPerson
                     ' unknown.
                     Dim tmpRowData() As String = {tmpPerson.Jmeno.FirstName, tmpPerson.Jmeno.SecondName, _
                                                   IIf(tmpPerson.BirthDateIsNotKnow, "neznámé", Format(tmpPerson.BirthDate, "d.M.yyyy")), _
-                                                  tmpPerson.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)}
+                                                  tmpPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)}
 
                     tmpRowItem = .Add(tmpRowData)
                     With .Item(tmpRowItem)

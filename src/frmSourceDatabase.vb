@@ -29,7 +29,7 @@ Public Class frmSourceDatabase
             .SelectionMode = SelectionMode.One
             lkCount = lkWinReg.DatabasesCount
             For lkI = 0 To lkCount - 1
-                lboxDtbs.Items.Add(lkWinReg.Item(lkI))
+                lboxDtbs.Items.Add(lkWinReg.DatabaseName(lkI))
             Next
             ' The stored default index must fall within 0 to DatabasesCount - 1.
             .SelectedIndex = lkWinReg.IndexOfDefaultDatabase
@@ -101,7 +101,7 @@ Public Class frmSourceDatabase
                 ' Keeps lkOldIndex pointing at the same file after it moves down one slot, so the
                 ' check on close compares the same entry.
                 If lkI = lkOldIndex Then lkOldIndex = lkI - 1
-                lkWinReg.SaveDatabaseName(lkWinReg.Item(lkI), lkI - 1)
+                lkWinReg.SaveDatabaseName(lkWinReg.DatabaseName(lkI), lkI - 1)
             Next
             lkWinReg.RemoveDatabaseName(lboxDtbs.Items.Count - 1)
         End If

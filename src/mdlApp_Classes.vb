@@ -227,6 +227,12 @@ Public Class clsStreet
     End Property
 End Class
 Public Class clsDtbImage
+    ''' <summary>
+    ''' Values are iPhotoTypes ids.
+    ''' </summary>
+    Public Enum eFotoTypy
+        eftMainFoto = 1
+    End Enum
     Dim lkImageId As Integer
     Dim lkImg As Image
     Dim lkPersonId As Integer

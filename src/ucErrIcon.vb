@@ -18,6 +18,26 @@ Public Class ucErrIcon
         ShowErrIcon(forSecond, msg, prnt)
     End Sub
 
+    Public Enum eErrorEnum
+        eeeCriticalError
+    End Enum
+    Public Enum IconTypes
+        Informace_
+    End Enum
+
+    ''' <summary>
+    ''' The icon type does not change the picture; the icon shows for cTimeToShowErrIcon seconds.
+    ''' </summary>
+    Public Sub ShowErrIcon(icon As eErrorEnum, msg As String, prnt As Control)
+        ShowErrIcon(cTimeToShowErrIcon, msg, prnt)
+    End Sub
+    Public Sub ShowErrIcon(icon As IconTypes, msg As String, prnt As Control)
+        ShowErrIcon(cTimeToShowErrIcon, msg, prnt)
+    End Sub
+    Public Sub ShowErrIcon(icon As Severity, msg As String, prnt As Control)
+        ShowErrIcon(cTimeToShowErrIcon, msg, prnt)
+    End Sub
+
     ''' <summary>
     ''' Example: a field at (100, 40) sized 120x20 with a 32x32 icon puts the icon at (226, 34).
     ''' That is a fifth of its width right of the field, vertically centred, in form coordinates.
@@ -85,3 +105,7 @@ Public Class ucErrIcon
         Visible = False
     End Sub
 End Class
+
+Public Enum Severity
+    [Error]
+End Enum

@@ -87,7 +87,7 @@ Public Class ucFotka
             mnuRemovePhoto.Enabled = True
             ' The caption uses lkPerson, so every overload that reaches here sets lkPerson before
             ' showing the images.
-            gboxPhoto.Text = lkPerson.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
+            gboxPhoto.Text = lkPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno)
             lbNoPhoto.Visible = False
             btnAction.Visible = lkShowBtnAction And lkShowOperationButton
         Else
@@ -189,7 +189,7 @@ Public Class ucFotka
             MsgBox("Nelze idetifikovat majitele fotografie. Prosím restartujte dialog.", MsgBoxStyle.Critical, "Chyba, co někdy stane")
             Exit Sub
         End If
-        Dim strFromFile As String = ShowOpenFileDlgForLoadingImage("Vyberte novou fotografii pro " & lkPerson.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+        Dim strFromFile As String = ShowOpenFileDlgForLoadingImage("Vyberte novou fotografii pro " & lkPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
         If strFromFile.Length = 0 Then Exit Sub
         Dim dtbImg As New clsDtbImage(strFromFile, New clsFotoType(clsDtbImage.eFotoTypy.eftMainFoto), lkPerson)
         dtbImg.LoadToPictureBox(pboxPhoto)
@@ -197,7 +197,7 @@ Public Class ucFotka
     End Sub
 
     Private Sub mnuChangePhoto_Click(sender As Object, e As EventArgs) Handles mnuChangePhoto.Click
-        Dim strFromFile As String = ShowOpenFileDlgForLoadingImage("Vyberte fotografii pro " & lkPerson.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+        Dim strFromFile As String = ShowOpenFileDlgForLoadingImage("Vyberte fotografii pro " & lkPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
         If strFromFile.Length = 0 Then Exit Sub
         With lkImg
             .ChangeImage(Image.FromFile(strFromFile))

@@ -36,7 +36,7 @@ Public Class ucPersonName
                 pNm.NameData = .Item(inx - 1)
 
                 Select Case pNm.NameData.Vtyp
-                    Case clsPersonName.eNamesTypes.ntPrvniJmeno
+                    Case clsPersonName.eNamesTypes.ntHlavniJmeno
                         utxtMainFname.xSetData("jméno:", pNm.NameData.Slovo.Jmeno, True)
                         utxtMainFname.xButtonText = "+ jméno"
                         pNm.NameControl = utxtMainFname
@@ -55,7 +55,7 @@ Public Class ucPersonName
                         End With
                         iFnameCount += 1
                         iControlCount += 1
-                    Case clsPersonName.eNamesTypes.ntPrvniPrijmeni
+                    Case clsPersonName.eNamesTypes.ntHlavniPrijmeni
                         utxtMainSname.xSetData("příjmení:", pNm.NameData.Slovo.Jmeno, True)
                         utxtMainSname.xButtonText = "+ příjmení"
                         pNm.NameControl = utxtMainSname

@@ -101,7 +101,7 @@ Public Class ucPersonTitul
             If titul_of_titul IsNot Nothing Then
                 If MsgBox("Chcete odstranit titul " & titul_of_titul.Titul.TitulName _
                           & " osobě " _
-                          & lkPerson.Jmeno(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno) & "?", _
+                          & lkPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno) & "?", _
                         MsgBoxStyle.YesNo Or MsgBoxStyle.Question, _
                         "Potvrzení") = MsgBoxResult.Yes Then
 

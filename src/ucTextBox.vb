@@ -74,7 +74,7 @@ Public Class ucTextBox
         ' tag was set.
         RaiseEvent ButtonClick(lkTag)
     End Sub
-    Public Event TextValidated(ByVal obj As TextBox, ByVal sender)
+    Public Event TextValidated(ByVal obj As TextBox, ByVal sender As Object)
     Private lkTag2
     Private Sub txtTextBox_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTextBox.Validated
         ' Raised only after the text box loses focus and validation was not cancelled. Passes the

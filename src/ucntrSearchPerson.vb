@@ -70,7 +70,7 @@ Public Class ucntrSearchPerson
     Private Sub LoadDataItems()
         ' Loads lists only for the chosen role. Combos of other roles keep whatever they held.
         Select Case lkLooking4Group.PersonRoleId
-            Case clsPersonRole.ePersonRoles.lkcPersonTypeIsUser
+            Case clsPersonRole.ePersonRoles.eprUser
                 ' Only user roles with id above 1 are offered.
                 Dim rst As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT app_iUserRoles.idURole FROM app_iUserRoles WHERE (((app_iUserRoles.idURole)>1)) ORDER BY app_iUserRoles.idURole;")
                 With cboxUserType
@@ -86,7 +86,7 @@ Public Class ucntrSearchPerson
                     End With
                 End With
 
-            Case clsPersonRole.ePersonRoles.lkcPersonTypeIsPrisoner
+            Case clsPersonRole.ePersonRoles.eprPrison
                 VISitorApp.ComboBoxFiller.FillComboWithPrisonMainType(Me.cboxMainPrisonType, -1)
                 VISitorApp.ComboBoxFiller.FillComboWithPrisonType(Me.cboxSubPrisonType, -1, Nothing)
                 'load pouze aktivnich prisonStatus
@@ -100,7 +100,7 @@ Public Class ucntrSearchPerson
                     Next
                 End With
 
-            Case clsPersonRole.ePersonRoles.lkcPersonTypeIsEmployee
+            Case clsPersonRole.ePersonRoles.eprEmploee
                 Dim rst As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT emp_iEmployClass.idEmployJob, emp_iEmployClass.JobsClassName, emp_iEmployClass.Level FROM emp_iEmployClass ORDER BY emp_iEmployClass.Level;")
                 With cboxEmplClass
                     .Items.Clear()
@@ -320,21 +320,20 @@ Public Class ucntrSearchPerson
 
         End If
 
-        ' With no criteria, each role falls back to all of its people. Visitor and Superior set
+        ' With no criteria, each role falls back to all of its people. Visitor sets
         ' nothing here, so sqlForQueryPerson stays "".
         Select Case SearchCriteriaForUse.Count
             Case 0 'vsechny lidi mimo ty zruseny
                 Select Case lkLooking4Group.PersonRoleId
-                    Case clsPersonRole.ePersonRoles.lkcPersonTypeIsNone
+                    Case clsPersonRole.ePersonRoles.eprAnyPerson
                         sqlForQueryPerson = "SELECT tblPerson.idPerson FROM tblPerson;"
-                    Case clsPersonRole.ePersonRoles.lkcPersonTypeIsEmployee
+                    Case clsPersonRole.ePersonRoles.eprEmploee
                         sqlForQueryPerson = "SELECT tblPerson.idPerson FROM emp_tblEmployees INNER JOIN tblPerson ON emp_tblEmployees.PersonId = tblPerson.idPerson WHERE (((emp_tblEmployees.ActiveItem)=True));"
-                    Case clsPersonRole.ePersonRoles.lkcPersonTypeIsPrisoner
+                    Case clsPersonRole.ePersonRoles.eprPrison
                         sqlForQueryPerson = "SELECT tblPerson.idPerson FROM prison_tblPrisons INNER JOIN tblPerson ON prison_tblPrisons.PersonId = tblPerson.idPerson;"
-                    Case clsPersonRole.ePersonRoles.lkcPersonTypeIsUser
+                    Case clsPersonRole.ePersonRoles.eprUser
                         sqlForQueryPerson = "SELECT tblPerson.idPerson FROM tblPerson INNER JOIN app_tblUsers ON tblPerson.idPerson = app_tblUsers.AssignedRoleOfUserId;"
-                    Case clsPersonRole.ePersonRoles.lkcPersonTypeIsVisitor
-                    Case clsPersonRole.ePersonRoles.lkcPersonTypeIsSuperior
+                    Case clsPersonRole.ePersonRoles.eprVisitor
                 End Select
             Case 1
                 sqlForQueryPerson = SearchCriteriaForUse.Item(0).ToString

@@ -1,0 +1,44 @@
+''' <summary>
+''' Spouští moduly činností uživatele. Činnost je určena svým ActivityId, který odpovídá
+''' hodnotám clsAppUser.uUserActivity. Činnosti, které jsou jen oprávněním ověřovaným jinde
+''' (CanDoingThis), neotevírají nic.
+''' </summary>
+Module mdlRunModules
+
+    ''' <summary>
+    ''' Otevře formulář činnosti modálně nad hlavním oknem a vrátí se po jeho zavření.
+    ''' </summary>
+    Public Sub RunModule(ByVal activity As clsActivityOfUser)
+        Dim owner As frmMDI = VISitorApp.GetMainForm
+        Select Case activity.ActivityId
+            Case clsAppUser.uUserActivity.AddNewPerson
+                VISitorApp.MyGenerator.CreateNewPersonWithDialog()
+            Case clsAppUser.uUserActivity.EditPerson, clsAppUser.uUserActivity.CanWatchPerson
+                Call New frmPersons().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.AddNewEmployee
+                Call New frmCreateNewEmployee().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.EditEmployee, clsAppUser.uUserActivity.RemoveEmployee
+                Call New frmEmployers().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.CreateNewUser
+                Call New frmCreateNewUser().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.EditUser, clsAppUser.uUserActivity.RemoveUser, clsAppUser.uUserActivity.CanWatchUsers
+                Call New frmUsers().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.CreateNewPrison
+                Call New frmCreateNewPrison().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.EditPrisonData, clsAppUser.uUserActivity.ReadPrisonData
+                Dim dlg As New frmDlgSelectPrison
+                If dlg.ShowDialog(owner) = DialogResult.OK AndAlso dlg.SelectedPrison IsNot Nothing Then
+                    dlg.SelectedPrison.ShowDetailForm(owner)
+                End If
+            Case clsAppUser.uUserActivity.CreateNewVisit
+                Call New frmNewVisit().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.CreateNewVisitDay
+                Call New frmAddNewVisitDay().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.EditIndexes
+                Call New frmAppSetting().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.ExplorePrisonHouse
+                Call New frmPrisonHouseExplorer().ShowDialog(owner)
+        End Select
+    End Sub
+
+End Module
