@@ -19,3 +19,27 @@ Public Module TestDb
         Return VISitorApp
     End Function
 End Module
+
+''' <summary>
+''' Runs an action that shows a form of type T modally, closes that form once it is shown and
+''' returns it.
+''' </summary>
+Public Module ShownForms
+    Public Function CloseWhenShown(Of T As Form)(ByVal action As Action) As T
+        Dim shown As T = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If TypeOf f Is T Then
+                                           shown = CType(f, T)
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        action()
+        timer.Stop()
+        Return shown
+    End Function
+End Module
