@@ -150,7 +150,7 @@ Public Class frmDlgForAddNewPartOfPersonName
             If value Is Nothing Then
                 cboxTypeOfName.SelectedText = ""
             Else
-                cboxTypeOfName.SelectedText = value.tonName
+                cboxTypeOfName.Text = value.tonName
             End If
         End Set
     End Property
