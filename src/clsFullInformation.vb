@@ -344,8 +344,8 @@ Public Class clsVisit
             !PersonCame = False
             On Error Resume Next
             .Update()
-            If Err.Number <> 0 Then
-                Return CInt(!idInvitations = "")
+            If Err.Number = 0 Then
+                Return CInt(!idInvitations)
             Else
                 Return 0
             End If

@@ -19,7 +19,7 @@ Public Class frmNewVisit
     Private lkEndTimeOfVisit As Date = VISitorApp.VisitEndTime
     Private lkTimeInterval As Integer = VISitorApp.VisitInterval
 
-    Dim cMaxVisitLen As Integer = 300
+    Dim cMaxVisitLen As Integer = VISitorApp.VisitMaxLen
 
     Dim helpArray As ArrayList
 
@@ -42,7 +42,7 @@ Public Class frmNewVisit
         CloseMe()
     End Sub
 
-    Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(sender As System.Object, e As System.EventArgs) Handles btnSave.Click, btnSaveAndPrint.Click
 
         If Me.ValidateFormData AndAlso ValidateVisitDayData() Then
             'uložit a zvřít
@@ -52,6 +52,8 @@ Public Class frmNewVisit
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 MsgBox("Nová návštěva pro " & lkPrison.PrisonName & " byla uložena a je ve stavu " & lkNewVisit.VisitStatus.VisitStatusName & ".", _
                        MsgBoxStyle.Information, "Pozor")
+                ' Tisk also prints the visit permit of the saved visit.
+                If sender Is btnSaveAndPrint Then lkNewVisit.PrintVisitReport()
                 CloseMe()
             Else
                 MsgBox("Nová návštěva nebyla uložena!", MsgBoxStyle.Critical, "Pozor")
@@ -176,8 +178,8 @@ Public Class frmNewVisit
             cboxVisitEnd.Items.Add(s)
 
             ' Length index i means i * interval minutes, so length index = end index - start
-            ' index. Only lengths up to cMaxVisitLen are listed, e.g. at 30 minutes that is
-            ' indices 0 to 10.
+            ' index. Only lengths up to cMaxVisitLen are listed, e.g. 120 minutes at 30 minutes
+            ' is indices 0 to 4.
             If i * lkTimeInterval <= cMaxVisitLen Then cboxVisitLen.Items.Add(i * lkTimeInterval)
 
         Next
@@ -263,7 +265,7 @@ Public Class frmNewVisit
     End Sub
 
     Private Sub UcSelectedPrison1_ChangePrison(ByVal NewSelectedPrison As clsPrison) Handles UcSelectedPrison1.ChangePrison
-
+        ShowPrisonInfo(NewSelectedPrison)
     End Sub
 
     Public Overloads Property Prison As clsPrison

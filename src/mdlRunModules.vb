@@ -34,6 +34,12 @@ Module mdlRunModules
                 Call New frmNewVisit().ShowDialog(owner)
             Case clsAppUser.uUserActivity.CreateNewVisitDay
                 Call New frmAddNewVisitDay().ShowDialog(owner)
+            Case clsAppUser.uUserActivity.CanWatchVisitDays
+                ' The list of visits of the visit day on the date asked for.
+                Dim den As String = InputBox("Datum dne návštěv:", "Seznam návštěv", Format(Today, "d"))
+                If IsDate(den) AndAlso VISitorApp.GetVisitDaIdByDate(CDate(den)) <> 0 Then
+                    Call New clsVisitDay(VISitorApp.GetVisitDaIdByDate(CDate(den))).PrintVisitDayReport()
+                End If
             Case clsAppUser.uUserActivity.EditIndexes
                 Call New frmAppSetting().ShowDialog(owner)
             Case clsAppUser.uUserActivity.ExplorePrisonHouse

@@ -842,7 +842,7 @@ INSERT INTO app_iUserActivity (idActivity, Activity, Popis, ActivityGroup, IconI
     (19, 'Odstranění návštěvního dne', 'Odstranění návštěvního dne', 5, 11, 0),
     (20, 'Nastavení programu', 'Nastavení programu a číselníků', 7, 5, 1),
     (21, 'Údaje vězně', 'Zobrazení údajů vězně', 4, 29, 1),
-    (22, 'Prohlížení návštěvních dnů', 'Zobrazení návštěvních dnů', 5, 30, 0),
+    (22, 'Prohlížení návštěvních dnů', 'Zobrazení návštěvních dnů', 5, 30, 1),
     (23, 'Prohlížení návštěv', 'Zobrazení návštěv', 5, 40, 0),
     (24, 'Prohlížení údajů vězňů', 'Zobrazení údajů vězňů', 4, 39, 0),
     (25, 'Přehled osob', 'Vyhledání osob v evidenci', 1, 37, 1),

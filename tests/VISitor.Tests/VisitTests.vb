@@ -160,4 +160,196 @@ Public Class VisitTests
         Assert.Equal(0, person.Relatives.RelationShipCount)
     End Sub
 
+    <Fact>
+    Public Sub VisitDayInThePastIsRefused()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim frm As New frmAddNewVisitDay
+        frm.Show()
+        frm.dtpDateOfVisitDay.Value = Today.AddDays(-1)
+        frm.cboxTypeOfVisits.SelectedIndex = 0
+        frm.cboxVisitForDepartment.SelectedIndex = 0
+        frm.btnSave.PerformClick()
+        frm.Close()
+        Assert.Null(frm.VisitDay)
+        Assert.Equal(0, VISitorApp.GetVisitDaIdByDate(Today.AddDays(-1)))
+    End Sub
+
+    <Fact>
+    Public Sub NewVisitDayKeepsItsTypeAndGroup()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim frm As New frmAddNewVisitDay
+        frm.Show()
+        frm.dtpDateOfVisitDay.Value = Today.AddDays(7)
+        frm.cboxTypeOfVisits.SelectedIndex = 1
+        frm.cboxVisitForDepartment.SelectedIndex = 2
+        Answering({"Yes", "OK"}, AddressOf frm.btnSave.PerformClick)
+        Dim day As New clsVisitDay(VISitorApp.GetVisitDaIdByDate(Today.AddDays(7)))
+        Assert.Equal(frm.VisitDay.VisitDayId, day.VisitDayId)
+        Assert.Equal(2, day.VisitDayVisitsInterval.VisitDayIntervalId)
+        Assert.Equal("výkon trestu", day.VisitDayForGroup.VisitGroupName)
+    End Sub
+
+    ''' <summary>
+    ''' frmNewVisit for a new prisoner with one relative, on a visit day a week ahead.
+    ''' </summary>
+    Private Shared Function NewVisitForm(ByRef relation As clsRelationShip) As frmNewVisit
+        Dim prison As clsPrison = NewPrisoner()
+        relation = New clsRelationShip(prison.PersonOfPrison, VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale), New clsRelation(3))
+        Dim day As New clsVisitDay(Today.AddDays(7))
+        day.VisitDayForGroup = New clsVisitGroup(1)
+        day.VisitDayVisitsInterval = New clsVisitDayInterval(1)
+        Dim frm As New frmNewVisit With {.Prison = prison, .CurrentVisitDay = New clsVisitDay(day.VisitDayId)}
+        frm.Show()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub VisitIsSavedWithItsInvitedRelative()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        frm.cboxVistiStart.SelectedIndex = 2
+        frm.cboxVisitLen.SelectedIndex = 3
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.lboxRelatives.SelectedIndex = 0
+        Answering({"OK"}, AddressOf frm.btnSave.PerformClick)
+        Dim visit As New clsVisit(frm.NewVisit.VisitId)
+        Assert.Equal("9:00-10:30", visit.VisitStartTime.ToString("H:mm") & "-" & visit.VisitEndTime.ToString("H:mm"))
+        Assert.Equal(clsVisitStatus.eVisitStatus.evsNaplanovana, CType(visit.VisitStatus.VisitStatusId, clsVisitStatus.eVisitStatus))
+        Assert.Equal(1, visit.VisitInvitations.CountOfInvitations)
+        Assert.Equal(relation.RelationId, visit.VisitInvitations(0).InvitatedPersonInRelationShip.RelationId)
+    End Sub
+
+    <Fact>
+    Public Sub NewInvitationGivesItsId()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim relation As New clsRelationShip(prison.PersonOfPrison, VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová"), New clsRelation(3))
+        Dim visit As clsVisit = VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7)).AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1))
+        Dim id As Integer = visit.AddNewInvitation(relation)
+        Assert.NotEqual(0, id)
+        Assert.Equal(id, New clsVisit(visit.VisitId).VisitInvitations(0).InvitationId)
+    End Sub
+
+    <Fact>
+    Public Sub VisitWithoutInvitedRelativeIsRefused()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        frm.cboxVistiStart.SelectedIndex = 2
+        frm.cboxVisitLen.SelectedIndex = 3
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.btnSave.PerformClick()
+        frm.Close()
+        Assert.Null(frm.NewVisit)
+        Assert.Equal("Je nutné vybrat alespoň jednu osobu jako účastníka návštěvy", frm.UcErrIcon1.LastErrorMessage)
+    End Sub
+
+    <Fact>
+    Public Sub VisitOnABlockedDayIsRefused()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        frm.CurrentVisitDay.BlockedInfo.SetVisitDayBlocked("Dezinfekce")
+        frm.CurrentVisitDay = New clsVisitDay(frm.CurrentVisitDay.VisitDayId)
+        frm.cboxVistiStart.SelectedIndex = 2
+        frm.cboxVisitLen.SelectedIndex = 3
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.lboxRelatives.SelectedIndex = 0
+        frm.btnSave.PerformClick()
+        frm.Close()
+        Assert.Null(frm.NewVisit)
+        Assert.Equal("Vybraný den návštěv je zablokovaný.", frm.UcErrIcon1.LastErrorMessage)
+    End Sub
+
+    <Fact>
+    Public Sub VisitTimesKeepToTheVisitHoursAndMaximumLength()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        Assert.Equal("8:00", frm.cboxVistiStart.Items(0))
+        Assert.Equal("16:00", frm.cboxVistiStart.Items(frm.cboxVistiStart.Items.Count - 1))
+        Assert.Equal(VISitorApp.VisitMaxLen, frm.cboxVisitLen.Items(frm.cboxVisitLen.Items.Count - 1))
+        frm.cboxVistiStart.SelectedIndex = 0
+        Answering({"OK"}, Sub() frm.cboxVisitEnd.SelectedIndex = 6)
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Runs an action that shows a print preview, closes the preview once shown and returns it. Where
+    ''' no printer is set up, Mono says so in a message box over the preview; that box is closed too.
+    ''' </summary>
+    Private Shared Function ShownPreview(ByVal action As Action) As PrintPreviewDialog
+        Dim shown As PrintPreviewDialog = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim preview As PrintPreviewDialog = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
+                                   If preview Is Nothing Then Exit Sub
+                                   Dim notice As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                   If notice IsNot Nothing Then
+                                       notice.Close()
+                                   Else
+                                       shown = preview
+                                       preview.Close()
+                                   End If
+                               End Sub
+        timer.Start()
+        action()
+        timer.Stop()
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub TiskSavesTheVisitAndShowsItsPermit()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        frm.cboxVistiStart.SelectedIndex = 2
+        frm.cboxVisitLen.SelectedIndex = 3
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.lboxRelatives.SelectedIndex = 0
+        Dim preview As PrintPreviewDialog = Nothing
+        Answering({"OK"}, Sub() preview = ShownPreview(AddressOf frm.btnSaveAndPrint.PerformClick))
+        Assert.Equal("Povolenka k návštěvě Vězeň Josef", preview.Text)
+        Assert.Equal(1, New clsVisit(frm.NewVisit.VisitId).VisitInvitations.CountOfInvitations)
+    End Sub
+
+    <Fact>
+    Public Sub VisitStatusIsChangedFromTheVisitDetail()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim visit As clsVisit = VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7)).AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1))
+        visit.SetVisitStatus(clsVisitStatus.eVisitStatus.evsNaplanovana)
+        Dim frm As New frmVisitDetail With {.Visit = New clsVisit(visit.VisitId)}
+        frm.Show()
+        Dim done As ToolStripItem = frm.cmenuVisitStatus.Items.Cast(Of ToolStripItem)().First(Function(i) CInt(i.Tag) = clsVisitStatus.eVisitStatus.evsRealizovana)
+        Answering({"Yes"}, AddressOf done.PerformClick)
+        frm.Close()
+        Assert.Equal(clsVisitStatus.eVisitStatus.evsRealizovana, CType(New clsVisit(visit.VisitId).VisitStatus.VisitStatusId, clsVisitStatus.eVisitStatus))
+        Assert.Equal("realizovaná", frm.lblVisitsStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub VisitDayListShowsItsPreviewFromTheModules()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim day As clsVisitDay = VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7))
+        day.VisitDayForGroup = New clsVisitGroup(1)
+        day.VisitDayVisitsInterval = New clsVisitDayInterval(1)
+        day.AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1)).SetVisitStatus(clsVisitStatus.eVisitStatus.evsNaplanovana)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim ask As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Seznam návštěv")
+                                   If ask Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   ask.Controls.OfType(Of TextBox)().First().Text = Format(Today.AddDays(7), "d")
+                                   ask.AcceptButton.PerformClick()
+                               End Sub
+        timer.Start()
+        Dim preview As PrintPreviewDialog = ShownPreview(Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.CanWatchVisitDays)))
+        Assert.Equal("Seznam návštěvního dne " & New clsVisitDay(day.VisitDayId).VisitDayName, preview.Text)
+    End Sub
+
 End Class
