@@ -246,7 +246,9 @@ Public Class frmNewVisit
         With frmAdding
             .ShowDialog(Me)
             If .DialogResult = Windows.Forms.DialogResult.OK Then
-                lkVisitDay = .VisitDay
+                ' Loaded again by id, as the listed days are: the new day's object has no head
+                ' master object when none was chosen, and the info line reads its name.
+                lkVisitDay = New clsVisitDay(.VisitDay.VisitDayId)
 
                 ' Refill the combo first so that it holds the new day before that day is selected.
                 mdlApp.VISitorApp.ComboBoxFiller.FillComboWithVisitDays(cboxVisitDay, -1, True)

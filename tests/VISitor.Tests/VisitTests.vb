@@ -175,22 +175,6 @@ Public Class VisitTests
         Assert.Equal(0, VISitorApp.GetVisitDaIdByDate(Today.AddDays(-1)))
     End Sub
 
-    <Fact>
-    Public Sub NewVisitDayKeepsItsTypeAndGroup()
-        OpenFreshApp()
-        VISitorApp.SetAppUser(New clsAppUser(1))
-        Dim frm As New frmAddNewVisitDay
-        frm.Show()
-        frm.dtpDateOfVisitDay.Value = Today.AddDays(7)
-        frm.cboxTypeOfVisits.SelectedIndex = 1
-        frm.cboxVisitForDepartment.SelectedIndex = 2
-        Answering({"Yes", "OK"}, AddressOf frm.btnSave.PerformClick)
-        Dim day As New clsVisitDay(VISitorApp.GetVisitDaIdByDate(Today.AddDays(7)))
-        Assert.Equal(frm.VisitDay.VisitDayId, day.VisitDayId)
-        Assert.Equal(2, day.VisitDayVisitsInterval.VisitDayIntervalId)
-        Assert.Equal("výkon trestu", day.VisitDayForGroup.VisitGroupName)
-    End Sub
-
     ''' <summary>
     ''' frmNewVisit for a new prisoner with one relative, on a visit day a week ahead.
     ''' </summary>
@@ -204,6 +188,29 @@ Public Class VisitTests
         frm.Show()
         Return frm
     End Function
+
+    <Fact>
+    Public Sub NewVisitDayFromTheVisitFormIsOfferedWithItsTypeAndGroup()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim dlg As frmAddNewVisitDay = Application.OpenForms.OfType(Of frmAddNewVisitDay)().FirstOrDefault()
+                                   If dlg Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   dlg.dtpDateOfVisitDay.Value = Today.AddDays(8)
+                                   dlg.cboxTypeOfVisits.SelectedIndex = 1
+                                   dlg.cboxVisitForDepartment.SelectedIndex = 2
+                                   dlg.BeginInvoke(New Action(AddressOf dlg.btnSave.PerformClick))
+                               End Sub
+        timer.Start()
+        Answering({"Yes", "OK"}, AddressOf frm.btnNewVisitDay.PerformClick)
+        frm.Close()
+        Dim day As New clsVisitDay(VISitorApp.GetVisitDaIdByDate(Today.AddDays(8)))
+        Assert.Equal(day.VisitDayId, frm.CurrentVisitDay.VisitDayId)
+        Assert.Equal("Návštěvy (krátké návštěvy (60 minut)) výkon trestu, vedoucí: ?", frm.lblVisitDayInfo.Text)
+    End Sub
 
     <Fact>
     Public Sub VisitIsSavedWithItsInvitedRelative()
