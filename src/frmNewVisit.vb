@@ -254,7 +254,7 @@ Public Class frmNewVisit
                 mdlApp.VISitorApp.ComboBoxFiller.FillComboWithVisitDays(cboxVisitDay, -1, True)
 
                 cboxVisitDay.SelectedItem = lkVisitDay
-                cboxVisitDay.SelectedText = lkVisitDay.VisitDayName
+                cboxVisitDay.Text = lkVisitDay.VisitDayName
                 ShowVisitDayInfo(lkVisitDay)
             End If
         End With

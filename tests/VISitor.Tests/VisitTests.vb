@@ -194,9 +194,10 @@ Public Class VisitTests
         OpenFreshApp()
         Dim relation As clsRelationShip = Nothing
         Dim frm As frmNewVisit = NewVisitForm(relation)
+        Dim dlg As frmAddNewVisitDay = Nothing
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
-                                   Dim dlg As frmAddNewVisitDay = Application.OpenForms.OfType(Of frmAddNewVisitDay)().FirstOrDefault()
+                                   dlg = Application.OpenForms.OfType(Of frmAddNewVisitDay)().FirstOrDefault()
                                    If dlg Is Nothing Then Exit Sub
                                    timer.Stop()
                                    dlg.dtpDateOfVisitDay.Value = Today.AddDays(8)
@@ -206,9 +207,12 @@ Public Class VisitTests
                                End Sub
         timer.Start()
         Answering({"Yes", "OK"}, AddressOf frm.btnNewVisitDay.PerformClick)
+        ' Disposed while its owner is open: Mono's finalizer fails on a dialog whose owner is gone.
+        dlg.Dispose()
         frm.Close()
         Dim day As New clsVisitDay(VISitorApp.GetVisitDaIdByDate(Today.AddDays(8)))
         Assert.Equal(day.VisitDayId, frm.CurrentVisitDay.VisitDayId)
+        Assert.Equal(day.VisitDayName, frm.cboxVisitDay.Text)
         Assert.Equal("Návštěvy (krátké návštěvy (60 minut)) výkon trestu, vedoucí: ?", frm.lblVisitDayInfo.Text)
     End Sub
 
