@@ -111,6 +111,8 @@ Public Class ucEmpCls
     End Sub
 
     Private Sub checkActiveEmployee_Validated(sender As System.Object, e As System.EventArgs) Handles checkActiveEmployee.Validated, checkVirtualEmployee.Validated, checkHeadMaster.Validated, txtEmployCode.Validated
+        ' Without an employee (Employee = Nothing) the fields are cleared and there is nothing to save.
+        If lkEmployee Is Nothing Then Exit Sub
         With lkEmployee
             ' Runs when any of the four inputs is validated. The values are written with
             ' StopAutoSaving set, then stored by a single SaveData call.

@@ -192,7 +192,7 @@ Public Class ucFotka
         Dim strFromFile As String = ShowOpenFileDlgForLoadingImage("Vyberte novou fotografii pro " & lkPerson.Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
         If strFromFile.Length = 0 Then Exit Sub
         Dim dtbImg As New clsDtbImage(strFromFile, New clsFotoType(clsDtbImage.eFotoTypy.eftMainFoto), lkPerson)
-        dtbImg.LoadToPictureBox(pboxPhoto)
+        LoadData(dtbImg)
         RaiseEvent FotoChanged()
     End Sub
 
