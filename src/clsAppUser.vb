@@ -99,6 +99,7 @@ Public Class clsAppUser
                 If lkEmployeeId = 0 Then lkEmployeeId = GetEmployeeIdOfUserId(lkUserId)
                 If lkEmployeeId <> 0 Then
                     lkEmployee = New clsEmployee(lkEmployeeId)
+                    lkEmployClass = lkEmployee.EmpClass
                 Else
                     lkEmployee = Nothing
                 End If
@@ -434,8 +435,6 @@ Public Class clsGroupsOfActivity
                             lkSubActivities.Add(New clsActivityOfUser(Convert.ToInt32(.Fields("idActivity").Value)))
                             .MoveNext()
                         Next
-                    Else
-                        lkSubActivities = Nothing
                     End If
                     .Close()
                     lksubloaded = True
@@ -515,6 +514,7 @@ Public Class clsUserRole
             Dim useractivity As clsActivityOfUser
             Dim usaccti As New ArrayList
             lkActivities = New ArrayList
+            lkGActivities = New ArrayList
             If lkDefaultRole Then
                 'activity jsou odvozeny od rolí zamìstnance
             Else

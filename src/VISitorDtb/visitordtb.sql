@@ -772,16 +772,16 @@ INSERT INTO emp_iSluzHodn (idSluzHodn, SluzHodn, Level) VALUES
 
 INSERT INTO emp_iHodnost (idHodnost, Hodnost, Shortcut, SluzHodnost, Level, IsArmed) VALUES
     (1, 'bez hodnosti', '', 1, 0, 0),
-    (2, 'strážmistr', 'stržm.', 2, 1, 1),
-    (3, 'nadstrážmistr', 'nstržm.', 3, 2, 1),
-    (4, 'praporčík', 'prap.', 4, 3, 1),
-    (5, 'nadpraporčík', 'nprap.', 5, 4, 1),
-    (6, 'poručík', 'por.', 6, 5, 1),
-    (7, 'nadporučík', 'npor.', 7, 6, 1),
-    (8, 'kapitán', 'kpt.', 8, 7, 1),
-    (9, 'major', 'mjr.', 9, 8, 1),
-    (10, 'podplukovník', 'pplk.', 10, 9, 1),
-    (11, 'plukovník', 'plk.', 11, 10, 1);
+    (2, 'strážmistr', 'stržm', 2, 1, 1),
+    (3, 'nadstrážmistr', 'nstržm', 3, 2, 1),
+    (4, 'praporčík', 'prap', 4, 3, 1),
+    (5, 'nadpraporčík', 'nprap', 5, 4, 1),
+    (6, 'poručík', 'por', 6, 5, 1),
+    (7, 'nadporučík', 'npor', 7, 6, 1),
+    (8, 'kapitán', 'kpt', 8, 7, 1),
+    (9, 'major', 'mjr', 9, 8, 1),
+    (10, 'podplukovník', 'pplk', 10, 9, 1),
+    (11, 'plukovník', 'plk', 11, 10, 1);
 
 INSERT INTO emp_iEmployClass (idEmployJob, JobsClassName, Shortcut, Level, NextHigher, IsCivil, Armed, SFce, DiscPwr, CanBeVisitHeadMaster) VALUES
     (1, 'nezařazen', '', 0, 0, 0, 1, 1, 0, 0),
@@ -792,9 +792,11 @@ INSERT INTO emp_iEmployClass (idEmployJob, JobsClassName, Shortcut, Level, NextH
     (6, 'vedoucí oddělení výkonu', 'VOV', 4, 7, 0, 8, 8, 2, 1),
     (7, 'ředitel věznice', 'Ř', 5, 0, 0, 10, 10, 3, 1);
 
--- User roles, activities and permissions.
+-- User roles, activities and permissions. A role with IsDefault = 1 takes its activities from
+-- the employee class of the user (clsAppUser.Activities), not from app_tblRolesPermissions.
 INSERT INTO app_iUserRoles (idURole, RoleName, Popis, IsDefault, IsUnSpecific) VALUES
-    (1, 'Administrátor', 'Správce programu se všemi oprávněními', 0, 0);
+    (1, 'Administrátor', 'Správce programu se všemi oprávněními', 0, 0),
+    (2, 'Zaměstnanec', 'Oprávnění podle pracovního zařazení zaměstnance', 1, 0);
 
 -- IconIdx indexes the icon list of the main window (frmMDI.imglistIkony).
 INSERT INTO app_iActivityGroups (idActivityGroup, ActivityGroup, Popis, IconIdx) VALUES
