@@ -228,6 +228,7 @@ Public Class clsApp
                 .AddNew()
             End If
 
+            .Fields("AppName").Value = lkMyAppCaption
             .Fields("Description").Value = lkAppDescription
             .Fields("HomePrisonHouse").Value = lkVezniceId
             .Fields("GlobalUserMustUsePassword").Value = lkGlobalUserMustUsePassword
