@@ -1,0 +1,153 @@
+Public Class UserAndSettingsTests
+    Private Shared Function NewPerson(ByVal first As String, ByVal last As String) As clsPerson
+        Return VISitorApp.MyGenerator.CreateNewPerson(first, last, #5/1/1975#, clsSex.eSexTypes.estMale)
+    End Function
+
+    Private Shared Function NewUser(ByVal person As clsPerson, ByVal role As Integer) As clsAppUser
+        Return VISitorApp.MyGenerator.CreateNewUser(person, New clsUserRole(role), New clsValidity(True, True, #12/31/9999#))
+    End Function
+
+    <Fact>
+    Public Sub NewUserLogsInWithHisPassword()
+        OpenFreshApp()
+        Dim user As clsAppUser = NewUser(NewPerson("Petr", "Dvořák"), 1)
+        user.SaveUserPassword("petr123")
+        Dim frm As New frmLogging
+        frm.Show()
+        frm.cboxUsers.SelectedItem = frm.cboxUsers.Items.Cast(Of clsAppUser)().Single(Function(u) u.UserId = user.UserId)
+        Assert.False(CType(frm.cboxUsers.SelectedItem, clsAppUser).IsValidPassword("admin"))
+        frm.txtPassword.Text = "petr123"
+        frm.btnLogginIn.PerformClick()
+        Assert.Equal(user.UserId, frm.LoggedUser.UserId)
+    End Sub
+
+    <Fact>
+    Public Sub NewUserNeedsAKnownBirthDateAndAMatchingPassword()
+        OpenFreshApp()
+        Dim frm As New frmCreateNewUser
+        frm.Show()
+        frm.UcSelectPerson1.SelectedPerson = New clsPerson(1)
+        frm.btnSaveNewUser.PerformClick()
+        Assert.Equal("Osoba nemá definováné datum narození", frm.UcErrIcon1.LastErrorMessage)
+        frm.UcSelectPerson1.SelectedPerson = NewPerson("Jan", "Malý")
+        frm.rbtnPassMustBe.Checked = True
+        frm.mtxtHeslo.Text = "heslo1"
+        frm.mtxtHeslo2.Text = "heslo2"
+        frm.btnSaveNewUser.PerformClick()
+        Assert.Equal("Chybná kontrola zadaného hesla.", frm.UcErrIcon1.LastErrorMessage)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PersonMadeForANewUserLeavesTheUserFormUsable()
+        OpenFreshApp()
+        Dim frm As New frmCreateNewUser
+        frm.Show()
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim dlg As frmAddNewPerson = Application.OpenForms.OfType(Of frmAddNewPerson)().FirstOrDefault()
+                                   If dlg Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   dlg.txtFirstName.Text = "Jana"
+                                   dlg.txtSurname.Text = "Nováková"
+                                   dlg.btnSave.PerformClick()
+                               End Sub
+        timer.Start()
+        frm.UcSelectPerson1.btnNewPerson.PerformClick()
+        Assert.Equal("Jana", frm.UcSelectPerson1.SelectedPerson.Jmeno.FirstName)
+        Assert.True(frm.Enabled)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OwnPasswordShorterThanTheSettingIsRefused()
+        OpenFreshApp()
+        VISitorApp.MinimalUserPassWordLenght = 8
+        Dim frm As New frmUserPassword
+        frm.SetAppUser(New clsAppUser(1))
+        frm.Show()
+        frm.checEnabledPasswordEdit.Checked = True
+        frm.txtOldPassWord.Text = "nimda"
+        frm.btnClose.PerformClick()
+        Assert.Equal("Staré heslo je neplatné.", frm.UcErrIcon1.LastErrorMessage)
+        frm.txtOldPassWord.Text = "admin"
+        frm.txtNewPassWord1.Text = "heslo12"
+        frm.txtNewPassWord2.Text = "heslo12"
+        frm.btnClose.PerformClick()
+        Assert.Equal("Uživatelské heslo musí mít délku alespoň 8 znaků.", frm.UcErrIcon1.LastErrorMessage)
+        frm.Close()
+        Assert.True(New clsAppUser(1).IsValidPassword("admin"))
+    End Sub
+
+    <Fact>
+    Public Sub OwnDataOfAUserWhoIsNoEmployeeAreEdited()
+        OpenFreshApp()
+        Dim failure As Exception = Nothing
+        Dim onFailure As Threading.ThreadExceptionEventHandler = Sub(s, e) failure = e.Exception
+        AddHandler Application.ThreadException, onFailure
+        Dim frm As New frmUserData
+        frm.SetAppUser(New clsAppUser(1))
+        frm.Show()
+        frm.UcPersonTitul1.cboxTitulPred.SelectedIndex = 1
+        frm.Close()
+        RemoveHandler Application.ThreadException, onFailure
+        Assert.Null(failure)
+        Assert.Equal("Bc.", New clsPerson(1).Titul(0).Titul.TitulName)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreReadBackAtTheNextStart()
+        OpenFreshApp()
+        With VISitorApp
+            .PauseAutoSaving = True
+            .AppName = "Návštěvy"
+            .VisitInterval = 45
+            .PauseAutoSaving = False
+        End With
+        Dim restarted As New clsApp
+        Assert.Equal("Návštěvy", restarted.AppName)
+        Assert.Equal(45, restarted.VisitInterval)
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseTickedAsDefaultIsUsedAtTheNextStart()
+        OpenFreshApp()
+        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatbaseName, ".second.mdb")
+        IO.File.Copy(VISitorApp.MyDtb.DatbaseName, second)
+        Dim index As Integer = VISitorApp.MyDtb.DtbSrc.WinReg.SaveDatabaseName(second)
+        Dim frm As New frmSourceDatabase
+        frm.Show()
+        frm.lboxDtbs.SetItemChecked(index, True)
+        frm.Close()
+        Assert.Equal(second, New clsApp().MyDtb.DatbaseName)
+    End Sub
+
+    <Fact>
+    Public Sub RemovedEmployeeIsNoLongerListed()
+        OpenFreshApp()
+        Dim staying As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))
+        Dim leaving As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Josef", "Král"), New clsEmployClass(3))
+        leaving.ActiveItem = False
+        Dim frm As New frmEmployers
+        frm.Show()
+        Dim listed = frm.lviewDetail.Items.Cast(Of ListViewItem)().Select(Function(i) CType(i.Tag, clsEmployee).EmployId).ToList()
+        frm.Close()
+        Assert.Contains(staying.EmployId, listed)
+        Assert.DoesNotContain(leaving.EmployId, listed)
+    End Sub
+
+    <Fact>
+    Public Sub UserWithDefaultRoleTakesActivitiesFromHisEmployeeClass()
+        OpenFreshApp()
+        Dim person As clsPerson = NewPerson("Karel", "Svoboda")
+        VISitorApp.MyGenerator.CreateNewEmployee(person, New clsEmployClass(3))
+        Dim user As clsAppUser = NewUser(person, 2)
+        Assert.True(user.RoleOfUser.IsDefaultRole)
+        Assert.False(user.CanDoingThis(clsAppUser.uUserActivity.ExplorePrisonHouse))
+        VISitorApp.SetAppUser(user)
+        Dim frm As New frmSelectModule
+        frm.Show()
+        Assert.Equal(0, frm.lviewModule.Items.Count)
+        frm.Close()
+    End Sub
+End Class
