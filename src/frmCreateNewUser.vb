@@ -150,6 +150,7 @@ Public Class frmCreateNewUser
                 .PauseAutoSaving = False
                 .SaveUserPassword(mtxtHeslo.Text)
                 MsgBox("Byl vytvořen nový uživatel " & .AboutUser, MsgBoxStyle.Information, "Nový uživatel")
+                Me.DialogResult = Windows.Forms.DialogResult.OK
                 CloseMe()
             End With
 

@@ -3,22 +3,35 @@ Public Class UserAndSettingsTests
         Return VISitorApp.MyGenerator.CreateNewPerson(first, last, #5/1/1975#, clsSex.eSexTypes.estMale)
     End Function
 
-    Private Shared Function NewUser(ByVal person As clsPerson, ByVal role As Integer) As clsAppUser
-        Return VISitorApp.MyGenerator.CreateNewUser(person, New clsUserRole(role), New clsValidity(True, True, #12/31/9999#))
-    End Function
-
     <Fact>
-    Public Sub NewUserLogsInWithHisPassword()
+    Public Sub NewUserMadeOnTheScreenLogsInWithHisPassword()
         OpenFreshApp()
-        Dim user As clsAppUser = NewUser(NewPerson("Petr", "Dvořák"), 1)
-        user.SaveUserPassword("petr123")
-        Dim frm As New frmLogging
+        Dim person As clsPerson = NewPerson("Petr", "Dvořák")
+        Dim frm As New frmCreateNewUser
         frm.Show()
-        frm.cboxUsers.SelectedItem = frm.cboxUsers.Items.Cast(Of clsAppUser)().Single(Function(u) u.UserId = user.UserId)
-        Assert.False(CType(frm.cboxUsers.SelectedItem, clsAppUser).IsValidPassword("admin"))
-        frm.txtPassword.Text = "petr123"
-        frm.btnLogginIn.PerformClick()
-        Assert.Equal(user.UserId, frm.LoggedUser.UserId)
+        frm.UcSelectPerson1.SelectedPerson = person
+        frm.rbtnPassMustBe.Checked = True
+        frm.mtxtHeslo.Text = "petr123"
+        frm.mtxtHeslo2.Text = "petr123"
+        frm.rbtnCurrentWUN.Checked = True
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                   If box Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   box.Close()
+                               End Sub
+        timer.Start()
+        frm.btnSaveNewUser.PerformClick()
+        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        Dim login As New frmLogging
+        login.Show()
+        Dim user As clsAppUser = login.cboxUsers.Items.Cast(Of clsAppUser)().Single(Function(u) u.PersonOfuser.PersonId = person.PersonId)
+        login.cboxUsers.SelectedItem = user
+        Assert.False(user.IsValidPassword("admin"))
+        login.txtPassword.Text = "petr123"
+        login.btnLogginIn.PerformClick()
+        Assert.Equal(user.UserId, login.LoggedUser.UserId)
     End Sub
 
     <Fact>
@@ -141,7 +154,7 @@ Public Class UserAndSettingsTests
         OpenFreshApp()
         Dim person As clsPerson = NewPerson("Karel", "Svoboda")
         VISitorApp.MyGenerator.CreateNewEmployee(person, New clsEmployClass(3))
-        Dim user As clsAppUser = NewUser(person, 2)
+        Dim user As clsAppUser = VISitorApp.MyGenerator.CreateNewUser(person, New clsUserRole(2), New clsValidity(True, True, #12/31/9999#))
         Assert.True(user.RoleOfUser.IsDefaultRole)
         Assert.False(user.CanDoingThis(clsAppUser.uUserActivity.ExplorePrisonHouse))
         VISitorApp.SetAppUser(user)
