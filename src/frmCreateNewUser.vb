@@ -20,7 +20,7 @@ Public Class frmCreateNewUser
         gboxLogging.Text = "Přihlašování uživatele do systému " & VISitorApp.AppName
         ' Preloading the current login name means txtWUN already holds it when rbtnCurrentWUN is
         ' chosen and the box stays disabled.
-        txtWUN.Text = My.User.Name
+        txtWUN.Text = VISitorApp.WinUserName
         rbtnCurrentWUN.Text &= " " & My.User.Name
 
         lblInfo.Text = "Připraven. Vyberte prosím osobu uživatele."

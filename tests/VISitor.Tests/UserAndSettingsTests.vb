@@ -26,8 +26,8 @@ Public Class UserAndSettingsTests
         Assert.Equal(DialogResult.OK, frm.DialogResult)
         Dim login As New frmLogging
         login.Show()
-        Dim user As clsAppUser = login.cboxUsers.Items.Cast(Of clsAppUser)().Single(Function(u) u.PersonOfuser.PersonId = person.PersonId)
-        login.cboxUsers.SelectedItem = user
+        Dim user As clsAppUser = CType(login.cboxUsers.SelectedItem, clsAppUser)
+        Assert.Equal(person.PersonId, user.PersonOfuser.PersonId)
         Assert.False(user.IsValidPassword("admin"))
         login.txtPassword.Text = "petr123"
         login.btnLogginIn.PerformClick()
