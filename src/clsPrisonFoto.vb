@@ -192,7 +192,7 @@ Public Class clsPrisonFoto
     Public Function RemovePrisonFoto() As Boolean
         ' Returns True only when a matching row existed and Delete raised no error. With no
         ' matching row it returns False.
-        With VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblPrisonPhotos.idPrisonPhoto FROM pev_tblPrisonPhotos WHERE (((pev_tblPrisonPhotos.idPrisonPhoto)=" & lkPrisoFotoID & "));")
+        With VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblPrisonPhotos.idPrisonPhoto FROM pev_tblPrisonPhotos WHERE (((pev_tblPrisonPhotos.idPrisonPhoto)=" & lkPrisoFotoID & "));")
             If .RecordCount > 0 Then
                 On Error Resume Next
                 .Delete()

@@ -482,8 +482,8 @@ Public Class frmAddNewPerson
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If SaveNewPersonData() Then
-            ' Hidden rather than closed so CreatedPerson can still be read.
-            Me.Hide()
+            ' Ends the dialog; the form object stays, so CreatedPerson can still be read.
+            Me.DialogResult = DialogResult.OK
         End If
 
     End Sub
@@ -507,7 +507,7 @@ Public Class frmAddNewPerson
 
     Private Sub btnStorno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStorno.Click
         ' Does not clear lkNewPerson; CreatedPerson keeps whatever the last save produced.
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Property ShowValidatationErrorMessage() As Boolean

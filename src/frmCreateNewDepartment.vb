@@ -108,7 +108,7 @@ Public Class frmCreateNewDepartment
                 .Fields("Popis").Value = Me.txtDepartmentDescription.Text & ""
                 .Fields("VezniceId").Value = VISitorApp.MyPrisonHouse.id
                 .Fields("ActiveItem").Value = True
-                .Fields("ValidityId").Value = New clsValidity(True, True, #12/31/9999#)
+                .Fields("ValidityId").Value = New clsValidity(True, True, #12/31/9999#).ValidityId
                 .Fields("ForMainPrisonType").Value = DirectCast(Me.cboxMainPrisonType.SelectedItem, clsMainPrisonType).MainPrisonTypeId
                 .Fields("VisitRoom").Value = DirectCast(Me.cboxVisitRoom.SelectedItem, clsVisitRoom).VisitRoomId
                 .Fields("VisitGroup").Value = DirectCast(Me.cboxVisitGroup.SelectedItem, clsVisitGroup).VisitGroupId

@@ -204,6 +204,7 @@ Public Class frmCreateNewPrison
             Else
                 'Připrav formulář pro zadání dalšího prvku
                 Call SetFormsItemsForPerson(Nothing, True)
+                Me.DialogResult = Windows.Forms.DialogResult.None
             End If
         Else
             lblInfo.Text = "Chyba validace dat."

@@ -169,10 +169,12 @@ Public Class frmPrisonDetail
 
 
     Private Sub UcPrisonFoto1_FotoHasBeenDeleted() Handles UcPrisonFoto1.FotoHasBeenDeleted
+        RefreshPrison()
         LoadFotografie()
     End Sub
 
     Private Sub UcPrisonFoto1_NewPrisonFotoWasCreated(nPFoto As clsPrisonFoto) Handles UcPrisonFoto1.NewPrisonFotoWasCreated
+        RefreshPrison()
         LoadFotografie()
     End Sub
 

@@ -104,7 +104,7 @@ Public Class frmPrisonHouseExplorer
                 xDepartmentNode = xNode.Nodes.Add(cDepartmentTAG & xRec.Fields.Item("idOddeleni").Value, "Oddělení " & xRec.Fields.Item("OddelniName").Value & "")
                 'v tagu si schová id Department
                 xDepartmentNode.Tag = cDepartmentTAG & xRec.Fields.Item("idOddeleni").Value
-                xDepartmentNode.StateImageIndex = 0
+                xDepartmentNode.StateImageIndex = cimgIndexforDepartment
 
                 xRec.MoveNext()
             Next i
@@ -587,11 +587,16 @@ Public Class frmPrisonHouseExplorer
             ' Plain integer id, read back with CInt in cmsiteRemoveDepartment_Click.
             cmsitRemoveDepartment.Tag = GetIdFromTAG(CStr(td.Tag))
 
+            cmsitemRenameRoom.Text = "Přejmenovat " & td.Text
+            cmsitemRenameRoom.Visible = True
+            cmsitemRenameRoom.Tag = td
 
         ElseIf IsNodeTagTypeOf(td, GetType(clsPrisonRoom)) Then
             Dim clsRoom As New clsPrisonRoom(GetIdFromTAG(td.Tag.ToString))
 
             cmsitemRenameRoom.Text = "Přejmenovat " & td.Text
+            cmsitemRenameRoom.Visible = True
+            cmsitemRenameRoom.Tag = td
 
             cmsitemChangeRoomsType.Visible = True
 
@@ -632,6 +637,15 @@ Public Class frmPrisonHouseExplorer
             '
             xRec.Close()
             '
+            cmsitemAppendRoomsToDepartment.Visible = True
+            cmsitemAppendRoomsToDepartment.DropDown.Tag = clsRoom
+            cmsitemAppendRoomsToDepartment.DropDownItems.Clear()
+            For Each xDepNode As TreeNode In tviewPrisonHouse.Nodes(0).Nodes
+                xRecMenuItem = cmsitemAppendRoomsToDepartment.DropDownItems.Add(xDepNode.Text)
+                xRecMenuItem.Tag = GetIdFromTAG(CStr(xDepNode.Tag))
+                xRecMenuItem.Enabled = CInt(xRecMenuItem.Tag) <> clsRoom.ParentDepartment.PrisonDepartmentId
+                AddHandler xRecMenuItem.Click, AddressOf cmsitemAppendRoomsToDepartment_Click
+            Next
 
         ElseIf IsNodeTagTypeOf(td, GetType(clsPrison)) Then
 
@@ -939,9 +953,10 @@ Public Class frmPrisonHouseExplorer
 
     End Sub
 
-    Private Sub cmsitemRenameDepartment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmsitemRenameDepartment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsitemRenameRoom.Click
         'WARNING je zasadním způsobem rozdělena funkčnost Seznam a Department
         tviewPrisonHouse.LabelEdit = True
+        CType(cmsitemRenameRoom.Tag, TreeNode).BeginEdit()
 
         'PŘEJMENOVÁNÍ UZLU SE ASI BUDE DĚJIT PŘES STROMOVÝ LIST
         'JE TAK TREBA PŘIPRAVIT UDÁLOST PRO UZEL STROMU, NAPŘ  TREEVIEW.AfterLabelEdit 
@@ -1092,7 +1107,7 @@ Public Class frmPrisonHouseExplorer
         End If
     End Sub
 
-    Private Sub cmsitemAppendRoomsToDepartment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsitemAppendRoomsToDepartment.Click
+    Private Sub cmsitemAppendRoomsToDepartment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim xmenuItem As ToolStripDropDownItem
 
         xmenuItem = CType(sender, ToolStripDropDownItem)
@@ -1140,7 +1155,12 @@ Public Class frmPrisonHouseExplorer
         With xForm
             .ShowDialog(Me)
             'DITO guznik zrusit neni aktivni
-            If .DialogResult = Windows.Forms.DialogResult.OK Then LoadTree()
+            If .DialogResult = Windows.Forms.DialogResult.OK Then
+                Dim xPrisonForm As New frmCreateNewPrison
+                xPrisonForm.UcSelectPerson1.SelectedPerson = .CreatedPerson
+                xPrisonForm.ShowDialog(Me)
+                LoadTree()
+            End If
         End With
     End Sub
 
@@ -1293,7 +1313,7 @@ Public Class frmPrisonHouseExplorer
 
         Dim xRec As ADODB.Recordset
         'nejprv agreguje odděleni a pak místnosti
-        xRec = VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblRooms.idRoom, pev_tblOddeleni.OddelniName, pev_tblOddeleni.idOddeleni, pev_tblRooms.RoomName FROM pev_tblOddeleni INNER JOIN pev_tblRooms ON pev_tblOddeleni.idOddeleni = pev_tblRooms.OddeleniId WHERE (((pev_tblOddeleni.ActiveItem)=True) AND ((pev_tblRooms.ActiveItem)=True) AND ((pev_tblOddeleni.VezniceId)=2)) ORDER BY pev_tblOddeleni.OddelniName, pev_tblRooms.RoomName;")
+        xRec = VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblRooms.idRoom, pev_tblOddeleni.OddelniName, pev_tblOddeleni.idOddeleni, pev_tblRooms.RoomName FROM pev_tblOddeleni INNER JOIN pev_tblRooms ON pev_tblOddeleni.idOddeleni = pev_tblRooms.OddeleniId WHERE (((pev_tblOddeleni.ActiveItem)=True) AND ((pev_tblRooms.ActiveItem)=True) AND ((pev_tblOddeleni.VezniceId)=" & VISitorApp.MyPrisonHouse.id & ")) ORDER BY pev_tblOddeleni.OddelniName, pev_tblRooms.RoomName;")
 
         'pokud se jedna o aktuální seznam prvků
         'v každém kole je nutno projet cely seznam v current menuItem

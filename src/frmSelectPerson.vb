@@ -78,9 +78,9 @@ Public Class frmSelectPerson
     End Property
 
     Private Sub CloseMe()
-        ' Hiding rather than closing keeps the form object alive, so the caller can still read
-        ' SelectedPerson.
-        Me.Hide()
+        ' Closing a form shown as a dialog keeps the form object alive, so the caller can still
+        ' read SelectedPerson.
+        Me.Close()
     End Sub
 
     Private Sub btnStorno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStorno.Click
