@@ -23,6 +23,7 @@ Public Class frmPrisonDetail
             lkLoading = True
             lkPrison = prs
             UcSelectedPrison1.SelectedPrison = prs
+            txtVISkod.Text = prs.VISkod
             LoadFotografie()
             LoadPersonalData()
         End If

@@ -980,9 +980,8 @@ Public Class frmPrisonHouseExplorer
         xnewRoomsType = New clsPrisonRoomsType(CInt(xmenuItem.Tag))
         'zepta se uživatele jestli se si přeje zmnit typ místnosti
         If MsgBox("Změnit typ " & xPrewRoom.RoomsType.PrisonRoomsTypeName & " " & xPrewRoom.RoomName & " na " & xnewRoomsType.PrisonRoomsTypeName & "?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Potvrzení změny typu " & xPrewRoom.RoomsType.PrisonRoomsTypeName) = MsgBoxResult.Yes Then
-            ' No LoadTree follows, so the room node keeps its old type name in the tree until the
-            ' next reload.
             xPrewRoom.RoomsType = New clsPrisonRoomsType(CInt(xmenuItem.Tag))
+            LoadTree()
         Else
 
         End If
