@@ -583,6 +583,18 @@ INSERT INTO tblApp (idAppSetting, AppName, Description, HomePrisonHouse, GlobalU
      30, 3, 120, 0,
      0, 0, 50);
 
+-- Panels of the person search (ucntrSearchPerson): the group boxes, and the ones shown, in
+-- xIndex order, for a role (frmPersons and frmSelectPerson search role 1, any person).
+INSERT INTO tblAppParentObjects (idParentObject) VALUES (1);
+
+INSERT INTO tblAppControl (idControl, xControName, xControlType, xForm, xHelpMsg, xIndex, xParentObject) VALUES
+    (1, 'gboxBasic', 1, 0, '', 1, 1),
+    (2, 'gboxSex', 1, 0, '', 2, 1);
+
+INSERT INTO tblAppDefinitionsForPanelSearching (xControl, xPersonRoleId, xShow) VALUES
+    (1, 1, 1),
+    (2, 1, 1);
+
 -- Sex: ids are clsSex.eSexTypes (estMale = 2, estFemale = 3)
 INSERT INTO iTypeOfSex (IDsex, SexType, IsMan, IsWoman, RodSlova) VALUES
     (2, 'muž', 1, 0, 1),

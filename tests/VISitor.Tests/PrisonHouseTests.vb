@@ -1,0 +1,224 @@
+''' <summary>
+''' The prison house: departments, rooms and prisoners, as the explorer, frmCreateNewPrison and
+''' frmPrisonDetail make and change them.
+''' </summary>
+Public Class PrisonHouseTests
+    ''' <summary>
+    ''' A fresh application with the first user logged in and department "A" with room "101" (a
+    ''' cell for two).
+    ''' </summary>
+    Private Shared Function NewRoom() As clsPrisonRoom
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim dep As clsPrisonDepartment = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("A")
+        Return dep.CreateNewPrisonRoom(dep.PrisonDepartmentId, "101", 2, 2)
+    End Function
+
+    ''' <summary>
+    ''' A prisoner made as frmCreateNewPrison.btnOK_Click makes one.
+    ''' </summary>
+    Private Shared Function NewPrisoner(ByVal room As clsPrisonRoom) As clsPrison
+        Dim prs As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Petr", "Svoboda", #12/14/1985#, clsSex.eSexTypes.estMale))
+        prs.PrisonType = New clsPrisonType(3)
+        prs.MovePrison(room)
+        prs.VISkod = "AB1234"
+        Return prs
+    End Function
+
+    Private Shared Function ExplorerTree() As TreeNode
+        Dim shown As frmPrisonHouseExplorer = CloseWhenShown(Of frmPrisonHouseExplorer)(Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        Return shown.tviewPrisonHouse.Nodes(0)
+    End Function
+
+    Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
+        Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Clicks the button with the given text in the next message box shown.
+    ''' </summary>
+    Private Shared Sub AnswerMessage(ByVal button As String)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       For Each b As Button In f.Controls.OfType(Of Button)().Where(Function(c) c.Text = button).ToList()
+                                           timer.Stop()
+                                           b.PerformClick()
+                                       Next
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    <Fact>
+    Public Sub NewDepartmentIsShownInTheExplorer()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim frm As New frmCreateNewDepartment
+        frm.Show()
+        frm.txtDepartmentName.Text = "A"
+        frm.cboxMainPrisonType.SelectedIndex = 1
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.cboxVisitGroup.SelectedIndex = 0
+        frm.btnSave.PerformClick()
+        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        Assert.Contains("Oddělení A", Texts(ExplorerTree().Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub PrisonerIsFoundInHisRoomAndInTheTree()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim prs As clsPrison = NewPrisoner(room)
+        Assert.Equal(prs.PrisonId, CType(room.PrisonOnRoom(0), clsPrison).PrisonId)
+        Assert.Equal({"Svoboda Petr"}, Texts(ExplorerTree().Nodes(0).Nodes(0).Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub NewPrisonerFormSavesAndStaysOpenForAnother()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
+        Dim frm As New frmCreateNewPrison
+        Dim resultAfterSave As DialogResult = DialogResult.OK
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   frm.UcSelectPerson1.SelectedPerson = person
+                                   frm.cboxPrisonType.SelectedIndex = 0
+                                   frm.cboxPrisonSection.SelectedItem = frm.cboxPrisonSection.Items.Cast(Of clsPrisonDepartment)().First(Function(d) d.PrisonDepartmentName = "A")
+                                   frm.txtVISkod.Text = "CD5678"
+                                   AnswerMessage("Yes")
+                                   frm.btnOK.PerformClick()
+                                   resultAfterSave = frm.DialogResult
+                                   frm.btnStorno.PerformClick()
+                               End Sub
+        timer.Start()
+        frm.ShowDialog()
+        Assert.Equal(DialogResult.None, resultAfterSave)
+        Dim prs As clsPrison = CType(room.PrisonOnRoom(0), clsPrison)
+        Assert.Equal(person.PersonId, prs.PersonOfPrison.PersonId)
+        Assert.Equal("CD5678", prs.VISkod)
+    End Sub
+
+    <Fact>
+    Public Sub PersonOfANewPrisonerIsFoundBySurname()
+        OpenFreshApp()
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
+        Dim frm As New frmSelectPerson
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   frm.PanelHledani.txtPrijmeni.Text = "Nov"
+                                   frm.PanelHledani.btnSearchNow.PerformClick()
+                                   frm.btnOK.PerformClick()
+                               End Sub
+        timer.Start()
+        frm.ShowDialog()
+        Assert.Equal(person.PersonId, frm.SelectedPerson.PersonId)
+    End Sub
+
+    <Fact>
+    Public Sub MovedPrisonerIsListedInTheNewRoomOnly()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim other As clsPrisonRoom = room.ParentDepartment.CreateNewPrisonRoom(room.ParentDepartment.PrisonDepartmentId, "102", 2, 2)
+        Dim prs As clsPrison = NewPrisoner(room)
+        prs.MovePrison(other)
+        Assert.Equal(0, room.CountOfPrisons)
+        Assert.Equal(prs.PrisonId, CType(other.PrisonOnRoom(0), clsPrison).PrisonId)
+        Assert.Equal(other.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
+    End Sub
+
+    <Fact>
+    Public Sub RoomIsRemovedOnlyWhenEmpty()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim prs As clsPrison = NewPrisoner(room)
+        room.Delete()
+        Assert.Equal(1, room.ParentDepartment.getAllRooms().Count)
+        prs.MovePrison(room.ParentDepartment.CreateNewPrisonRoom("102"))
+        room.Delete()
+        Assert.Equal({"102"}, room.ParentDepartment.getAllRooms().Cast(Of clsPrisonRoom)().Select(Function(r) r.RoomName))
+    End Sub
+
+    <Fact>
+    Public Sub RemovedDepartmentLeavesTheTree()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim empty As clsPrisonDepartment = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B")
+        empty.Delete()
+        Assert.Equal({"Oddělení A"}, Texts(ExplorerTree().Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub RoomAssignedToAnotherDepartmentIsListedThere()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim first As clsPrisonDepartment = room.ParentDepartment
+        Dim other As clsPrisonDepartment = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B")
+        room.ParentDepartment = other
+        Assert.Equal(0, first.getAllRooms().Count)
+        Assert.Equal(room.RoomId, CType(other.getAllRooms()(0), clsPrisonRoom).RoomId)
+    End Sub
+
+    <Fact>
+    Public Sub RoomIsNotRenamedToANameTakenInItsDepartment()
+        Dim room As clsPrisonRoom = NewRoom()
+        room.ParentDepartment.CreateNewPrisonRoom("102")
+        Assert.False(room.ReName("102"))
+        Assert.True(room.ReName("103"))
+        Assert.Equal("103", New clsPrisonRoom(room.RoomId).RoomName)
+    End Sub
+
+    <Fact>
+    Public Sub PrisonerTypeIsOnlyRaised()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        prs.PrisonType = New clsPrisonType(2)
+        Assert.Equal(3, New clsPrison(prs.PrisonId).PrisonType.PrisonTypeId)
+        prs.PrisonType = New clsPrisonType(6)
+        Assert.Equal(6, New clsPrison(prs.PrisonId).PrisonType.PrisonTypeId)
+    End Sub
+
+    <Fact>
+    Public Sub DetailShowsTheVisCodeAndClosingKeepsIt()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        Dim shown As frmPrisonDetail = CloseWhenShown(Of frmPrisonDetail)(Sub() prs.ShowDetailForm(Nothing))
+        Assert.Equal("AB1234", shown.txtVISkod.Text)
+        Assert.Equal("AB1234", New clsPrison(prs.PrisonId).VISkod)
+    End Sub
+
+    <Fact>
+    Public Sub VisCodeInTheDetailMustHaveSixCharacters()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        Dim refused As String = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As frmPrisonDetail In Application.OpenForms.OfType(Of frmPrisonDetail)().ToList()
+                                       timer.Stop()
+                                       f.txtVISkod.Text = "ef12"
+                                       f.ValidateChildren()
+                                       refused = New clsPrison(prs.PrisonId).VISkod
+                                       f.txtVISkod.Text = "ef1234"
+                                       f.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        prs.ShowDetailForm(Nothing)
+        Assert.Equal("AB1234", refused)
+        Assert.Equal("EF1234", New clsPrison(prs.PrisonId).VISkod)
+    End Sub
+
+    <Fact>
+    Public Sub PhotosAreAddedMadeMainTypedAndRemoved()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        IO.File.WriteAllBytes(file, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
+        ' As ucPrisonFoto makes, marks, types and removes photos.
+        Dim first As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
+        Dim second As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
+        second.IsMainPrisonFoto = True
+        first.PrisoFotoType = New clsFotoType(2)
+        Dim fotos As clsPrisonFotos = New clsPrison(prs.PrisonId).PrisonFotos
+        Assert.Equal(second.PrisonFotoId, fotos.MainPrisonFoto.PrisonFotoId)
+        Assert.Equal(2, New clsPrisonFoto(first.PrisonFotoId).PrisonFotoTypeID)
+        Assert.True(second.RemovePrisonFoto())
+        fotos = New clsPrison(prs.PrisonId).PrisonFotos
+        Assert.Equal(1, fotos.PrisonFotosCount)
+        Assert.Equal(first.PrisonFotoId, fotos.MainPrisonFoto.PrisonFotoId)
+    End Sub
+End Class
