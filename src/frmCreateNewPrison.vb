@@ -190,7 +190,6 @@ Public Class frmCreateNewPrison
                 .VISkod = txtVISkod.Text
             End With
             lblInfo.Text = "Uloženo!"
-            Me.DialogResult = Windows.Forms.DialogResult.OK
             ' OK stays disabled until SetFormsItemsForPerson receives a person again, so the same
             ' selection cannot create a second record.
             btnOK.Enabled = False
@@ -199,12 +198,12 @@ Public Class frmCreateNewPrison
             ' be entered. lkNewPrison keeps the record just created.
             If (MsgBox("Chcete zadat do systému dalšího vězně?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Pokračovat?") = MsgBoxResult.No) Then
                 'uvolni formulář
+                Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()
 
             Else
                 'Připrav formulář pro zadání dalšího prvku
                 Call SetFormsItemsForPerson(Nothing, True)
-                Me.DialogResult = Windows.Forms.DialogResult.None
             End If
         Else
             lblInfo.Text = "Chyba validace dat."

@@ -79,6 +79,9 @@ Public Class PrisonHouseTests
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
         Dim frm As New frmCreateNewPrison
         Dim resultAfterSave As DialogResult = DialogResult.OK
+        Dim closed As Boolean = False
+        Dim closedAfterSave As Boolean = True
+        AddHandler frm.FormClosed, Sub() closed = True
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    timer.Stop()
@@ -89,11 +92,13 @@ Public Class PrisonHouseTests
                                    AnswerMessage("Yes")
                                    frm.btnOK.PerformClick()
                                    resultAfterSave = frm.DialogResult
+                                   closedAfterSave = closed
                                    frm.btnStorno.PerformClick()
                                End Sub
         timer.Start()
         frm.ShowDialog()
         Assert.Equal(DialogResult.None, resultAfterSave)
+        Assert.False(closedAfterSave)
         Dim prs As clsPrison = CType(room.PrisonOnRoom(0), clsPrison)
         Assert.Equal(person.PersonId, prs.PersonOfPrison.PersonId)
         Assert.Equal("CD5678", prs.VISkod)
