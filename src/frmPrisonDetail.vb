@@ -23,6 +23,7 @@ Public Class frmPrisonDetail
             lkLoading = True
             lkPrison = prs
             UcSelectedPrison1.SelectedPrison = prs
+            txtVISkod.Text = prs.VISkod
             LoadFotografie()
             LoadPersonalData()
         End If
@@ -169,10 +170,12 @@ Public Class frmPrisonDetail
 
 
     Private Sub UcPrisonFoto1_FotoHasBeenDeleted() Handles UcPrisonFoto1.FotoHasBeenDeleted
+        RefreshPrison()
         LoadFotografie()
     End Sub
 
     Private Sub UcPrisonFoto1_NewPrisonFotoWasCreated(nPFoto As clsPrisonFoto) Handles UcPrisonFoto1.NewPrisonFotoWasCreated
+        RefreshPrison()
         LoadFotografie()
     End Sub
 
