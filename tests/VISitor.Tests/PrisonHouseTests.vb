@@ -34,22 +34,6 @@ Public Class PrisonHouseTests
         Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
     End Function
 
-    ''' <summary>
-    ''' Clicks the button with the given text in the next message box shown.
-    ''' </summary>
-    Private Shared Sub AnswerMessage(ByVal button As String)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       For Each b As Button In f.Controls.OfType(Of Button)().Where(Function(c) c.Text = button).ToList()
-                                           timer.Stop()
-                                           b.PerformClick()
-                                       Next
-                                   Next
-                               End Sub
-        timer.Start()
-    End Sub
-
     <Fact>
     Public Sub NewDepartmentIsShownInTheExplorer()
         OpenFreshApp()
@@ -89,8 +73,7 @@ Public Class PrisonHouseTests
                                    frm.cboxPrisonType.SelectedIndex = 0
                                    frm.cboxPrisonSection.SelectedItem = frm.cboxPrisonSection.Items.Cast(Of clsPrisonDepartment)().First(Function(d) d.PrisonDepartmentName = "A")
                                    frm.txtVISkod.Text = "CD5678"
-                                   AnswerMessage("Yes")
-                                   frm.btnOK.PerformClick()
+                                   Answering({"Yes"}, AddressOf frm.btnOK.PerformClick)
                                    resultAfterSave = frm.DialogResult
                                    closedAfterSave = closed
                                    frm.btnStorno.PerformClick()

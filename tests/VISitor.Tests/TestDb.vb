@@ -42,4 +42,29 @@ Public Module ShownForms
         timer.Stop()
         Return shown
     End Function
+
+    ''' <summary>
+    ''' Clicks, in turn, the buttons named in answers on the message boxes shown while the action runs.
+    ''' </summary>
+    Public Sub Answering(ByVal answers As String(), ByVal action As Action)
+        Dim n As Integer = 0
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso n < answers.Length Then
+                                           For Each b As Button In f.Controls.OfType(Of Button)()
+                                               If b.Text = answers(n) Then
+                                                   n += 1
+                                                   b.PerformClick()
+                                                   Exit Sub
+                                               End If
+                                           Next
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        action()
+        timer.Stop()
+        Assert.Equal(answers.Length, n)
+    End Sub
 End Module

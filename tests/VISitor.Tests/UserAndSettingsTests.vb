@@ -14,15 +14,7 @@ Public Class UserAndSettingsTests
         frm.mtxtHeslo.Text = "petr123"
         frm.mtxtHeslo2.Text = "petr123"
         frm.rbtnCurrentWUN.Checked = True
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                                   If box Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   box.Close()
-                               End Sub
-        timer.Start()
-        frm.btnSaveNewUser.PerformClick()
+        Answering({"OK"}, AddressOf frm.btnSaveNewUser.PerformClick)
         Assert.Equal(DialogResult.OK, frm.DialogResult)
         Dim login As New frmLogging
         login.Show()

@@ -5,31 +5,6 @@
 Public Class VisitTests
 
     ''' <summary>
-    ''' Clicks, in turn, the buttons named in answers on the message boxes shown while the action runs.
-    ''' </summary>
-    Private Shared Sub Answering(ByVal answers As String(), ByVal action As Action)
-        Dim n As Integer = 0
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso n < answers.Length Then
-                                           For Each b As Button In f.Controls.OfType(Of Button)()
-                                               If b.Text = answers(n) Then
-                                                   n += 1
-                                                   b.PerformClick()
-                                                   Exit Sub
-                                               End If
-                                           Next
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        action()
-        timer.Stop()
-        Assert.Equal(answers.Length, n)
-    End Sub
-
-    ''' <summary>
     ''' A prisoner of type 5 (with invitations) in a new room, made as frmCreateNewPrison makes one.
     ''' </summary>
     Private Shared Function NewPrisoner() As clsPrison
