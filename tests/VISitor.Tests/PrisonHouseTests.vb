@@ -66,20 +66,16 @@ Public Class PrisonHouseTests
         Dim closed As Boolean = False
         Dim closedAfterSave As Boolean = True
         AddHandler frm.FormClosed, Sub() closed = True
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   timer.Stop()
-                                   frm.UcSelectPerson1.SelectedPerson = person
-                                   frm.cboxPrisonType.SelectedIndex = 0
-                                   frm.cboxPrisonSection.SelectedItem = frm.cboxPrisonSection.Items.Cast(Of clsPrisonDepartment)().First(Function(d) d.PrisonDepartmentName = "A")
-                                   frm.txtVISkod.Text = "CD5678"
-                                   Answering({"Yes"}, AddressOf frm.btnOK.PerformClick)
-                                   resultAfterSave = frm.DialogResult
-                                   closedAfterSave = closed
-                                   frm.btnStorno.PerformClick()
-                               End Sub
-        timer.Start()
-        frm.ShowDialog()
+        WhenShown(Of frmCreateNewPrison)(Sub()
+                                             frm.UcSelectPerson1.SelectedPerson = person
+                                             frm.cboxPrisonType.SelectedIndex = 0
+                                             frm.cboxPrisonSection.SelectedItem = frm.cboxPrisonSection.Items.Cast(Of clsPrisonDepartment)().First(Function(d) d.PrisonDepartmentName = "A")
+                                             frm.txtVISkod.Text = "CD5678"
+                                             Answering({"Yes"}, AddressOf frm.btnOK.PerformClick)
+                                             resultAfterSave = frm.DialogResult
+                                             closedAfterSave = closed
+                                             frm.btnStorno.PerformClick()
+                                         End Sub, Sub() frm.ShowDialog())
         Assert.Equal(DialogResult.None, resultAfterSave)
         Assert.False(closedAfterSave)
         Dim prs As clsPrison = CType(room.PrisonOnRoom(0), clsPrison)
@@ -92,15 +88,11 @@ Public Class PrisonHouseTests
         OpenFreshApp()
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
         Dim frm As New frmSelectPerson
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   timer.Stop()
-                                   frm.PanelHledani.txtPrijmeni.Text = "Nov"
-                                   frm.PanelHledani.btnSearchNow.PerformClick()
-                                   frm.btnOK.PerformClick()
-                               End Sub
-        timer.Start()
-        frm.ShowDialog()
+        WhenShown(Of frmSelectPerson)(Sub()
+                                          frm.PanelHledani.txtPrijmeni.Text = "Nov"
+                                          frm.PanelHledani.btnSearchNow.PerformClick()
+                                          frm.btnOK.PerformClick()
+                                      End Sub, Sub() frm.ShowDialog())
         Assert.Equal(person.PersonId, frm.SelectedPerson.PersonId)
     End Sub
 
@@ -174,19 +166,13 @@ Public Class PrisonHouseTests
     Public Sub VisCodeInTheDetailMustHaveSixCharacters()
         Dim prs As clsPrison = NewPrisoner(NewRoom())
         Dim refused As String = Nothing
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As frmPrisonDetail In Application.OpenForms.OfType(Of frmPrisonDetail)().ToList()
-                                       timer.Stop()
-                                       f.txtVISkod.Text = "ef12"
-                                       f.ValidateChildren()
-                                       refused = New clsPrison(prs.PrisonId).VISkod
-                                       f.txtVISkod.Text = "ef1234"
-                                       f.Close()
-                                   Next
-                               End Sub
-        timer.Start()
-        prs.ShowDetailForm(Nothing)
+        WhenShown(Of frmPrisonDetail)(Sub(f)
+                                          f.txtVISkod.Text = "ef12"
+                                          f.ValidateChildren()
+                                          refused = New clsPrison(prs.PrisonId).VISkod
+                                          f.txtVISkod.Text = "ef1234"
+                                          f.Close()
+                                      End Sub, Sub() prs.ShowDetailForm(Nothing))
         Assert.Equal("AB1234", refused)
         Assert.Equal("EF1234", New clsPrison(prs.PrisonId).VISkod)
     End Sub

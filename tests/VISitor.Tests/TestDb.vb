@@ -21,25 +21,33 @@ Public Module TestDb
 End Module
 
 ''' <summary>
-''' Runs an action that shows a form of type T modally, closes that form once it is shown and
-''' returns it.
+''' Runs an action that shows a form of type T modally, and hands that form to onShown once it
+''' is shown.
 ''' </summary>
 Public Module ShownForms
-    Public Function CloseWhenShown(Of T As Form)(ByVal action As Action) As T
-        Dim shown As T = Nothing
+    Public Sub WhenShown(Of T As Form)(ByVal onShown As Action(Of T), ByVal action As Action)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If TypeOf f Is T Then
-                                           shown = CType(f, T)
-                                           f.Close()
-                                           Exit For
-                                       End If
-                                   Next
+                                   Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   If shown Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   onShown(shown)
                                End Sub
         timer.Start()
         action()
         timer.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' Runs an action that shows a form of type T modally, closes that form once it is shown and
+    ''' returns it.
+    ''' </summary>
+    Public Function CloseWhenShown(Of T As Form)(ByVal action As Action) As T
+        Dim shown As T = Nothing
+        WhenShown(Of T)(Sub(f)
+                            shown = f
+                            f.Close()
+                        End Sub, action)
         Return shown
     End Function
 

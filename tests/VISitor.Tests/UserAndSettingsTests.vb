@@ -48,17 +48,11 @@ Public Class UserAndSettingsTests
         OpenFreshApp()
         Dim frm As New frmCreateNewUser
         frm.Show()
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim dlg As frmAddNewPerson = Application.OpenForms.OfType(Of frmAddNewPerson)().FirstOrDefault()
-                                   If dlg Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   dlg.txtFirstName.Text = "Jana"
-                                   dlg.txtSurname.Text = "Nováková"
-                                   dlg.btnSave.PerformClick()
-                               End Sub
-        timer.Start()
-        frm.UcSelectPerson1.btnNewPerson.PerformClick()
+        WhenShown(Of frmAddNewPerson)(Sub(dlg)
+                                          dlg.txtFirstName.Text = "Jana"
+                                          dlg.txtSurname.Text = "Nováková"
+                                          dlg.btnSave.PerformClick()
+                                      End Sub, AddressOf frm.UcSelectPerson1.btnNewPerson.PerformClick)
         Assert.Equal("Jana", frm.UcSelectPerson1.SelectedPerson.Jmeno.FirstName)
         Assert.True(frm.Enabled)
         frm.Close()

@@ -20,21 +20,16 @@ Public Class VisitTests
     <Fact>
     Public Sub NewPersonKeepsHerNamePartsInOrder()
         OpenFreshApp()
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim frm As frmAddNewPerson = Application.OpenForms.OfType(Of frmAddNewPerson)().FirstOrDefault()
-                                   If frm Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   frm.txtFirstName.Text = "Jana"
-                                   frm.txtSurname.Text = "Nováková"
-                                   frm.btnNextFirstName.PerformClick()
-                                   frm.gboxPersonName.Controls("txtFirstName1").Text = "Marie"
-                                   frm.btnNextSurname.PerformClick()
-                                   frm.gboxPersonName.Controls("txtSurName1").Text = "Dvořáková"
-                                   frm.btnSave.PerformClick()
-                               End Sub
-        timer.Start()
-        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPersonWithDialog()
+        Dim person As clsPerson = Nothing
+        WhenShown(Of frmAddNewPerson)(Sub(frm)
+                                          frm.txtFirstName.Text = "Jana"
+                                          frm.txtSurname.Text = "Nováková"
+                                          frm.btnNextFirstName.PerformClick()
+                                          frm.gboxPersonName.Controls("txtFirstName1").Text = "Marie"
+                                          frm.btnNextSurname.PerformClick()
+                                          frm.gboxPersonName.Controls("txtSurName1").Text = "Dvořáková"
+                                          frm.btnSave.PerformClick()
+                                      End Sub, Sub() person = VISitorApp.MyGenerator.CreateNewPersonWithDialog())
         Assert.Equal("Nováková Dvořáková Jana Marie", New clsPerson(person.PersonId).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
     End Sub
 
@@ -97,20 +92,14 @@ Public Class VisitTests
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale)
         Dim frm As New frmCreateRelationShip With {.Person = person}
         frm.Show()
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim dlg As frmCreateAdress = Application.OpenForms.OfType(Of frmCreateAdress)().FirstOrDefault()
-                                   If dlg Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   dlg.cboxTypAdresy.SelectedIndex = 0
-                                   dlg.txtStreet.Text = "Dlouhá"
-                                   dlg.txtHouseNbr.Text = "5"
-                                   dlg.txtTown.Text = "Brno"
-                                   dlg.txtPSC.Text = "60200"
-                                   dlg.btnSave.PerformClick()
-                               End Sub
-        timer.Start()
-        frm.UcPersonAdress1.btnAddNewAdress.PerformClick()
+        WhenShown(Of frmCreateAdress)(Sub(dlg)
+                                          dlg.cboxTypAdresy.SelectedIndex = 0
+                                          dlg.txtStreet.Text = "Dlouhá"
+                                          dlg.txtHouseNbr.Text = "5"
+                                          dlg.txtTown.Text = "Brno"
+                                          dlg.txtPSC.Text = "60200"
+                                          dlg.btnSave.PerformClick()
+                                      End Sub, AddressOf frm.UcPersonAdress1.btnAddNewAdress.PerformClick)
         frm.Close()
         Assert.Equal("Dlouhá 5", frm.UcPersonAdress1.lblStreet.Text)
         Assert.Equal("Brno, Dlouhá 5", New clsPerson(person.PersonId).MainAdress)
@@ -170,18 +159,13 @@ Public Class VisitTests
         Dim relation As clsRelationShip = Nothing
         Dim frm As frmNewVisit = NewVisitForm(relation)
         Dim dlg As frmAddNewVisitDay = Nothing
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   dlg = Application.OpenForms.OfType(Of frmAddNewVisitDay)().FirstOrDefault()
-                                   If dlg Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   dlg.dtpDateOfVisitDay.Value = Today.AddDays(8)
-                                   dlg.cboxTypeOfVisits.SelectedIndex = 1
-                                   dlg.cboxVisitForDepartment.SelectedIndex = 2
-                                   dlg.BeginInvoke(New Action(AddressOf dlg.btnSave.PerformClick))
-                               End Sub
-        timer.Start()
-        Answering({"Yes", "OK"}, AddressOf frm.btnNewVisitDay.PerformClick)
+        WhenShown(Of frmAddNewVisitDay)(Sub(shown)
+                                            dlg = shown
+                                            dlg.dtpDateOfVisitDay.Value = Today.AddDays(8)
+                                            dlg.cboxTypeOfVisits.SelectedIndex = 1
+                                            dlg.cboxVisitForDepartment.SelectedIndex = 2
+                                            dlg.BeginInvoke(New Action(AddressOf dlg.btnSave.PerformClick))
+                                        End Sub, Sub() Answering({"Yes", "OK"}, AddressOf frm.btnNewVisitDay.PerformClick))
         ' Disposed while its owner is open: Mono's finalizer fails on a dialog whose owner is gone.
         dlg.Dispose()
         frm.Close()
