@@ -24,6 +24,7 @@ Public Class frmSourceDatabase
     Private Sub LoadAllDtb()
         Dim lkCount As Integer
         Dim lkI As Integer
+        lkLoading = True
         With lboxDtbs
             .Items.Clear()
             .SelectionMode = SelectionMode.One
@@ -38,12 +39,13 @@ Public Class frmSourceDatabase
             .SetItemChecked(.SelectedIndex, True)
             lblSelectedDtb.Text = "Vybraná databáze je " & lboxDtbs.Items.Item(.SelectedIndex)
         End With
+        lkLoading = False
+        ' The default entry is selected now, and it cannot be removed.
+        btnRemoveDtb.Enabled = False
     End Sub
 
     Private Sub frmSourceDatabase_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
-        lkLoading = True
         LoadAllDtb()
-        lkLoading = False
     End Sub
 
     ''' <summary>Lze označit pouze jednu databázi jak výchozí</summary>
@@ -87,7 +89,7 @@ Public Class frmSourceDatabase
         Dim lkI As Integer
         Dim lkSelIndx As Integer
         lkSelIndx = lboxDtbs.SelectedIndex
-        If lboxDtbs.Items.Count = 1 And lboxDtbs.GetItemChecked(lkSelIndx) Then
+        If lkSelIndx = lkWinReg.IndexOfDefaultDatabase Then
             MsgBox("Aktivní databázi nelze odstranit!", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.OkCancel, "Aktivní databáze")
             Exit Sub
         End If
@@ -102,6 +104,8 @@ Public Class frmSourceDatabase
                 ' check on close compares the same entry.
                 If lkI = lkOldIndex Then lkOldIndex = lkI - 1
                 lkWinReg.SaveDatabaseName(lkWinReg.DatabaseName(lkI), lkI - 1)
+                ' The default moves down with its file too.
+                If lkI = lkWinReg.IndexOfDefaultDatabase Then lkWinReg.SetDefaultDtbIndex(lkI - 1)
             Next
             lkWinReg.RemoveDatabaseName(lboxDtbs.Items.Count - 1)
         End If

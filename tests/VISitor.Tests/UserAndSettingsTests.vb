@@ -122,6 +122,22 @@ Public Class UserAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub RemovingAnEntryBeforeTheDefaultDatabaseKeepsTheDefaultOnItsFile()
+        OpenFreshApp()
+        Dim winReg As clsWinRegOfApp = VISitorApp.MyDtb.DtbSrc.WinReg
+        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatbaseName, ".second.mdb")
+        IO.File.Copy(VISitorApp.MyDtb.DatbaseName, second)
+        winReg.SaveDatabaseNameAndSetAsDefault(second)
+        Dim frm As New frmSourceDatabase
+        frm.Show()
+        frm.lboxDtbs.SelectedIndex = winReg.IndexOfDefaultDatabase - 1
+        Answering({"Yes"}, AddressOf frm.btnRemoveDtb.PerformClick)
+        Assert.Equal(second, winReg.DefaultDatabase)
+        Assert.False(frm.btnRemoveDtb.Enabled)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub RemovedEmployeeIsNoLongerListed()
         OpenFreshApp()
         Dim staying As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))
