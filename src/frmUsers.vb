@@ -78,7 +78,7 @@ Public Class frmUsers
         Me.dtpValidityFrom.Value = usr.Validity.FromDateValidity
         Me.dtpValidityTill.Value = usr.Validity.TillDateValidity
 
-        Me.checkAutoLogin.Checked = usr.AutoLoggin
+        Me.checkAutoLogin.Checked = Not usr.AutoLoggin
         Me.txtAppUserWUN.Text = usr.WUN
 
         Me.btnPasteCurrentWUN.Text = "Vložit " & VISitorApp.WinUserName
@@ -107,6 +107,7 @@ Public Class frmUsers
 ExitThisIF:
 
             If Me.txtAppUserWUN.Text <> .WUN Then .WUN = Me.txtAppUserWUN.Text
+            .AutoLoggin = Not Me.checkAutoLogin.Checked
 
         End With
     End Sub

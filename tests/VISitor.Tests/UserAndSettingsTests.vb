@@ -138,6 +138,22 @@ Public Class UserAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub PasswordBoxOfTheUsersFormDecidesWhetherLoginAsksForThePassword()
+        OpenFreshApp().AllUsersMustUsePassword = False
+        Dim frm As New frmUsers
+        frm.Show()
+        Assert.True(frm.checkAutoLogin.Checked)
+        frm.checkAutoLogin.Checked = False
+        frm.btnClose.PerformClick()
+        Dim login As New frmLogging
+        login.Show()
+        login.cboxUsers.SelectedIndex = 0
+        Assert.False(login.txtPassword.Enabled)
+        login.btnLogginIn.PerformClick()
+        Assert.Equal(1, login.LoggedUser.UserId)
+    End Sub
+
+    <Fact>
     Public Sub RemovedEmployeeIsNoLongerListed()
         OpenFreshApp()
         Dim staying As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))
