@@ -93,7 +93,12 @@ Public Class ucEmpCls
                     newEmp.CanBeVisitMaster = .CanBeVisitMaster
                     newEmp.CisloPrukazu = .CisloPrukazu
                     newEmp.IsVirtual = .IsVirtual
+                    ' This copy of the old validity was read before CreateNewEmployee ended it, so it
+                    ' is ended here too, or the date below would save it as valid again.
+                    .Validity.StopValidNow()
                     .Validity.TillDateValidity = newEmp.Validity.FromDateValidity
+                    ' The replaced record leaves the lists of active employees.
+                    .ActiveItem = False
                 End With
                 lkEmployee = newEmp
                 RaiseEvent ChangeEmployClass(lkEmployee)

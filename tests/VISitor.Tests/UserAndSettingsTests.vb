@@ -154,6 +154,25 @@ Public Class UserAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub EmployeeWhoseClassIsChangedIsListedOnceUnderTheNewClass()
+        OpenFreshApp()
+        Dim emp As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))
+        Dim edit As New frmEditEmployee
+        WhenShown(Of frmEditEmployee)(Sub(dlg)
+                                          Answering({"Yes"}, Sub() dlg.UcEmpCls1.cboxEmployClass.SelectedIndex = 3)
+                                          dlg.Close()
+                                      End Sub, Sub() edit.ShowDialog(emp, Nothing))
+        Dim frm As New frmEmployers
+        frm.Show()
+        Dim listed = frm.lviewDetail.Items.Cast(Of ListViewItem)().Select(Function(i) CType(i.Tag, clsEmployee)).ToList()
+        frm.Close()
+        Dim old As New clsEmployee(emp.EmployId)
+        Assert.Equal(4, listed.Single().EmpClass.EmployClassId)
+        Assert.False(old.Validity.IsValidNow)
+        Assert.Equal(listed.Single().Validity.FromDateValidity, old.Validity.TillDateValidity)
+    End Sub
+
+    <Fact>
     Public Sub RemovedEmployeeIsNoLongerListed()
         OpenFreshApp()
         Dim staying As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))
