@@ -122,6 +122,57 @@ Public Class UserAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub RemovingAnEntryBeforeTheDefaultDatabaseKeepsTheDefaultOnItsFile()
+        OpenFreshApp()
+        Dim winReg As clsWinRegOfApp = VISitorApp.MyDtb.DtbSrc.WinReg
+        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatbaseName, ".second.mdb")
+        IO.File.Copy(VISitorApp.MyDtb.DatbaseName, second)
+        winReg.SaveDatabaseNameAndSetAsDefault(second)
+        Dim frm As New frmSourceDatabase
+        frm.Show()
+        frm.lboxDtbs.SelectedIndex = winReg.IndexOfDefaultDatabase - 1
+        Answering({"Yes"}, AddressOf frm.btnRemoveDtb.PerformClick)
+        Assert.Equal(second, winReg.DefaultDatabase)
+        Assert.False(frm.btnRemoveDtb.Enabled)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PasswordBoxOfTheUsersFormDecidesWhetherLoginAsksForThePassword()
+        OpenFreshApp().AllUsersMustUsePassword = False
+        Dim frm As New frmUsers
+        frm.Show()
+        Assert.True(frm.checkAutoLogin.Checked)
+        frm.checkAutoLogin.Checked = False
+        frm.btnClose.PerformClick()
+        Dim login As New frmLogging
+        login.Show()
+        login.cboxUsers.SelectedIndex = 0
+        Assert.False(login.txtPassword.Enabled)
+        login.btnLogginIn.PerformClick()
+        Assert.Equal(1, login.LoggedUser.UserId)
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeWhoseClassIsChangedIsListedOnceUnderTheNewClass()
+        OpenFreshApp()
+        Dim emp As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))
+        Dim edit As New frmEditEmployee
+        WhenShown(Of frmEditEmployee)(Sub(dlg)
+                                          Answering({"Yes"}, Sub() dlg.UcEmpCls1.cboxEmployClass.SelectedIndex = 3)
+                                          dlg.Close()
+                                      End Sub, Sub() edit.ShowDialog(emp, Nothing))
+        Dim frm As New frmEmployers
+        frm.Show()
+        Dim listed = frm.lviewDetail.Items.Cast(Of ListViewItem)().Select(Function(i) CType(i.Tag, clsEmployee)).ToList()
+        frm.Close()
+        Dim old As New clsEmployee(emp.EmployId)
+        Assert.Equal(4, listed.Single().EmpClass.EmployClassId)
+        Assert.False(old.Validity.IsValidNow)
+        Assert.Equal(listed.Single().Validity.FromDateValidity, old.Validity.TillDateValidity)
+    End Sub
+
+    <Fact>
     Public Sub RemovedEmployeeIsNoLongerListed()
         OpenFreshApp()
         Dim staying As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))
