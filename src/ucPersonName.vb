@@ -107,6 +107,9 @@ Public Class ucPersonName
                         End With
                 End Select
 
+                ' The two base boxes are reused on every load, so their earlier handlers are removed first.
+                RemoveHandler pNm.NameControl.ButtonClick, AddressOf Me.ItemClick
+                RemoveHandler pNm.NameControl.TextValidated, AddressOf Me.ItemTextValidated
                 AddHandler pNm.NameControl.ButtonClick, AddressOf Me.ItemClick
                 AddHandler pNm.NameControl.TextValidated, AddressOf Me.ItemTextValidated
                 lkName.Add(pNm)

@@ -61,7 +61,7 @@ Public Class VisitTests
     End Sub
 
     <Fact>
-    Public Sub EditedPersonGetsANewNamePart()
+    Public Sub RenamedPersonGetsOneNewNamePartPerClick()
         OpenFreshApp()
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
         Dim clicked As Boolean = False
@@ -74,6 +74,8 @@ Public Class VisitTests
                                        dlg.btnSave.PerformClick()
                                    ElseIf frm IsNot Nothing AndAlso Not clicked Then
                                        clicked = True
+                                       frm.UcPersonName1.utxtMainFname.xText = "Honza"
+                                       frm.ValidateChildren()
                                        frm.BeginInvoke(New Action(AddressOf frm.UcPersonName1.utxtMainFname.btnButton.PerformClick))
                                    ElseIf frm IsNot Nothing Then
                                        frm.Close()
@@ -82,7 +84,7 @@ Public Class VisitTests
         timer.Start()
         person.ShowFormToEditPerson(Nothing)
         timer.Stop()
-        Assert.Equal("Novák Jan Karel", New clsPerson(person.PersonId).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+        Assert.Equal("Novák Honza Karel", New clsPerson(person.PersonId).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
     End Sub
 
     <Fact>
