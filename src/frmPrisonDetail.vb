@@ -318,8 +318,9 @@ Public Class frmPrisonDetail
     Private Sub cboxAdressType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboxAdressType.SelectedIndexChanged
         Dim Adr As clsAdresaType = CType(cboxAdressType.SelectedItem, clsAdresaType)
         Dim Fnd As Boolean = False
-        Dim AdressOfPerson As clsAdressesOfPerson = lkPrison.PersonOfPrison.AllPersonAdress
-        ' Picks the first address of the prison's person whose type matches. When none matches,
+        If lboxRelatives.SelectedItem Is Nothing Then Exit Sub
+        Dim AdressOfPerson As clsAdressesOfPerson = CType(lboxRelatives.SelectedItem, clsPerson).AllPersonAdress
+        ' Picks the first address of the selected relative whose type matches. When none matches,
         ' the address box is cleared and the add button is shown. When the person has no
         ' addresses, nothing changes.
         If AdressOfPerson.AdressOfPersonCount > 0 Then

@@ -127,6 +127,25 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub AddressTypeOfARelativeShowsHisAddressOfThatType()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale)
+        person.AddNewAdress(New clsAdresa("Dlouhá", "Brno", "60200", "5"), New clsAdresaType(1))
+        person.AddNewAdress(New clsAdresa("Krátká", "Praha", "11000", "7"), New clsAdresaType(3))
+        Dim relation As New clsRelationShip(prison.PersonOfPrison, person, New clsRelation(3))
+        Dim street As String = Nothing
+        WhenShown(Of frmPrisonDetail)(Sub(f)
+                                          f.tcOuska.SelectedIndex = 4
+                                          f.lboxRelatives.SelectedIndex = 0
+                                          f.cboxAdressType.SelectedItem = f.cboxAdressType.Items.Cast(Of clsAdresaType)().First(Function(t) t.AdressTypeId = 3)
+                                          street = f.UcPersonAdress1.lblStreet.Text
+                                          f.Close()
+                                      End Sub, Sub() prison.ShowDetailForm(Nothing))
+        Assert.Equal("Krátká 7", street)
+    End Sub
+
+    <Fact>
     Public Sub VisitDayInThePastIsRefused()
         OpenFreshApp()
         VISitorApp.SetAppUser(New clsAppUser(1))
