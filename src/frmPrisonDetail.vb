@@ -315,6 +315,10 @@ Public Class frmPrisonDetail
         lkPrison.PrisonType = CType(cboxPrisonType.SelectedItem, clsPrisonType)
     End Sub
 
+    Private Sub cboxPrisonStatus_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboxPrisonStatus.SelectedIndexChanged
+        lkPrison.PrisonStatus = CType(cboxPrisonStatus.SelectedItem, clsPrisonStatus)
+    End Sub
+
     Private Sub cboxAdressType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboxAdressType.SelectedIndexChanged
         Dim Adr As clsAdresaType = CType(cboxAdressType.SelectedItem, clsAdresaType)
         Dim Fnd As Boolean = False

@@ -178,6 +178,17 @@ Public Class PrisonHouseTests
     End Sub
 
     <Fact>
+    Public Sub StatusChosenInTheDetailIsStored()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        WhenShown(Of frmPrisonDetail)(Sub(f)
+                                          f.tcOuska.SelectedIndex = 1
+                                          f.cboxPrisonStatus.SelectedIndex = 1
+                                          f.Close()
+                                      End Sub, Sub() prs.ShowDetailForm(Nothing))
+        Assert.Equal(2, New clsPrison(prs.PrisonId).PrisonStatus.PrisonStatusId)
+    End Sub
+
+    <Fact>
     Public Sub PhotosAreAddedMadeMainTypedAndRemoved()
         Dim prs As clsPrison = NewPrisoner(NewRoom())
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
