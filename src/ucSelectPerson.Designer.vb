@@ -166,7 +166,7 @@ Partial Class ucSelectPerson
         'ucSelectPerson
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.Controls.Add(Me.gboxPerson)
         Me.Name = "ucSelectPerson"
         Me.Size = New System.Drawing.Size(510, 89)

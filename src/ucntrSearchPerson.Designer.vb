@@ -581,7 +581,7 @@ Partial Class ucntrSearchPerson
         '
         Me.AccessibleName = "ucntrSearchPerson"
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.Controls.Add(Me.btnLoadNextParam)
         Me.Controls.Add(Me.lblInfo)
