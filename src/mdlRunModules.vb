@@ -13,7 +13,13 @@ Module mdlRunModules
         Select Case activity.ActivityId
             Case clsAppUser.uUserActivity.AddNewPerson
                 VISitorApp.MyGenerator.CreateNewPersonWithDialog()
-            Case clsAppUser.uUserActivity.EditPerson, clsAppUser.uUserActivity.CanWatchPerson
+            Case clsAppUser.uUserActivity.EditPerson
+                Dim dlg As New frmSelectPerson
+                dlg.ShowDialog(owner)
+                If dlg.SelectedPerson IsNot Nothing Then
+                    dlg.SelectedPerson.ShowFormToEditPerson(owner)
+                End If
+            Case clsAppUser.uUserActivity.CanWatchPerson
                 Call New frmPersons().ShowDialog(owner)
             Case clsAppUser.uUserActivity.AddNewEmployee
                 Call New frmCreateNewEmployee().ShowDialog(owner)

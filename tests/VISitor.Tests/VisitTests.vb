@@ -88,6 +88,22 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub EditPersonModuleEditsTheChosenPerson()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
+        Dim edited As frmEditPerson = Nothing
+        ' frmPersons, where nothing can be edited, is closed should it be shown instead.
+        CloseWhenShown(Of frmPersons)(Sub() edited = CloseWhenShown(Of frmEditPerson)(
+            Sub() WhenShown(Of frmSelectPerson)(Sub(f)
+                                                    f.PanelHledani.txtPrijmeni.Text = "Nov"
+                                                    f.PanelHledani.btnSearchNow.PerformClick()
+                                                    f.btnOK.PerformClick()
+                                                End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.EditPerson)))))
+        Assert.Equal(person.PersonId, edited.PersonData.PersonId)
+    End Sub
+
+    <Fact>
     Public Sub NewAddressOfTheRelativeIsShownAndKept()
         OpenFreshApp()
         VISitorApp.SetAppUser(New clsAppUser(1))
