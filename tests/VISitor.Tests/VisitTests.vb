@@ -61,7 +61,7 @@ Public Class VisitTests
     End Sub
 
     <Fact>
-    Public Sub EditedPersonGetsANewNamePart()
+    Public Sub RenamedPersonGetsOneNewNamePartPerClick()
         OpenFreshApp()
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
         Dim clicked As Boolean = False
@@ -74,6 +74,8 @@ Public Class VisitTests
                                        dlg.btnSave.PerformClick()
                                    ElseIf frm IsNot Nothing AndAlso Not clicked Then
                                        clicked = True
+                                       frm.UcPersonName1.utxtMainFname.xText = "Honza"
+                                       frm.ValidateChildren()
                                        frm.BeginInvoke(New Action(AddressOf frm.UcPersonName1.utxtMainFname.btnButton.PerformClick))
                                    ElseIf frm IsNot Nothing Then
                                        frm.Close()
@@ -82,7 +84,23 @@ Public Class VisitTests
         timer.Start()
         person.ShowFormToEditPerson(Nothing)
         timer.Stop()
-        Assert.Equal("Novák Jan Karel", New clsPerson(person.PersonId).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+        Assert.Equal("Novák Honza Karel", New clsPerson(person.PersonId).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+    End Sub
+
+    <Fact>
+    Public Sub EditPersonModuleEditsTheChosenPerson()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
+        Dim edited As frmEditPerson = Nothing
+        ' frmPersons, where nothing can be edited, is closed should it be shown instead.
+        CloseWhenShown(Of frmPersons)(Sub() edited = CloseWhenShown(Of frmEditPerson)(
+            Sub() WhenShown(Of frmSelectPerson)(Sub(f)
+                                                    f.PanelHledani.txtPrijmeni.Text = "Nov"
+                                                    f.PanelHledani.btnSearchNow.PerformClick()
+                                                    f.btnOK.PerformClick()
+                                                End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.EditPerson)))))
+        Assert.Equal(person.PersonId, edited.PersonData.PersonId)
     End Sub
 
     <Fact>
@@ -122,6 +140,25 @@ Public Class VisitTests
         relation.Delete()
         Assert.Equal(0, prison.PersonOfPrison.Relatives.RelationShipCount)
         Assert.Equal(0, person.Relatives.RelationShipCount)
+    End Sub
+
+    <Fact>
+    Public Sub AddressTypeOfARelativeShowsHisAddressOfThatType()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale)
+        person.AddNewAdress(New clsAdresa("Dlouhá", "Brno", "60200", "5"), New clsAdresaType(1))
+        person.AddNewAdress(New clsAdresa("Krátká", "Praha", "11000", "7"), New clsAdresaType(3))
+        Dim relation As New clsRelationShip(prison.PersonOfPrison, person, New clsRelation(3))
+        Dim street As String = Nothing
+        WhenShown(Of frmPrisonDetail)(Sub(f)
+                                          f.tcOuska.SelectedIndex = 4
+                                          f.lboxRelatives.SelectedIndex = 0
+                                          f.cboxAdressType.SelectedItem = f.cboxAdressType.Items.Cast(Of clsAdresaType)().First(Function(t) t.AdressTypeId = 3)
+                                          street = f.UcPersonAdress1.lblStreet.Text
+                                          f.Close()
+                                      End Sub, Sub() prison.ShowDetailForm(Nothing))
+        Assert.Equal("Krátká 7", street)
     End Sub
 
     <Fact>
