@@ -254,8 +254,11 @@ Public Class clsVisit
             !VisitDay = lkVisitDay.VisitDayId
             !VisitStart = lkStartTime
             !VisitEnd = lkEndTime
-            !InvPlanedBy = VISitorApp.CurrentAppUser.UserId
-            !InvSaved = Now()
+            ' Loaded anew, as LoadData does, so an employee made for the user since login is read.
+            lkPlanedBy = New clsAppUser(VISitorApp.CurrentAppUser.UserId)
+            lkPlanedWhen = Now()
+            !InvPlanedBy = lkPlanedBy.UserId
+            !InvSaved = lkPlanedWhen
             !WithBox = lkBox
             !InvPrinted = lkPrinted
             ' No printer is stored as user id 0. On load, that 0 is passed to clsAppUser like

@@ -280,10 +280,13 @@ Public Class VisitTests
         frm.cboxVisitLen.SelectedIndex = 3
         frm.cboxVisitRoom.SelectedIndex = 0
         frm.lboxRelatives.SelectedIndex = 0
+        Dim employee As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(VISitorApp.CurrentAppUser.PersonOfuser, New clsEmployClass(3))
         Dim preview As PrintPreviewDialog = Nothing
         Answering({"OK"}, Sub() preview = ShownPreview(AddressOf frm.btnSaveAndPrint.PerformClick))
         Assert.Equal("Povolenka k návštěvě Vězeň Josef", preview.Text)
         Assert.Equal(1, New clsVisit(frm.NewVisit.VisitId).VisitInvitations.CountOfInvitations)
+        Assert.Equal(1, frm.NewVisit.VisitSavedBy.UserId)
+        Assert.Equal(employee.EmployeeFullName, frm.NewVisit.VisitSavedBy.Employee.EmployeeFullName)
     End Sub
 
     <Fact>
