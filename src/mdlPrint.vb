@@ -183,10 +183,10 @@ Module mdlPrint
                             TextBuney = NavstevaNavstevy.VisitToPrison.CurrentRoom.DepartmentAndRoomName
                         Case 3
                             tmpDate = NavstevaNavstevy.VisitStartTime
-                            TextBuney = tmpDate.ToString("h:mm")
+                            TextBuney = tmpDate.ToString("H:mm")
                         Case 4
                             tmpDate = NavstevaNavstevy.VisitEndTime
-                            TextBuney = tmpDate.ToString("h:mm")
+                            TextBuney = tmpDate.ToString("H:mm")
                         Case 5
                             TextBuney = NavstevaNavstevy.VisitLength & " min"
                         Case 6
@@ -363,7 +363,7 @@ Module mdlPrint
 
             y = OkrajNahore + 152
             x = OkrajVlevo + VnitrniOkraj
-            DrawTextInRect(e.Graphics, "Má na den " & _Navsteva.VisitDayOfVisit.VisitDayDate.ToString("d.M.yyyy") & " v " & _Navsteva.VisitStartTime.ToString("h:mm") & " hod.", FVelmiTucne, GetRect(x, y, MaxRectW, 20), ContentAlignment.TopLeft)
+            DrawTextInRect(e.Graphics, "Má na den " & _Navsteva.VisitDayOfVisit.VisitDayDate.ToString("d.M.yyyy") & " v " & _Navsteva.VisitStartTime.ToString("H:mm") & " hod.", FVelmiTucne, GetRect(x, y, MaxRectW, 20), ContentAlignment.TopLeft)
 
             y = OkrajNahore + 184
             DrawTextInRect(e.Graphics, "povolenou návštevu na dobu " & _Navsteva.VisitLength & " minut. Návštěvy se mohou zúčastnit nejvíce 4 osoby, včetně dětí.", FMalyNormal, GetRect(x, y, MaxRectW, 12), ContentAlignment.TopLeft)
@@ -404,7 +404,7 @@ Module mdlPrint
 
             DrawTextInRect(e.Graphics, "(jméno, příjmení a datum narození)", FMalyNormal, GetRect(x, y, (MaxRectW), 12), ContentAlignment.TopCenter)
             y += 24
-            DrawTextInRect(e.Graphics, "Na den " & _Navsteva.VisitDayOfVisit.VisitDayDate.ToString("d.M.yyyy") & " od " & _Navsteva.VisitStartTime.ToString("h:mm") & " hod. do " & _Navsteva.VisitEndTime.ToString("h:mm") & " hod.", FVelmiTucne, GetRect(x, y, MaxRectW, 12), ContentAlignment.TopLeft)
+            DrawTextInRect(e.Graphics, "Na den " & _Navsteva.VisitDayOfVisit.VisitDayDate.ToString("d.M.yyyy") & " od " & _Navsteva.VisitStartTime.ToString("H:mm") & " hod. do " & _Navsteva.VisitEndTime.ToString("H:mm") & " hod.", FVelmiTucne, GetRect(x, y, MaxRectW, 12), ContentAlignment.TopLeft)
             y += 32
             DrawTextInRect(e.Graphics, "Návštěva se povoluje příbuzným :", FMalyNormal, GetRect(x, y, MaxRectW, 12), ContentAlignment.TopLeft)
 
