@@ -513,6 +513,10 @@ Public Class clsVisit
 
     Public Sub PrintVisitReport()
         TiskNavstivenky(Me)
+        lkPrinted = True
+        lkPrintedWhen = Now()
+        lkPrintedby = VISitorApp.CurrentAppUser
+        SaveData()
         ' Only a visit whose status id is 1 moves to evsCekaNaRealizaci after printing. Any
         ' other status is left as it is.
         If lkVisitStatus.VisitStatusId = 1 Then SetVisitStatus(clsVisitStatus.eVisitStatus.evsCekaNaRealizaci)

@@ -290,6 +290,22 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub PermitPrintedFromTheVisitDetailMarksTheVisitPrinted()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim visit As clsVisit = VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7)).AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1))
+        Dim frm As New frmVisitDetail With {.Visit = New clsVisit(visit.VisitId)}
+        frm.Show()
+        ShownPreview(AddressOf frm.btnPrintVisitReport.PerformClick)
+        frm.Close()
+        Dim printed As New clsVisit(visit.VisitId)
+        Assert.True(printed.VisitPrinted)
+        Assert.Equal(1, printed.VisitPrintedBy.UserId)
+        Assert.Equal(Today, printed.VisiPrintedtWhen.Date)
+        Assert.Equal("Vytisntuta " & Today.ToString("d"), New frmVisitDetail With {.Visit = printed}.lblPrintReport.Text)
+    End Sub
+
+    <Fact>
     Public Sub VisitStatusIsChangedFromTheVisitDetail()
         OpenFreshApp()
         Dim prison As clsPrison = NewPrisoner()
