@@ -68,6 +68,7 @@ Public Class frmAddNewVisitDay
                 .VisitDayMaster = CType(cboxHeadMaster.SelectedItem, clsEmployee)
                 .VisitDayForGroup = CType(cboxVisitForDepartment.SelectedItem, clsVisitGroup)
                 .VisitDayVisitsInterval = CType(Me.cboxTypeOfVisits.SelectedItem, clsVisitDayInterval)
+                .VisitDayPopis = txtNote.Text
                 .PauseAutoSaving = False
 
                 .Save()

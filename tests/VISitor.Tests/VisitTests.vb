@@ -154,7 +154,7 @@ Public Class VisitTests
     End Function
 
     <Fact>
-    Public Sub NewVisitDayFromTheVisitFormIsOfferedWithItsTypeAndGroup()
+    Public Sub NewVisitDayFromTheVisitFormIsOfferedWithItsTypeGroupAndNote()
         OpenFreshApp()
         Dim relation As clsRelationShip = Nothing
         Dim frm As frmNewVisit = NewVisitForm(relation)
@@ -164,6 +164,7 @@ Public Class VisitTests
                                             dlg.dtpDateOfVisitDay.Value = Today.AddDays(8)
                                             dlg.cboxTypeOfVisits.SelectedIndex = 1
                                             dlg.cboxVisitForDepartment.SelectedIndex = 2
+                                            dlg.txtNote.Text = "Jen dopoledne"
                                             dlg.BeginInvoke(New Action(AddressOf dlg.btnSave.PerformClick))
                                         End Sub, Sub() Answering({"Yes", "OK"}, AddressOf frm.btnNewVisitDay.PerformClick))
         ' Disposed while its owner is open: Mono's finalizer fails on a dialog whose owner is gone.
@@ -173,6 +174,7 @@ Public Class VisitTests
         Assert.Equal(day.VisitDayId, frm.CurrentVisitDay.VisitDayId)
         Assert.Equal(day.VisitDayName, frm.cboxVisitDay.Text)
         Assert.Equal("Návštěvy (krátké návštěvy (60 minut)) výkon trestu, vedoucí: ?", frm.lblVisitDayInfo.Text)
+        Assert.Equal("Jen dopoledne", day.VisitDayPopis)
     End Sub
 
     <Fact>
