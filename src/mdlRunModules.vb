@@ -40,6 +40,13 @@ Module mdlRunModules
                 If IsDate(den) AndAlso VISitorApp.GetVisitDaIdByDate(CDate(den)) <> 0 Then
                     Call New clsVisitDay(VISitorApp.GetVisitDaIdByDate(CDate(den))).PrintVisitDayReport()
                 End If
+            Case clsAppUser.uUserActivity.SetVisitDayBlocked
+                ' Blocks the visit day on the date asked for, with the reason asked for (Storno blocks nothing).
+                Dim den As String = InputBox("Datum dne návštěv:", "Blokování návštěvního dne", Format(Today, "d"))
+                If IsDate(den) AndAlso VISitorApp.GetVisitDaIdByDate(CDate(den)) <> 0 Then
+                    Dim duvod As String = InputBox("Důvod zablokování:", "Blokování návštěvního dne")
+                    If duvod <> "" Then Call New clsVisitDay(VISitorApp.GetVisitDaIdByDate(CDate(den))).BlockedInfo.SetVisitDayBlocked(duvod)
+                End If
             Case clsAppUser.uUserActivity.EditIndexes
                 Call New frmAppSetting().ShowDialog(owner)
             Case clsAppUser.uUserActivity.ExplorePrisonHouse

@@ -840,7 +840,7 @@ INSERT INTO app_iUserActivity (idActivity, Activity, Popis, ActivityGroup, IconI
     (15, 'Nová návštěva', 'Naplánování návštěvy vězně', 5, 31, 1),
     (16, 'Zrušení návštěvy', 'Zrušení naplánované návštěvy', 5, 15, 0),
     (17, 'Nový návštěvní den', 'Založení nového návštěvního dne', 5, 27, 1),
-    (18, 'Blokování návštěvního dne', 'Zablokování návštěvního dne', 5, 14, 0),
+    (18, 'Blokování návštěvního dne', 'Zablokování návštěvního dne', 5, 14, 1),
     (19, 'Odstranění návštěvního dne', 'Odstranění návštěvního dne', 5, 11, 0),
     (20, 'Nastavení programu', 'Nastavení programu a číselníků', 7, 5, 1),
     (21, 'Údaje vězně', 'Zobrazení údajů vězně', 4, 29, 1),

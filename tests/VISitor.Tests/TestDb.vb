@@ -75,4 +75,26 @@ Public Module ShownForms
         timer.Stop()
         Assert.Equal(answers.Length, n)
     End Sub
+
+    ''' <summary>
+    ''' Types, in turn, the texts in answers into the input boxes titled title shown while the
+    ''' action runs, and accepts each.
+    ''' </summary>
+    Public Sub Typing(ByVal title As String, ByVal answers As String(), ByVal action As Action)
+        Dim n As Integer = 0
+        Dim answered As Form = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim ask As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = title AndAlso f IsNot answered)
+                                   If ask Is Nothing OrElse n = answers.Length Then Exit Sub
+                                   answered = ask
+                                   ask.Controls.OfType(Of TextBox)().First().Text = answers(n)
+                                   n += 1
+                                   ask.AcceptButton.PerformClick()
+                               End Sub
+        timer.Start()
+        action()
+        timer.Stop()
+        Assert.Equal(answers.Length, n)
+    End Sub
 End Module

@@ -220,12 +220,14 @@ Public Class VisitTests
     End Sub
 
     <Fact>
-    Public Sub VisitOnABlockedDayIsRefused()
+    Public Sub VisitOnADayBlockedFromTheModulesIsRefused()
         OpenFreshApp()
         Dim relation As clsRelationShip = Nothing
         Dim frm As frmNewVisit = NewVisitForm(relation)
-        frm.CurrentVisitDay.BlockedInfo.SetVisitDayBlocked("Dezinfekce")
+        Typing("Blokování návštěvního dne", {Format(Today.AddDays(7), "d"), "Dezinfekce"}, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.SetVisitDayBlocked)))
         frm.CurrentVisitDay = New clsVisitDay(frm.CurrentVisitDay.VisitDayId)
+        Assert.Equal("Dezinfekce", frm.CurrentVisitDay.BlockedInfo.BlockedReason)
+        Assert.Equal(1, frm.CurrentVisitDay.BlockedInfo.BlockedBy.UserId)
         frm.cboxVistiStart.SelectedIndex = 2
         frm.cboxVisitLen.SelectedIndex = 3
         frm.cboxVisitRoom.SelectedIndex = 0
@@ -330,16 +332,8 @@ Public Class VisitTests
         day.VisitDayForGroup = New clsVisitGroup(1)
         day.VisitDayVisitsInterval = New clsVisitDayInterval(1)
         day.AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1)).SetVisitStatus(clsVisitStatus.eVisitStatus.evsNaplanovana)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim ask As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Seznam návštěv")
-                                   If ask Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   ask.Controls.OfType(Of TextBox)().First().Text = Format(Today.AddDays(7), "d")
-                                   ask.AcceptButton.PerformClick()
-                               End Sub
-        timer.Start()
-        Dim preview As PrintPreviewDialog = ShownPreview(Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.CanWatchVisitDays)))
+        Dim preview As PrintPreviewDialog = Nothing
+        Typing("Seznam návštěv", {Format(Today.AddDays(7), "d")}, Sub() preview = ShownPreview(Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.CanWatchVisitDays))))
         Assert.Equal("Seznam návštěvního dne " & New clsVisitDay(day.VisitDayId).VisitDayName, preview.Text)
     End Sub
 
