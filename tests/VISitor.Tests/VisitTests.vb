@@ -191,7 +191,7 @@ Public Class VisitTests
     End Function
 
     <Fact>
-    Public Sub NewVisitDayFromTheVisitFormIsOfferedWithItsTypeAndGroup()
+    Public Sub NewVisitDayFromTheVisitFormIsOfferedWithItsTypeGroupAndNote()
         OpenFreshApp()
         Dim relation As clsRelationShip = Nothing
         Dim frm As frmNewVisit = NewVisitForm(relation)
@@ -201,6 +201,7 @@ Public Class VisitTests
                                             dlg.dtpDateOfVisitDay.Value = Today.AddDays(8)
                                             dlg.cboxTypeOfVisits.SelectedIndex = 1
                                             dlg.cboxVisitForDepartment.SelectedIndex = 2
+                                            dlg.txtNote.Text = "Jen dopoledne"
                                             dlg.BeginInvoke(New Action(AddressOf dlg.btnSave.PerformClick))
                                         End Sub, Sub() Answering({"Yes", "OK"}, AddressOf frm.btnNewVisitDay.PerformClick))
         ' Disposed while its owner is open: Mono's finalizer fails on a dialog whose owner is gone.
@@ -210,6 +211,7 @@ Public Class VisitTests
         Assert.Equal(day.VisitDayId, frm.CurrentVisitDay.VisitDayId)
         Assert.Equal(day.VisitDayName, frm.cboxVisitDay.Text)
         Assert.Equal("Návštěvy (krátké návštěvy (60 minut)) výkon trestu, vedoucí: ?", frm.lblVisitDayInfo.Text)
+        Assert.Equal("Jen dopoledne", day.VisitDayPopis)
     End Sub
 
     <Fact>
@@ -255,12 +257,14 @@ Public Class VisitTests
     End Sub
 
     <Fact>
-    Public Sub VisitOnABlockedDayIsRefused()
+    Public Sub VisitOnADayBlockedFromTheModulesIsRefused()
         OpenFreshApp()
         Dim relation As clsRelationShip = Nothing
         Dim frm As frmNewVisit = NewVisitForm(relation)
-        frm.CurrentVisitDay.BlockedInfo.SetVisitDayBlocked("Dezinfekce")
+        Typing("Blokování návštěvního dne", {Format(Today.AddDays(7), "d"), "Dezinfekce"}, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.SetVisitDayBlocked)))
         frm.CurrentVisitDay = New clsVisitDay(frm.CurrentVisitDay.VisitDayId)
+        Assert.Equal("Dezinfekce", frm.CurrentVisitDay.BlockedInfo.BlockedReason)
+        Assert.Equal(1, frm.CurrentVisitDay.BlockedInfo.BlockedBy.UserId)
         frm.cboxVistiStart.SelectedIndex = 2
         frm.cboxVisitLen.SelectedIndex = 3
         frm.cboxVisitRoom.SelectedIndex = 0
@@ -317,10 +321,29 @@ Public Class VisitTests
         frm.cboxVisitLen.SelectedIndex = 3
         frm.cboxVisitRoom.SelectedIndex = 0
         frm.lboxRelatives.SelectedIndex = 0
+        Dim employee As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(VISitorApp.CurrentAppUser.PersonOfuser, New clsEmployClass(3))
         Dim preview As PrintPreviewDialog = Nothing
         Answering({"OK"}, Sub() preview = ShownPreview(AddressOf frm.btnSaveAndPrint.PerformClick))
         Assert.Equal("Povolenka k návštěvě Vězeň Josef", preview.Text)
         Assert.Equal(1, New clsVisit(frm.NewVisit.VisitId).VisitInvitations.CountOfInvitations)
+        Assert.Equal(1, frm.NewVisit.VisitSavedBy.UserId)
+        Assert.Equal(employee.EmployeeFullName, frm.NewVisit.VisitSavedBy.Employee.EmployeeFullName)
+    End Sub
+
+    <Fact>
+    Public Sub PermitPrintedFromTheVisitDetailMarksTheVisitPrinted()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim visit As clsVisit = VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7)).AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1))
+        Dim frm As New frmVisitDetail With {.Visit = New clsVisit(visit.VisitId)}
+        frm.Show()
+        ShownPreview(AddressOf frm.btnPrintVisitReport.PerformClick)
+        frm.Close()
+        Dim printed As New clsVisit(visit.VisitId)
+        Assert.True(printed.VisitPrinted)
+        Assert.Equal(1, printed.VisitPrintedBy.UserId)
+        Assert.Equal(Today, printed.VisiPrintedtWhen.Date)
+        Assert.Equal("Vytisntuta " & Today.ToString("d"), New frmVisitDetail With {.Visit = printed}.lblPrintReport.Text)
     End Sub
 
     <Fact>
@@ -346,16 +369,8 @@ Public Class VisitTests
         day.VisitDayForGroup = New clsVisitGroup(1)
         day.VisitDayVisitsInterval = New clsVisitDayInterval(1)
         day.AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1)).SetVisitStatus(clsVisitStatus.eVisitStatus.evsNaplanovana)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim ask As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = "Seznam návštěv")
-                                   If ask Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   ask.Controls.OfType(Of TextBox)().First().Text = Format(Today.AddDays(7), "d")
-                                   ask.AcceptButton.PerformClick()
-                               End Sub
-        timer.Start()
-        Dim preview As PrintPreviewDialog = ShownPreview(Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.CanWatchVisitDays)))
+        Dim preview As PrintPreviewDialog = Nothing
+        Typing("Seznam návštěv", {Format(Today.AddDays(7), "d")}, Sub() preview = ShownPreview(Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.CanWatchVisitDays))))
         Assert.Equal("Seznam návštěvního dne " & New clsVisitDay(day.VisitDayId).VisitDayName, preview.Text)
     End Sub
 
