@@ -42,16 +42,14 @@ Module mdlRunModules
                 Call New frmAddNewVisitDay().ShowDialog(owner)
             Case clsAppUser.uUserActivity.CanWatchVisitDays
                 ' The list of visits of the visit day on the date asked for.
-                Dim den As String = InputBox("Datum dne návštěv:", "Seznam návštěv", Format(Today, "d"))
-                If IsDate(den) AndAlso VISitorApp.GetVisitDaIdByDate(CDate(den)) <> 0 Then
-                    Call New clsVisitDay(VISitorApp.GetVisitDaIdByDate(CDate(den))).PrintVisitDayReport()
-                End If
+                Dim den As clsVisitDay = AskForVisitDay("Seznam návštěv")
+                If den IsNot Nothing Then den.PrintVisitDayReport()
             Case clsAppUser.uUserActivity.SetVisitDayBlocked
                 ' Blocks the visit day on the date asked for, with the reason asked for (Storno blocks nothing).
-                Dim den As String = InputBox("Datum dne návštěv:", "Blokování návštěvního dne", Format(Today, "d"))
-                If IsDate(den) AndAlso VISitorApp.GetVisitDaIdByDate(CDate(den)) <> 0 Then
+                Dim den As clsVisitDay = AskForVisitDay("Blokování návštěvního dne")
+                If den IsNot Nothing Then
                     Dim duvod As String = InputBox("Důvod zablokování:", "Blokování návštěvního dne")
-                    If duvod <> "" Then Call New clsVisitDay(VISitorApp.GetVisitDaIdByDate(CDate(den))).BlockedInfo.SetVisitDayBlocked(duvod)
+                    If duvod <> "" Then den.BlockedInfo.SetVisitDayBlocked(duvod)
                 End If
             Case clsAppUser.uUserActivity.EditIndexes
                 Call New frmAppSetting().ShowDialog(owner)
@@ -59,5 +57,16 @@ Module mdlRunModules
                 Call New frmPrisonHouseExplorer().ShowDialog(owner)
         End Select
     End Sub
+
+    ''' <summary>
+    ''' Zeptá se na datum a vrátí návštěvní den toho data, nebo Nothing, když datum není platné nebo v něm návštěvní den není.
+    ''' </summary>
+    Private Function AskForVisitDay(ByVal title As String) As clsVisitDay
+        Dim den As String = InputBox("Datum dne návštěv:", title, Format(Today, "d"))
+        If Not IsDate(den) Then Return Nothing
+        Dim id As Integer = VISitorApp.GetVisitDaIdByDate(CDate(den))
+        If id = 0 Then Return Nothing
+        Return New clsVisitDay(id)
+    End Function
 
 End Module
