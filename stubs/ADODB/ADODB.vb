@@ -223,6 +223,22 @@ Namespace ADODB
                 End If
             End Using
             r.IsNew = False
+            ReadBack(r)
+        End Sub
+
+        ' Drops the changes not yet written: a row made by AddNew goes away, an edited row is read
+        ' back from the table.
+        Public Sub CancelUpdate()
+            Dim r As Row = CurrentRow()
+            If r.IsNew Then
+                rows.RemoveAt(pos)
+                pos = rows.Count
+            Else
+                ReadBack(r)
+            End If
+        End Sub
+
+        Private Sub ReadBack(ByVal r As Row)
             r.Changed.Clear()
             Using cmd As New SqliteCommand("SELECT " & table & ".*, " & table & ".rowid AS " & HiddenRowId & " FROM " & table & " WHERE " & table & ".rowid = @rowid;", conn.Db)
                 cmd.Parameters.Add(New SqliteParameter("@rowid", r.RowId))
