@@ -83,6 +83,7 @@ Public Class clsGenerator
             .Fields("Period").Value = New clsValidity(True, True, #12/31/9999#).ValidityId
             On Error Resume Next         ' Only one value of given type can be added, or the same role is given twice.
             .Update()
+            .Close()
         End With
         Return xPrison
     End Function
@@ -118,6 +119,7 @@ Public Class clsGenerator
         frm.ShowDialog()
         Dim clsNewPerson As clsPerson
         clsNewPerson = frm.CreatedPerson
+        frm.Dispose()
         If Not clsNewPerson Is Nothing Then
             Return clsNewPerson
         Else
@@ -162,6 +164,10 @@ Public Class clsGenerator
                 .Fields("ValidityId").Value = New clsValidity(True, True, #12/31/9999#).ValidityId
                 On Error Resume Next
                 .Update()
+                If Err.Number <> 0 Then
+                    .Close()
+                    Return Nothing
+                End If
                 Dim xEmpId As Integer = Convert.ToInt32(.Fields("idEmployee").Value)
                 .Close()
                 Return New clsEmployee(xEmpId)
@@ -201,6 +207,7 @@ Public Class clsGenerator
 
                 xUser = New clsAppUser(xEmpUser)
             End If
+            .Close()
             Return xUser
         End With
     End Function
