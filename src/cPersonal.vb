@@ -43,7 +43,7 @@ Public Class clsSex
                 lkSexName = .Fields("SexType").Value
                 lkIsMale = .Fields("IsMan").Value
                 lkIsFemale = .Fields("IsWoman").Value
-                lkSexIsUnKnow = lkIsFemale Xor lkIsMale
+                lkSexIsUnKnow = Not (lkIsFemale Xor lkIsMale)
             End With
         End If
         xRec.Close()
@@ -475,6 +475,8 @@ Public Class clsTown
                 GetStreetByName = Nothing
             End If
         End With
+        xRec.Close()
+        xRec = Nothing
     End Function
 
 End Class
@@ -621,6 +623,7 @@ Public Class clsWordOfName
             End With
         Else
 
+            xRec.Close()
             xRec = VISitorApp.MyDtb.GetRecForWrite("SELECT iNames.idNamesWord, iNames.xNamesWord, iNames.SavedAs FROM iNames;")
             With xRec
                 .AddNew()
