@@ -70,6 +70,7 @@ Public Class clsAdressesOfPerson
             Else
                 getMainAdress = Nothing
             End If
+            .Close()
         End With
     End Function
 End Class
