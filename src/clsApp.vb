@@ -221,7 +221,7 @@ Public Class clsApp
                 ' Answering No leaves the method before any field is written, and nothing is
                 ' saved.
                 If MsgBox("Chyba ukládání lokálních hodnot nastavení porgramu - nebyl nalezen záznam s vnitřním identifikátorem." & vbCrLf & _
-                    "Mají být data uložena s novým identifikátorem?", vbQuestion + vbYesNo, "Uložené nastavení") = vbNo Then Exit Sub
+                    "Mají být data uložena s novým identifikátorem?", vbQuestion + vbYesNo, "Uložené nastavení") = vbNo Then .Close() : Exit Sub
                 ' Zero marks the row as new, so that after a successful Update the generated
                 ' idAppSetting is read back and reported.
                 lkMyLocalSettingId = 0
@@ -437,10 +437,14 @@ Public Class clsApp
     End Sub
     Public ReadOnly Property GetMainForm() As frmMDI
         Get
-            ' This returns the My.Forms default instance of frmMDI, while OpenMainForm stores its
-            ' own New instance in lkFrmMain. The status-text and progress properties below both go
-            ' through this default instance.
-            GetMainForm = My.Forms.frmMDI
+            ' This returns the instance created by OpenMainForm, or the My.Forms default instance
+            ' of frmMDI when none has been opened yet. The status-text and progress properties
+            ' below both go through this instance.
+            If lkFrmMain IsNot Nothing Then
+                GetMainForm = lkFrmMain
+            Else
+                GetMainForm = My.Forms.frmMDI
+            End If
         End Get
     End Property
     ''' <summary>
@@ -497,8 +501,11 @@ Public Class clsApp
             ' If several rows share the date, the id of the first row the recordset returns is
             ' used.
             If .RecordCount > 0 Then
-                Return Convert.ToInt32(.Fields("idVisitReal").Value)
+                Dim idVisit As Integer = Convert.ToInt32(.Fields("idVisitReal").Value)
+                .Close()
+                Return idVisit
             End If
+            .Close()
         End With
         ' 0 means that no visit day is recorded for that date.
         Return 0
