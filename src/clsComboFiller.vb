@@ -472,6 +472,8 @@ Public Class clsComboFiller
                 .SelectedItem = .Items(SelValue)
             End If
         End With
+
+        Rec.Close()
     End Sub
 
     Public Sub FillComboWithTypeOfName(ByVal cb As ComboBox, Optional ByVal SelValue As Integer = -1, _
