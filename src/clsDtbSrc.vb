@@ -48,7 +48,7 @@ Public Class clsDtbSrc
                 Next
             End If
             If foundDir.Length = 0 Then baseDir = FileIO.FileSystem.GetParentPath(baseDir)
-        Loop While foundDir.Length = 0
+        Loop While foundDir.Length = 0 AndAlso Not String.IsNullOrEmpty(baseDir)
         ' Only the folder is searched for; the database file name is appended without checking
         ' that the file exists.
         If foundDir.Length > 0 Then
