@@ -116,7 +116,7 @@ Public Class clsFormControler
             MapFormControls(lkForm)
         End If
 
-        If lkForm.Parent Is Nothing Then
+        If lkForm.Owner Is Nothing Then
             lkForm.StartPosition = FormStartPosition.CenterScreen
         Else
             lkForm.StartPosition = FormStartPosition.CenterParent
@@ -184,7 +184,9 @@ Public Class clsFormControler
             On Error Resume Next
             rs.Update()
         End If
-        Return Convert.ToInt32(rs.Fields("FormId").Value)
+        Dim xFormId As Integer = Convert.ToInt32(rs.Fields("FormId").Value)
+        rs.Close()
+        Return xFormId
     End Function
     Private Function GetControlId(ByVal xControl As System.Windows.Forms.Control) As Integer
         ' A control row is keyed by control name and form id, so equal names on different forms
@@ -200,7 +202,9 @@ Public Class clsFormControler
             rs.Fields("xForm").Value = FormId
             rs.Update()
         End If
-        Return Convert.ToInt32(rs.Fields("idControl").Value)
+        Dim xControlId As Integer = Convert.ToInt32(rs.Fields("idControl").Value)
+        rs.Close()
+        Return xControlId
     End Function
     Private Sub WriteControlHelpMsg(ByVal Prvek As System.Windows.Forms.Control, ByVal msg As String)
         ' GetControlId creates the row if it is missing, so the following select always has a row
@@ -215,12 +219,16 @@ Public Class clsFormControler
     Private Function GetControlHelpMsg(ByVal Prvek As System.Windows.Forms.Control) As String
         Dim iRecIndex As Integer = GetControlId(Prvek)
         With VISitorApp.MyDtb.GetRecForRead("SELECT tblAppControl.xHelpMsg FROM tblAppControl WHERE ((tblAppControl.idControl)=" & iRecIndex & ");")
-            If .RecordCount > 0 Then
-                ' Appending an empty string turns a DBNull help text into an empty string.
-                Return .Fields("xHelpMsg").Value & ""
-            Else
-                Return ""
-            End If
+            Try
+                If .RecordCount > 0 Then
+                    ' Appending an empty string turns a DBNull help text into an empty string.
+                    Return .Fields("xHelpMsg").Value & ""
+                Else
+                    Return ""
+                End If
+            Finally
+                .Close()
+            End Try
         End With
     End Function
 #End Region ' Private sub and functions
