@@ -51,6 +51,7 @@ Public Class clsPerson
             ' requested id.
             LoadTitulOfThisPerson()
             lkAllFoto = New clsPersonFotos(id)
+            .Close()
         End With
     End Sub
 
@@ -58,17 +59,22 @@ Public Class clsPerson
         ' Without Forced, a save runs only after PersonSex has set lkDataHaveBeenChanged. Nothing
         ' in this class sets that flag back to False.
         If Forced = False AndAlso lkDataHaveBeenChanged = False Then Return
+        Dim updateError As Exception = Nothing
         With VISitorApp.MyDtb.GetRecForWrite("SELECT tblPerson.idPerson, tblPerson.BDate, tblPerson.BDateIsNotKnow, tblPerson.Sex, tblPerson.Added FROM tblPerson WHERE (((tblPerson.idPerson)=" & lkPersonId & "));")
             If .RecordCount = 1 Then
                 .Fields("BDateIsNotKnow").Value = lkBDIsNotKnow
                 .Fields("BDate").Value = lkBirthDate
                 .Fields("Sex").Value = lkSex.SexId
-                ' From here on, errors are skipped. A rejected Update returns normally and the row
-                ' keeps its old values.
+                ' Errors are skipped while updating and closing. A rejected Update is raised
+                ' again after the recordset is closed.
                 On Error Resume Next
                 .Update()
+                updateError = Err.GetException()
             End If
+            .Close()
         End With
+        On Error GoTo 0
+        If updateError IsNot Nothing Then Throw updateError
     End Sub
 
     ''' <summary>
@@ -99,7 +105,7 @@ Public Class clsPerson
             lkBirthDate = value
             ' Assigning 12/31/9999 marks the date unknown. Any other date clears the flag.
             lkBDIsNotKnow = (lkBirthDate = #12/31/9999#)
-            SaveData()
+            SaveData(True)
         End Set
     End Property
     ''' <summary>
@@ -111,7 +117,7 @@ Public Class clsPerson
         End Get
         Set(ByVal value As Boolean)
             lkBDIsNotKnow = value
-            SaveData()
+            SaveData(True)
         End Set
     End Property
 
