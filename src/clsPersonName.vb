@@ -108,8 +108,8 @@ Public Class clsPersonName
                 .Fields("xName").Value = NewWordId
                 On Error Resume Next
                 .Update()
-                .Close()
             End If
+            .Close()
         End With
         Rs = Nothing
 
@@ -129,10 +129,13 @@ Public Class clsPersonName
         With Rs
             If .RecordCount = 1 Then
                 .Delete(ADODB.AffectEnum.adAffectCurrent)
-                .Close()
             End If
+            .Close()
         End With
         Rs = Nothing
+
+        Me.CastJmena.Clear()
+        Me.RefreshDataForPerson()
 
         RaiseEvent ChangeNameValue(Me.FullName(eStylZobrazeniJmena.szjPrijmeniJmeno))
     End Sub
@@ -223,9 +226,14 @@ Public Class clsPersonName
                     Next
                 Case eStylZobrazeniJmena.szjPrijmeniJmeno
                     JJ = New ArrayList
-                    ' Mh starts at the number of parts, so a part whose RankH is above that
-                    ' number, or below 1, is left out of this style.
-                    For Mh = Me.CastJmena.Count To 1 Step -1
+                    ' Mh starts at the highest RankH among the parts, so a part whose RankH is
+                    ' below 1 is left out of this style.
+                    Dim MaxH As Integer = 0
+                    For RI = 0 To Me.CastJmena.Count - 1
+                        Ucast = CastJmena(RI)
+                        If Ucast.RankH > MaxH Then MaxH = Ucast.RankH
+                    Next
+                    For Mh = MaxH To 1 Step -1
                         For RI = 0 To Me.CastJmena.Count - 1
                             Ucast = CastJmena(RI)
                             If Ucast.RankH = Mh Then
