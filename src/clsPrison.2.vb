@@ -42,9 +42,14 @@ Public Class clsPrisonRoom
                 .Fields("RoomType").Value = lkRoomType.prisonRoomsTypeId
                 .Fields("Capacity").Value = lkCapacity
                 .Fields("ActiveItem").Value = lkActive
-                On Error Resume Next
-
-                rs.Update()
+                Try
+                    rs.Update()
+                Catch
+                    .CancelUpdate()
+                    .Close()
+                    LoadData(lkPRid)
+                    Throw
+                End Try
             End If
             .Close()
         End With
@@ -153,7 +158,9 @@ Public Class clsPrisonRoom
             Dim rs As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblPrisonMoving.PrisonId FROM pev_tblPrisonMoving INNER JOIN tblValidity ON pev_tblPrisonMoving.ValidityId = tblValidity.idValidity WHERE (((pev_tblPrisonMoving.RoomId)=" & lkPRid & ") AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True)) OR (((pev_tblPrisonMoving.RoomId)=" & lkPRid & ") AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat() & ") AND ((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat() & "));")
 
 
-            Return rs.RecordCount
+            Dim cnt As Integer = rs.RecordCount
+            rs.Close()
+            Return cnt
 
 
         End Get
