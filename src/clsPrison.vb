@@ -155,8 +155,9 @@ Public Class clsPrison
 #End Region
 
     Public Sub ShowDetailForm(owner As System.Windows.Forms.IWin32Window)
-        Dim NewFrm As New frmPrisonDetail
-        NewFrm.ShowDialog(Me, owner)
+        Using NewFrm As New frmPrisonDetail
+            NewFrm.ShowDialog(Me, owner)
+        End Using
     End Sub
 
 
