@@ -79,8 +79,14 @@ Public Class clsPrisonData
             .Fields("PrisonType").Value = lkPrisonType.PrisonTypeId
             .Fields("PrisonStatus").Value = lkPrisonStatus.PrisonStatusId
             .Fields("PersonId").Value = lkPersonId
-            On Error Resume Next
-            .Update()
+            Try
+                .Update()
+            Catch
+                .CancelUpdate()
+                .Close()
+                LoadData(lkPrisonId)
+                Throw
+            End Try
             .Close()
         End With
     End Sub
