@@ -72,8 +72,8 @@ Public Class clsPrisonDepartment
         rc = VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblOddeleni.idOddeleni, pev_tblOddeleni.OddelniName, pev_tblOddeleni.Popis, pev_tblOddeleni.VezniceId, pev_tblOddeleni.ActiveItem, pev_tblOddeleni.ValidityId, pev_tblOddeleni.ForMainPrisonType, pev_tblOddeleni.VisitRoom, pev_tblOddeleni.VisitGroup FROM pev_tblOddeleni WHERE (((pev_tblOddeleni.idOddeleni)=" & lkPDid & "));")
         With rc
             If .RecordCount > 0 Then
-                ' Errors from here on, including from Update, are ignored. The caller is not told,
-                ' and memory keeps the new values even when the database does not.
+                ' If any write or the Update fails, the edit is cancelled, the row is reloaded
+                ' into memory and the error is raised to the caller.
                 On Error Resume Next
                 .Fields("OddelniName").Value = lkPDname
                 .Fields("Popis").Value = lkPopis
@@ -84,6 +84,15 @@ Public Class clsPrisonDepartment
                 .Fields("VisitRoom").Value = lkVisitRoom
                 .Fields("VisitGroup").Value = lkVisitGroup
                 .Update()
+                If Err.Number <> 0 Then
+                    Dim saveErr As Exception = Err.GetException()
+                    .CancelUpdate()
+                    rc.Close()
+                    rc = Nothing
+                    LoadData(lkPDid)
+                    On Error GoTo 0
+                    Throw saveErr
+                End If
             End If
         End With
         rc.Close()
@@ -216,7 +225,7 @@ Public Class clsPrisonDepartment
         rc.Close()
     End Sub
     ''' <summary>
-    ''' The room is inserted into idDepartment, but the duplicate-name check looks only at this
+    ''' The room is inserted into idDepartment, and the duplicate-name check looks at that
     ''' department's rooms. Returns Nothing when the name exists or the insert fails.
     ''' </summary>
     Function CreateNewPrisonRoom(idDepartment As Integer, ByVal NewRoomName As String, Optional idRoomsType As Integer = 1, Optional Capacity As Integer = 0) As clsPrisonRoom
@@ -228,7 +237,7 @@ Public Class clsPrisonDepartment
         Dim rc As ADODB.Recordset
         Dim fid As Integer
 
-        If GetPrisonRoomByName(NewRoomName) Is Nothing Then   '## neexistuje jmenovca pokoje
+        If New clsPrisonDepartment(idDepartment).GetPrisonRoomByName(NewRoomName) Is Nothing Then   '## neexistuje jmenovca pokoje
             rc = VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblRooms.idRoom, pev_tblRooms.RoomName, pev_tblRooms.OddeleniId, pev_tblRooms.Capacity, pev_tblRooms.RoomType, pev_tblRooms.ActiveItem FROM pev_tblRooms;")
             With rc
                 .AddNew()
@@ -305,7 +314,9 @@ Public Class clsPrisonDepartment
             ' Counts moves into active rooms of this department whose main validity is either
             ' ForEver or covers the current date. Each read queries the database again.
             rc = VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblPrisonMoving.PrisonId FROM (pev_tblPrisonMoving INNER JOIN tblValidity ON pev_tblPrisonMoving.ValidityId = tblValidity.idValidity) INNER JOIN pev_tblRooms ON pev_tblPrisonMoving.RoomId = pev_tblRooms.idRoom WHERE (((pev_tblRooms.OddeleniId)=" & lkPDid & ") AND ((pev_tblRooms.ActiveItem)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True)) OR (((pev_tblRooms.OddeleniId)=" & lkPDid & ") AND ((pev_tblRooms.ActiveItem)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & ") AND ((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & "));")
-            Return rc.RecordCount
+            Dim cnt As Integer = rc.RecordCount
+            rc.Close()
+            Return cnt
         End Get
     End Property
 
