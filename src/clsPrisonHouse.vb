@@ -67,8 +67,8 @@ Public Class clsPrisonHouse
         '-----------------------------------------------------
         Dim rc As ADODB.Recordset
 
-        ' Name, address id and director id are rewritten from memory. A failed Update is ignored
-        ' and memory keeps the new values.
+        ' Name, address id and director id are rewritten from memory. A failed Update reloads
+        ' the stored values and passes the error on.
         rc = VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblVeznice.* FROM pev_tblVeznice WHERE (((pev_tblVeznice.idVeznice)=" & lkPrisonHouseid & "));")
         With rc
             If .RecordCount > 0 Then
@@ -77,6 +77,14 @@ Public Class clsPrisonHouse
                 .Fields("HeadMaster").Value = lkHeadMasterId
                 On Error Resume Next
                 .Update()
+                If Err.Number <> 0 Then
+                    Dim ex As Exception = Err.GetException()
+                    .CancelUpdate()
+                    rc.Close()
+                    On Error GoTo 0
+                    LoaData(lkPrisonHouseid)
+                    Throw ex
+                End If
             End If
             '## musi existovat nic vlastne one delat nedame
         End With
@@ -113,6 +121,7 @@ Public Class clsPrisonHouse
                 Next
             End If
         End With
+        rc.Close()
         rc = Nothing
         Return actd
     End Function
@@ -153,9 +162,9 @@ Public Class clsPrisonHouse
         Get
             Static AllPrisonDepartmentsId As Integer
             If AllPrisonDepartmentsId <> lkPrisonHouseid Then
-                ' Called with the default argument, so this list also holds only active
+                ' Called without the active filter, so this list also holds inactive
                 ' departments.
-                lkAllPD = LoadAllPrisonDepartments()
+                lkAllPD = LoadAllPrisonDepartments(False)
                 AllPrisonDepartmentsId = lkPrisonHouseid
             End If
             Return lkAllPD     'nacteni vsech oddeleni podle ID
@@ -229,10 +238,9 @@ Public Class clsPrisonHouse
             Return lkHeadMaster
         End Get
         Set(value As clsEmployee)
-            ' The object is assigned before EmployId is read. Passing Nothing therefore clears
-            ' lkHeadMaster but keeps the old id, and nothing is saved.
+            ' Passing Nothing clears the director, storing id 0.
+            lkHeadMasterId = If(value Is Nothing, 0, value.EmployId)
             lkHeadMaster = value
-            lkHeadMasterId = value.EmployId
             SaveData()
         End Set
     End Property
