@@ -92,8 +92,8 @@ Public Class clsRelationShip
             If .RecordCount > 0 Then
                 On Error Resume Next
                 .Delete(ADODB.AffectEnum.adAffectCurrent)
-                .Close()
             End If
+            .Close()
         End With
         Rs = Nothing
     End Sub
