@@ -31,7 +31,7 @@ Public Class clsVISitorDtb
         Select Case lkDtbType
             Case eDatabaseType.dtbAccess
                 lkZnakHvezdicka = "%"
-                lkZnakOtaznik = "?"
+                lkZnakOtaznik = "_"
                 lkZnakKrizek = "#"
             Case eDatabaseType.dtbSQLSqrver
                 lkZnakHvezdicka = "%"
@@ -61,6 +61,7 @@ Public Class clsVISitorDtb
         lkDtbOpenPass = dtbPassWord
         lkDtbUser = dtbUsr
         ' A new Connection object is created on every call, including calls from ReConnect.
+        If Not dtb Is Nothing AndAlso (dtb.State And ObjectStateEnum.adStateOpen) <> 0 Then dtb.Close()
         dtb = New ADODB.Connection
         With dtb
             .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & srcdtb _
