@@ -79,7 +79,7 @@ Public Class clsValidity
         With VISitorApp.MyDtb.GetRecForWrite("SELECT tblValidity.idValidity, tblValidity.ValidityFrom, tblValidity.ValidityTill, tblValidity.ForEver, tblValidity.MainValidity, tblValidity.Added FROM tblValidity WHERE (((tblValidity.idValidity)=" & lkValidityId & "));")
             ' An id of 0 or an id with no row leads to an insert; otherwise the existing row is
             ' overwritten in place.
-            If .RecordCount = 0 Then
+            If .RecordCount = 0 OrElse lkValidityId = 0 Then
                 lkValidityId = 0
                 .AddNew()
             End If
