@@ -135,6 +135,8 @@ Public Class clsVisitDayBlockedInfo
             ' value and the reload below shows the stored state.
             If Err.Number = 0 Then
                 lkBlockedId = Convert.ToInt32(.Fields("idBlockedViRe").Value)
+            Else
+                .CancelUpdate()
             End If
 
             .Close()
