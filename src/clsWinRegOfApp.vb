@@ -7,7 +7,7 @@ Imports Microsoft.Win32
 Public Class clsWinRegOfApp
     Public Event DefaultDatabaseChanged(ByVal newDefDtb As String)
     Private Sub TestMyWinReg()
-        GetMyDataSourceRegKey()
+        GetMyDataSourceRegKey().Close()
     End Sub
     Private lkwrCompanyName As String = My.Application.Info.CompanyName
     Private lkwrAppName As String = My.Application.Info.AssemblyName
@@ -22,6 +22,7 @@ Public Class clsWinRegOfApp
             ' throws.
             If xx.Substring(0, lkwkDtbName.Length) = lkwkDtbName Then result += 1
         Next
+        rk.Close()
         Return result
     End Function
 
@@ -44,7 +45,7 @@ Public Class clsWinRegOfApp
     Private Function GetSubRK(ByVal ParentRK As RegistryKey, ByVal SubRKname As String, Optional ByVal OpenWithPermission As RegistryKeyPermissionCheck = RegistryKeyPermissionCheck.ReadWriteSubTree) As RegistryKey
         Dim result As RegistryKey = ParentRK.OpenSubKey(SubRKname, OpenWithPermission)
         If result Is Nothing Then
-            ParentRK.CreateSubKey(SubRKname, RegistryKeyPermissionCheck.ReadWriteSubTree)
+            ParentRK.CreateSubKey(SubRKname, RegistryKeyPermissionCheck.ReadWriteSubTree).Close()
             result = GetSubRK(ParentRK, SubRKname, OpenWithPermission)
         End If
         Return result
@@ -53,7 +54,9 @@ Public Class clsWinRegOfApp
         Dim st As String() = (pth.Split(PathSep))
         Dim result As Microsoft.Win32.RegistryKey = BaseRK
         For n As Integer = 0 To UBound(st)
-            result = GetSubRK(result, st(n), OpenWithPermission)
+            Dim nextRK As RegistryKey = GetSubRK(result, st(n), OpenWithPermission)
+            result.Close()
+            result = nextRK
         Next
         Return result
     End Function
@@ -65,20 +68,25 @@ Public Class clsWinRegOfApp
             ' Returns "" when no value exists for the index.
             If xx = (lkwkDtbName & index) Then result = rk.GetValue(xx)
         Next
+        rk.Close()
         Return result
     End Function
     Private Sub SetDatabaseName(ByVal dtbname As String, ByVal index As Integer)
         Dim rk As Microsoft.Win32.RegistryKey = GetMyDataRegKey()
         rk.SetValue(lkwkDtbName & index, dtbname, RegistryValueKind.String)
+        rk.Close()
     End Sub
     Private Function GetDefaultDtbIndex() As Integer
         Dim rk As Microsoft.Win32.RegistryKey = GetMyDataRegKey()
         ' When "main" is missing, GetValue returns Nothing, which converts to index 0.
-        Return rk.GetValue(lkwkSelectedDtb)
+        Dim result As Integer = rk.GetValue(lkwkSelectedDtb)
+        rk.Close()
+        Return result
     End Function
     Public Sub SetDefaultDtbIndex(ByVal index As Integer)
         Dim rk As Microsoft.Win32.RegistryKey = GetMyDataRegKey()
         rk.SetValue(lkwkSelectedDtb, index, RegistryValueKind.DWord)
+        rk.Close()
         ' The event carries the database path, not the index.
         RaiseEvent DefaultDatabaseChanged(GetDatabaseName(index))
     End Sub
@@ -103,9 +111,14 @@ Public Class clsWinRegOfApp
 
     Public Function SaveDatabaseName(ByVal dtbname As String, Optional ByVal index As Integer = -1)
         Dim myindex As Integer
-        ' With -1, the new index equals the current count, so with dtb0 and dtb1 present the name
-        ' is stored as dtb2. This assumes numbering from 0 without gaps.
+        ' With -1, the new index starts at the current count, so with dtb0 and dtb1 present the name
+        ' is stored as dtb2. Indexes already in use are skipped.
         If index = -1 Then myindex = GetDtbsCount() Else myindex = index
+        If index = -1 Then
+            Do While GetDatabaseName(myindex) <> ""
+                myindex += 1
+            Loop
+        End If
         SetDatabaseName(dtbname, myindex)
         Return myindex
     End Function
@@ -126,6 +139,7 @@ Public Class clsWinRegOfApp
         ' DeleteValue throws if the value does not exist. The remaining entries are not
         ' renumbered.
         rk.DeleteValue(lkwkDtbName & index)
+        rk.Close()
     End Sub
 
 End Class
