@@ -134,7 +134,7 @@ Public Class frmAddNewPerson
 
                     .Visible = True
 
-                    Me.ToolTipManager.SetToolTip(btnR, "Odstraní " & Me.lkSName.Count & ". část příjmení")
+                    Me.ToolTipManager.SetToolTip(btnR, "Odstraní " & (Me.lkSName.Count + 1) & ". část příjmení")
                 End With
 
                 Dim lblSn As New Label
@@ -188,6 +188,10 @@ Public Class frmAddNewPerson
                         .Remove(ctr.lbl)
                         .Remove(ctr.Rbtn)
                     End With
+                    Me.ToolTipManager.SetToolTip(ctr.Rbtn, Nothing)
+                    ctr.txt.Dispose()
+                    ctr.lbl.Dispose()
+                    ctr.Rbtn.Dispose()
                     Me.lkSName.RemoveAt(i)
                     Exit For
                 End If
@@ -209,6 +213,10 @@ Public Class frmAddNewPerson
                         .Remove(ctr.lbl)
                         .Remove(ctr.Rbtn)
                     End With
+                    Me.ToolTipManager.SetToolTip(ctr.Rbtn, Nothing)
+                    ctr.txt.Dispose()
+                    ctr.lbl.Dispose()
+                    ctr.Rbtn.Dispose()
                     Me.lkFName.RemoveAt(i)
                     Exit For
                 End If
