@@ -88,6 +88,7 @@ Public Class frmAppSetting
             ' The address is set in both places so the shown address matches what will be saved.
             UcAdresa1.Adress = tmpForm.NovaAdresa
         End If
+        tmpForm.Dispose()
     End Sub
 
 
@@ -161,5 +162,6 @@ Public Class frmAppSetting
                 cboxPrisonHouseHeadMaster.DroppedDown = True
             End If
         End With
+        tmp.Dispose()
     End Sub
 End Class
