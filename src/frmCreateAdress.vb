@@ -74,7 +74,7 @@ Public Class frmCreateAdress
         Exit Sub
       Case Keys.Enter
         'provedu jako kdyby stiknul tabulator
-        lkTextBox.SelectNextControl(Me.ActiveControl, False, True, True, True)
+        Me.SelectNextControl(lkTextBox, True, True, True, True)
     End Select
   End Sub
 
