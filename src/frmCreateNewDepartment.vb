@@ -62,7 +62,7 @@ Public Class frmCreateNewDepartment
             Dim lc_rst As ADODB.Recordset
             ' Single quotes in the name are doubled so it stays inside the SQL string literal. Any
             ' returned row counts as the name being taken.
-            lc_rst = .MyDtb.GetRecForRead("SELECT pev_tblOddeleni.idOddeleni, pev_tblOddeleni.OddelniName FROM pev_tblOddeleni WHERE (((pev_tblOddeleni.OddelniName) Like '" & Replace(DepNAme, "'", "''") & "'));")
+            lc_rst = .MyDtb.GetRecForRead("SELECT pev_tblOddeleni.idOddeleni, pev_tblOddeleni.OddelniName FROM pev_tblOddeleni WHERE (((pev_tblOddeleni.OddelniName) = '" & Replace(DepNAme, "'", "''") & "'));")
             ExistDep = lc_rst.RecordCount <> 0
             lc_rst.Close()
         End With
@@ -123,6 +123,8 @@ Public Class frmCreateNewDepartment
                     SaveNewDepartment = CInt(c_rst.Fields("idOddeleni").Value)
                 Else
                     SaveNewDepartment = 0
+                    MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+                    .CancelUpdate()
                 End If
 
                 .Close()
