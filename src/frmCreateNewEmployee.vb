@@ -79,24 +79,27 @@ Public Class frmCreateNewEmployee
         If Me.lkLoadingDataNow = False Then
             Dim cbx As ComboBox = CType(sender, ComboBox)
             Dim selTit As clsTitul = CType(cbx.SelectedItem, clsTitul)
-            If lkPerson IsNot Nothing Then
-                ' Picking the no-titul entry removes the person's titul whose TitulId matches the
-                ' combo's Tag; with no Tag nothing is removed. Any other choice is added to the
-                ' person.
-                If selTit.IsNoTitul Then
-                    If cbx.Tag IsNot Nothing Then
-                        Dim oldTit As clsTitul = CType(cbx.Tag, clsTitul)
-                        For I As Integer = 1 To lkPerson.PersonTitulsCount Step 1
-                            If lkPerson(I - 1).Titul.TitulId = oldTit.TitulId Then
-                                Call lkPerson(I - 1).RemoveTitulOfPerson()
-                                Exit For
-                            End If
-                        Next
-                    Else
-
-                    End If
+            If lkPerson IsNot Nothing AndAlso selTit IsNot Nothing Then
+                ' Any choice first removes the person's titul whose TitulId matches the
+                ' combo's Tag; with no Tag nothing is removed. Any choice other than the no-titul
+                ' entry is then added to the person and kept in Tag.
+                If cbx.Tag IsNot Nothing Then
+                    Dim oldTit As clsTitul = CType(cbx.Tag, clsTitul)
+                    ' Read again, so a titul added here since the person was loaded is found.
+                    lkPerson = New clsPerson(lkPerson.PersonId)
+                    For I As Integer = 1 To lkPerson.PersonTitulsCount Step 1
+                        If lkPerson(I - 1).Titul.TitulId = oldTit.TitulId Then
+                            Call lkPerson(I - 1).RemoveTitulOfPerson()
+                            Exit For
+                        End If
+                    Next
+                    cbx.Tag = Nothing
                 Else
+
+                End If
+                If Not selTit.IsNoTitul Then
                     Call lkPerson.AddTitul(selTit)
+                    cbx.Tag = selTit
                 End If
             End If
         End If
@@ -116,7 +119,7 @@ Public Class frmCreateNewEmployee
         ElseIf Me.lkPerson.BirthDateIsNotKnow Then
             mInfo = "Vybraná osoba nemá datum narození"
             mCur = UcSelectPerson1.LabelForBirthDate
-        ElseIf CType(cboxEmployClass.SelectedItem, clsEmployClass).UnspecificEClass Then
+        ElseIf cboxEmployClass.SelectedItem Is Nothing OrElse CType(cboxEmployClass.SelectedItem, clsEmployClass).UnspecificEClass Then
             mInfo = "Není zvoleno pracovní zařazení"
             mCur = cboxEmployClass
         End If
