@@ -49,16 +49,18 @@ Public Class frmCreateNewRoom
             .Fields("RoomType").Value = CType(cboxRoomType.SelectedItem, clsPrisonRoomsType).prisonRoomsTypeId
             .Fields("ActiveItem").Value = True
 
-            ' Any error from Update is swallowed here, and 0 is returned so the caller keeps the
+            ' Any error from Update is shown to the user, and 0 is returned so the caller keeps the
             ' dialog open.
             On Error Resume Next
             .Update()
             If Err.Number = 0 Then
                 ' The new idRoom is read only after Update succeeds. 0 is reserved to mean
                 ' "nothing saved".
-                Return Convert.ToInt32(.Fields("idRoom").Value)
+                SaveNewRoom = Convert.ToInt32(.Fields("idRoom").Value)
             Else
-                Return 0
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+                .CancelUpdate()
+                SaveNewRoom = 0
             End If
 
             .Close()
