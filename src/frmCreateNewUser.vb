@@ -146,7 +146,7 @@ Public Class frmCreateNewUser
                 .PauseAutoSaving = True
 
                 .AutoLoggin = rbtnPassCanNotBe.Checked
-                .WUN = txtWUN.Text
+                .WUN = If(rbtnCurrentWUN.Checked, VISitorApp.WinUserName, txtWUN.Text)
                 .PauseAutoSaving = False
                 .SaveUserPassword(mtxtHeslo.Text)
                 MsgBox("Byl vytvořen nový uživatel " & .AboutUser, MsgBoxStyle.Information, "Nový uživatel")
