@@ -83,8 +83,8 @@ Public Class frmDlgForAddNewPartOfPersonName
             Return lkIsOK
         End If
 
-        ' Expects the combo box to have a selected clsTypeOfName item here.
-        If CType(cboxTypeOfName.SelectedItem, clsTypeOfName).ForbiddenType Then
+        ' An empty selection is rejected the same way as a forbidden type.
+        If cboxTypeOfName.SelectedItem Is Nothing OrElse CType(cboxTypeOfName.SelectedItem, clsTypeOfName).ForbiddenType Then
             UcErrIcon1.ShowErrIcon(5, "Je nutné vybrat vhodný typ jména.", cboxTypeOfName)
             Return lkIsOK
         End If
