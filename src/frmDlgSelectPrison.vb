@@ -76,6 +76,8 @@ Public Class frmDlgSelectPrison
                 Me.lblInfo.Text = "Pro oddělení " & gr.PrisonDepartmentName & " nejsou dostupné žádné výsledky"
             End If
 
+            Rs.Close()
+
         End With
     End Sub
 
@@ -105,7 +107,7 @@ Public Class frmDlgSelectPrison
 
             If .RecordCount > 0 Then
                 For i As Integer = 1 To .RecordCount
-                    item = Me.ListViewItems.Items.Add(.Fields("tmpName").Value, 5)
+                    item = Me.ListViewItems.Items.Add(.Fields("tmpName").Value & "", 5)
                     item.Tag = Convert.ToInt32(.Fields("PrisonId").Value)
                     .MoveNext()
                 Next
@@ -197,6 +199,10 @@ Public Class frmDlgSelectPrison
         lkSelectedPrison = Nothing
         MyBase.DialogResult = Windows.Forms.DialogResult.Cancel
         CloseMe()
+    End Sub
+
+    Private Sub frmDlgSelectPrison_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then lkSelectedPrison = Nothing
     End Sub
 
     Public ReadOnly Property SelectedPrison() As clsPrison
