@@ -41,8 +41,8 @@ Public Class frmEditPerson
         UcPersonBirthDate1.Top = UcPersonName1.Top + UcPersonName1.Height + UcPersonBirthDate1.Margin.Top
         ' Width repeats the left gap on the right: 12*2+330 = 354. The bottom-anchored button's
         ' distance from the bottom edge is kept: 213-178 = 35. With the designer sizes the height
-        ' is 2+89+78+3+35 = 207.
-        Me.ClientSize = New Size(UcPersonName1.Left * 2 + UcPersonName1.Width, UcPersonName1.Top + UcPersonBirthDate1.Top + UcPersonBirthDate1.Height + UcPersonBirthDate1.Margin.Bottom + Me.ClientSize.Height - btnClose.Top)
+        ' is 89+78+3+35 = 205.
+        Me.ClientSize = New Size(UcPersonName1.Left * 2 + UcPersonName1.Width, UcPersonBirthDate1.Top + UcPersonBirthDate1.Height + UcPersonBirthDate1.Margin.Bottom + Me.ClientSize.Height - btnClose.Top)
     End Sub
     ''' <summary>
     ''' Zobrazí se q modální stavu dialog, a hodnoty
