@@ -89,6 +89,7 @@ Public Class frmEmployers
             End If
             tFirst.Expand()
         End With
+        rec.Close()
     End Sub
 
 
@@ -186,7 +187,9 @@ Public Class frmEmployers
     Private Function ShowEmployDetail(ByVal emp As clsEmployee)
         Dim frmEdit As New frmEditEmployee
         frmEdit.ShowDialog(emp, Me)
-        If frmEdit.DialogResult = Windows.Forms.DialogResult.OK Then
+        Dim res As Windows.Forms.DialogResult = frmEdit.DialogResult
+        frmEdit.Dispose()
+        If res = Windows.Forms.DialogResult.OK Then
             LoadEmployByNode(tviewEmploy.SelectedNode)
             Return True
         End If
@@ -203,6 +206,7 @@ Public Class frmEmployers
             If .DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadEmployByNode(tviewEmploy.SelectedNode)
             End If
+            .Dispose()
         End With
     End Sub
 
