@@ -159,6 +159,9 @@ Public Class frmLogging
                     If MsgBox("Neplatné uživatelké heslo!" & vbCrLf & "Opakovat zadání?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, CStr(tryCount) & " chyba přihlášení") = MsgBoxResult.Yes Then
                         Exit Sub
                     End If
+                    DialogResult = System.Windows.Forms.DialogResult.Cancel
+                    Me.Close()
+                    Exit Sub
                 End If
             End If
         End If
