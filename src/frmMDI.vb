@@ -143,8 +143,8 @@ Public Class frmMDI
         Dim xSwf As New frmSelectModule
         With xSwf
             .StartPosition = FormStartPosition.Manual
-            ' Integer division centres the dialog, e.g. width 1000 and dialog 400 give x = 300.
-            .Location = New Point((Me.Width - .Width) \ 2, (Me.Height - .Height) \ 2)
+            ' Integer division centres the dialog, e.g. width 1000 and dialog 400 give x = Left + 300.
+            .Location = New Point(Me.Left + (Me.Width - .Width) \ 2, Me.Top + (Me.Height - .Height) \ 2)
             .Owner = VISitorApp.GetMainForm
             .Show()
         End With
@@ -208,7 +208,7 @@ Public Class frmMDI
         If Me.tsslHelpMsg.Text.Length > 0 Then
             Me.tsslHelpMsg.ToolTipText = Me.tsslHelpMsg.Text
             Me.tsslHelpMsg.Visible = True
-            xTimer = New Timer
+            If xTimer Is Nothing Then xTimer = New Timer
             With xTimer
                 If .Enabled Then .Stop()
                 ' The help message stays visible for 3 seconds.
