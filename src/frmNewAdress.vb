@@ -66,9 +66,9 @@ Public Class frmNewAdress
         Dim LkTB As TextBox = DirectCast(sender, TextBox)
         ' Lookup starts only once 3 characters are present and the key is a letter.
         If LkTB.Text.Length > 2 And Char.IsLetter(e.KeyChar) Then
-            ' KeyPress fires before the character reaches Text, so it is appended to search on
-            ' what the box will hold.
-            Dim lkTxtSearch As String = LkTB.Text & e.KeyChar
+            ' KeyPress fires before the character reaches Text, so it replaces the selection here
+            ' to search on what the box will hold.
+            Dim lkTxtSearch As String = LkTB.Text.Remove(LkTB.SelectionStart, LkTB.SelectionLength).Insert(LkTB.SelectionStart, e.KeyChar)
             Dim lkTable As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT adres_tblTowns.idTown, adres_tblTowns.TownName, adres_tblTowns.PSC " & _
                 "FROM adres_tblTowns " & _
                 "WHERE (((adres_tblTowns.TownName) Like '" & Replace(lkTxtSearch, "'", "''") & VISitorApp.MyDtb.zzAllChars & "'));")
