@@ -233,6 +233,8 @@ Public Class frmNewVisit
             cboxVisitLen.SelectedIndex = cboxVisitEnd.SelectedIndex - cboxVistiStart.SelectedIndex
             If Err.Number <> 0 Then
                 MsgBox("Překročena maximální délka návštěvy (" & VISitorApp.VisitMaxLen & " minut.)", MsgBoxStyle.Critical, "Chyba při definici délky návštěvy")
+                cboxVisitLen.SelectedIndex = cboxVisitLen.Items.Count - 1
+                cboxVisitEnd.SelectedIndex = cboxVistiStart.SelectedIndex + cboxVisitLen.Items.Count - 1
             End If
 
         End If
