@@ -57,8 +57,8 @@ Public Class frmPrisonDetail
                                         "WHERE (((visit_tblVisits.PrisonId)=" & lkPrison.PrisonId & ")) " & _
                                         "ORDER BY visit_tblVisitDays.DayOfVisitReal DESC , visit_tblVisits.VisitStart;")
         lkLoading = True
+        lviewVisits.Items.Clear()
         If RSD.RecordCount > 0 Then
-            lviewVisits.Items.Clear()
             ' The loop runs RecordCount times with MoveNext, so the recordset must report an
             ' accurate count.
             For i As Integer = 1 To RSD.RecordCount
@@ -320,6 +320,7 @@ Public Class frmPrisonDetail
     End Sub
 
     Private Sub cboxAdressType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboxAdressType.SelectedIndexChanged
+        If lkLoading Then Exit Sub
         Dim Adr As clsAdresaType = CType(cboxAdressType.SelectedItem, clsAdresaType)
         Dim Fnd As Boolean = False
         If lboxRelatives.SelectedItem Is Nothing Then Exit Sub
@@ -367,7 +368,10 @@ Public Class frmPrisonDetail
                 Dim tmpAdr As clsAdressOfPerson = Pp.AllPersonAdress.AdressOfPerson(i)
                 If tmpAdr.PersonAdress.AdressId = acPnt.AdressId Then
                     Me.UcPersonAdress1.AdressofPerson = tmpAdr
+                    Me.UcPersonAdress1.GroupBoxTitle = tmpAdr.AdressType.AdressTypeName
+                    lkLoading = True
                     Me.cboxAdressType.Text = tmpAdr.AdressType.AdressTypeName
+                    lkLoading = False
                     Exit For
                 End If
             Next
