@@ -63,6 +63,7 @@ Public Class frmSelectPerson
                 lkSelectedPerson = tmpForm.CreatedPerson
             End If
         End With
+        tmpForm.Dispose()
 
         If Not lkSelectedPerson Is Nothing Then
             CloseMe()
