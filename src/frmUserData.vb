@@ -70,9 +70,10 @@ Public Class frmUserData
 
 #Region "Button voids"
     Private Sub btnChangeUserPassWord_Click(sender As Object, e As EventArgs) Handles btnChangeUserPassWord.Click
-        Dim dlg As New frmUserPassword
-        ' Passes the loaded user, which is Nothing if none was loaded.
-        dlg.ShowDialog(lkUser, Me)
+        Using dlg As New frmUserPassword
+            ' Passes the loaded user, which is Nothing if none was loaded.
+            dlg.ShowDialog(lkUser, Me)
+        End Using
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
