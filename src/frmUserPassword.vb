@@ -74,7 +74,7 @@ Public Class frmUserPassword
                 ' Saving happens only after the old password, length and match checks have all
                 ' passed.
                 lkUser.SaveUserPassword(txtNewPassWord1.Text)
-                MsgBox("Heslo bylo úspěšně změněno!", MsgBoxStyle.RetryCancel, "Změna hesla")
+                MsgBox("Heslo bylo úspěšně změněno!", MsgBoxStyle.OkOnly, "Změna hesla")
                 lCanClose = True
             End If
         Else
