@@ -2,6 +2,8 @@ Public Class frmUsers
     Private lkFormControler As New clsFormControler(Me)
     Private lkUser As clsAppUser
     Private lkLoading As Boolean = False
+    Private lkFromKept As Date? = Nothing
+    Private lkTillKept As Date? = Nothing
     Private Const cNoIMGkey As String = "noimg"
     Private Const cUserKey As String = "usr="
 
@@ -35,6 +37,7 @@ Public Class frmUsers
             End With
             rs.MoveNext()
         Next
+        rs.Close()
         rs = Nothing
     End Sub
 
@@ -73,10 +76,15 @@ Public Class frmUsers
         Me.dtpValidityFrom.Enabled = Not usr.Validity.ForEverValidity
         ' From here on a failing statement is skipped, not raised. A date outside the picker's
         ' allowed range leaves that picker at its previous value, and the rest still runs, so
-        ' lkLoading is reset.
+        ' lkLoading is reset. Such a kept value is remembered and is not saved unless changed.
         On Error Resume Next
+        lkFromKept = Nothing
+        lkTillKept = Nothing
         Me.dtpValidityFrom.Value = usr.Validity.FromDateValidity
+        If Err.Number <> 0 Then lkFromKept = Me.dtpValidityFrom.Value
+        Err.Clear()
         Me.dtpValidityTill.Value = usr.Validity.TillDateValidity
+        If Err.Number <> 0 Then lkTillKept = Me.dtpValidityTill.Value
 
         Me.checkAutoLogin.Checked = Not usr.AutoLoggin
         Me.txtAppUserWUN.Text = usr.WUN
@@ -95,15 +103,15 @@ Public Class frmUsers
     Private Sub SaveUserData()
         With lkUser
             If .Validity.MainValidity <> Me.checkMainValidity.Checked Then .Validity.SetMainValidity(Me.checkMainValidity.Checked)
-            ' When the forever flag changes, the picker dates are not written. Dates are saved
-            ' only if the flag stays the same.
+            ' When the forever flag changes to forever, the picker dates are not written. Otherwise
+            ' dates are saved.
             If .Validity.ForEverValidity <> Me.rbtnValidityForever.Checked Then
                 .Validity.SetForEverValidity(Me.rbtnValidityForever.Checked)
-                GoTo ExitThisIF
+                If Me.rbtnValidityForever.Checked Then GoTo ExitThisIF
             End If
 
-            .Validity.TillDateValidity = dtpValidityTill.Value
-            .Validity.FromDateValidity = Me.dtpValidityFrom.Value
+            If Not lkTillKept.HasValue OrElse lkTillKept.Value <> dtpValidityTill.Value Then .Validity.TillDateValidity = dtpValidityTill.Value
+            If Not lkFromKept.HasValue OrElse lkFromKept.Value <> Me.dtpValidityFrom.Value Then .Validity.FromDateValidity = Me.dtpValidityFrom.Value
 ExitThisIF:
 
             If Me.txtAppUserWUN.Text <> .WUN Then .WUN = Me.txtAppUserWUN.Text
@@ -139,7 +147,7 @@ NoValue:
     End Sub
 
     Private Sub cboxUserType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboxUserType.SelectedIndexChanged
-        If lkLoading = False Then
+        If lkLoading = False AndAlso lkUser IsNot Nothing Then
             Dim lcNewType As clsUserRole = Me.cboxUserType.SelectedItem
             If lcNewType.UserRoleId <> lkUser.RoleOfUser.UserRoleId Then
                 If MsgBox("Opravdu chcete změnit typ oprávnění z " & lkUser.RoleOfUser.UserRoleName & " na " & lcNewType.UserRoleName & " u uživatele " & lkUser.PersonOfuser.tmpFullName & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Potvrzení změny typu uživatele") = MsgBoxResult.No Then Exit Sub
@@ -232,6 +240,7 @@ ExitThis:
         With New frmCreateNewUser
             .ShowDialog(Me)
             If .DialogResult = Windows.Forms.DialogResult.OK Then Call LoadListOfUsersAndLoadFirst()
+            .Dispose()
         End With
     End Sub
 
