@@ -76,8 +76,8 @@ Public Class clsAdressOfPerson
             If .RecordCount > 0 Then
                 On Error Resume Next
                 .Delete()
-                .Close()
             End If
+            .Close()
         End With
         MyRS = Nothing
     End Sub
@@ -180,10 +180,11 @@ Public Class clsCountry
         With MyRs
             ' When several towns share the name, the first row read is returned.
             If .RecordCount > 0 Then
-                Return New clsTown(Convert.ToInt32(.Fields("idTown").Value))
+                GetTownByName = New clsTown(Convert.ToInt32(.Fields("idTown").Value))
             Else
-                Return Nothing
+                GetTownByName = Nothing
             End If
+            .Close()
         End With
     End Function
 End Class
@@ -331,10 +332,15 @@ Public Class clsDtbImage
     End Function
     Private Function GetByteArrayFromImage(ByVal img As Image) As Byte()
         'vraci pole bytu z obrazku
+        If img Is Nothing Then Return New Byte() {}
         Dim MyMemoryStream As New System.IO.MemoryStream
         ' Saving in RawFormat keeps the image's original encoding, so a JPEG stays a JPEG in the
-        ' database.
-        img.Save(MyMemoryStream, img.RawFormat)
+        ' database. An image made in memory has no encoder for its raw format and is stored as PNG.
+        If img.RawFormat.Guid = System.Drawing.Imaging.ImageFormat.MemoryBmp.Guid Then
+            img.Save(MyMemoryStream, System.Drawing.Imaging.ImageFormat.Png)
+        Else
+            img.Save(MyMemoryStream, img.RawFormat)
+        End If
         GetByteArrayFromImage = MyMemoryStream.GetBuffer
         MyMemoryStream.Close()
     End Function
@@ -442,7 +448,7 @@ Public Class clsDtbImage
             If .RecordCount = 1 Then
                 On Error Resume Next
                 .Delete()
-                Return (Err.Number = 0)
+                DeleteFromDatabase = (Err.Number = 0)
             End If
             .Close()
         End With
@@ -472,7 +478,8 @@ Public Class clsFotoType
                                                                         "WHERE (((iPhotoTypes.Level)=1) AND ((iPhotoTypes.PersonRole)=" & PrsRole.PersonRoleId & "));")
         ' The Level=1 row is the role's default type. When there are several, the first one read
         ' is used; when there are none, type 1 is the fallback.
-        If MyRS.RecordCount = 0 Then Return 1 Else Return Convert.ToInt32(MyRS.Fields("iPhotoType").Value)
+        If MyRS.RecordCount = 0 Then GetDefaultPohoTypeForpersonRole = 1 Else GetDefaultPohoTypeForpersonRole = Convert.ToInt32(MyRS.Fields("iPhotoType").Value)
+        MyRS.Close()
     End Function
     Private Sub LoadData(ByVal id As Integer)
         'nacte atributy objektu
@@ -623,6 +630,7 @@ Public Class clsEmployClass
                             .MoveNext()
                         Next
                     End If
+                    .Close()
                 End With
                 MyRS = Nothing
                 ActivitiesLoaded = True
