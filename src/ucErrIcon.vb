@@ -90,9 +90,16 @@ Public Class ucErrIcon
     End Sub
 
     Private Sub lkTimer_Tick(sender As System.Object, e As System.EventArgs) Handles lkTimer.Tick
+        lkTimer.Stop()
         lkBlikTimer.Stop()
         Me.Visible = False
         imgErr.Visible = False
+    End Sub
+
+    Private Sub ucErrIcon_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        lkTimer.Dispose()
+        lkBlikTimer.Dispose()
+        lkToolTip.Dispose()
     End Sub
 
     Public Sub New()
