@@ -2,6 +2,9 @@ Public Class ucMarqueOfPrisonFotos
 
     Private Sub LoadPrisonFotos(ByVal ofPrison As clsPrison)
         With ofPrison
+            For i = panelFotos.Controls.Count - 1 To 0 Step -1
+                panelFotos.Controls(i).Dispose()
+            Next
             panelFotos.Controls.Clear()
             If .PrisonFotos.PrisonFotosCount > 0 Then
                 For index = 0 To .PrisonFotos.PrisonFotosCount - 1
@@ -9,8 +12,8 @@ Public Class ucMarqueOfPrisonFotos
                     panelFotos.Controls.Add(pic)
                     pic.FotografieVezne = .PrisonFotos(index)
                     ' Keeps the thumbnail's aspect ratio at the panel height less 4; e.g. a 100x50
-                    ' view in a 194-high panel becomes 380x194.
-                    pic.Size = New Size(CInt((pic.Width * (panelFotos.Height - 4)) / pic.Height), panelFotos.Height)
+                    ' view in a 194-high panel becomes 380x190.
+                    pic.Size = New Size(CInt((pic.Width * (panelFotos.Height - 4)) / pic.Height), panelFotos.Height - 4)
                     ' Uses the scaled width, so spacing stays even only while every thumbnail
                     ' scales to the same width.
                     pic.Left = index * pic.Width + 20
