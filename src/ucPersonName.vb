@@ -27,7 +27,10 @@ Public Class ucPersonName
             If lkName Is Nothing = False Then
                 For inx = 1 To lkName.Count
                     Dim pNm As lksData = lkName(inx - 1)
-                    If pNm.IsBaseControl = False Then lkParentOfControls.Controls.Remove(pNm.NameControl)
+                    If pNm.IsBaseControl = False Then
+                        lkParentOfControls.Controls.Remove(pNm.NameControl)
+                        pNm.NameControl.Dispose()
+                    End If
                 Next
             End If
             lkName = New ArrayList
@@ -215,6 +218,7 @@ loo:        Next
                             Me.ReLoadData()
                             RaiseEvent ChangeNameOfPerson(lkPerson)
                         End If
+                        frm.Dispose()
 
                     Case clsPersonName.eNamesTypes.ntDalsiPrijmeni
                         Dim frm As New frmDlgForAddNewPartOfPersonName
@@ -225,6 +229,7 @@ loo:        Next
                             Me.ReLoadData()
                             RaiseEvent ChangeNameOfPerson(lkPerson)
                         End If
+                        frm.Dispose()
                 End Select
 
                 Exit Sub
