@@ -17,6 +17,8 @@ Public Class ucPersonTitul
         lkLoading = True
 
         lkPerson = forPerson
+        cboxTitulPred.Tag = Nothing
+        cboxTitulZa.Tag = Nothing
         If lkPerson IsNot Nothing Then
             cboxTitulPred.Enabled = True
             cboxTitulZa.Enabled = True
@@ -107,6 +109,7 @@ Public Class ucPersonTitul
 
                     'user chooses to delete titul of person
                     titul_of_titul.RemoveTitulOfPerson()
+                    cb.Tag = Nothing
                 Else
                     'user chooses not to delete titul of person
                     '- we need to revert selected index in ComboBox to previous value
