@@ -220,7 +220,7 @@ Public Class ucPrisonFoto
             Me.checkMainPrisonFoto.Checked = False
             Me.lkLoading = False
 
-            Me.cboxFotoType.Text = "Fotografie"
+            Me.gboxprisonFoto.Text = "Fotografie"
             btnReplace.Enabled = False
             btnRemove.Enabled = False
             ' New keeps its stored state after a delete, while Replace and Remove stay disabled
