@@ -72,12 +72,14 @@ Public Class ucSelectPerson
         ' Whatever the dialog leaves in SelectedPerson replaces the current person, so Nothing
         ' clears it.
         Call Me.ShowDataFor(lkSelectPerson.SelectedPerson)
+        lkSelectPerson.Dispose()
     End Sub
 
     Private Sub btnNewPerson_Click(sender As System.Object, e As System.EventArgs) Handles btnNewPerson.Click
         Dim lkCreatePerson As New frmAddNewPerson
         lkCreatePerson.ShowDialog(Me)
         Call Me.ShowDataFor(lkCreatePerson.CreatedPerson)
+        lkCreatePerson.Dispose()
     End Sub
 
     Public ReadOnly Property LabelForBirthDate As Label
