@@ -75,7 +75,7 @@ Public Class ucSelectedPrison
 
     Private Sub btnSelectPrison_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectPrison.Click
 
-        Dim dlgSelectprison As New frmDlgSelectPrison
+        Using dlgSelectprison As New frmDlgSelectPrison
 
         With dlgSelectprison
             .Text = "Vyberte vězně pro naplánování nové návštěvy"
@@ -109,6 +109,7 @@ Public Class ucSelectedPrison
             Me.SelectedPrison = lkPrison
 
         End With
+        End Using
 
 
     End Sub
