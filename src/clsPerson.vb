@@ -313,8 +313,8 @@ Public Class clsPerson
                 .Fields("tmpName").Value = tmpName
                 On Error Resume Next
                 .Update()
-                .Close()
             End If
+            .Close()
         End With
     End Sub
 
