@@ -211,9 +211,8 @@ Public Class clsPrisonDepartment
         '-----------------------------------------------------
         Dim rc As ADODB.Recordset
 
-        ' Single quotes are doubled so the name stays one SQL literal. The comparison uses Like,
-        ' though, so any pattern characters in the name act as wildcards.
-        rc = VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblOddeleni.idOddeleni FROM pev_tblOddeleni WHERE (((pev_tblOddeleni.OddelniName) Like '" & Replace(nname, "'", "''") & "') AND ((pev_tblOddeleni.VezniceId)=" & lkVezniceId & "));")
+        ' Single quotes are doubled so the name stays one SQL literal.
+        rc = VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblOddeleni.idOddeleni FROM pev_tblOddeleni WHERE (((pev_tblOddeleni.OddelniName) = '" & Replace(nname, "'", "''") & "') AND ((pev_tblOddeleni.VezniceId)=" & lkVezniceId & "));")
         With rc
             ' The rename happens only when no department of the same prison, active or not, has
             ' that name. Otherwise nothing changes and nothing is reported.
