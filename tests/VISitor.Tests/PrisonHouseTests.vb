@@ -50,6 +50,22 @@ Public Class PrisonHouseTests
     End Sub
 
     <Fact>
+    Public Sub DepartmentNameIsTakenOnlyByTheSameName()
+        Dim room As clsPrisonRoom = NewRoom()
+        VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("AB1")
+        room.ParentDepartment.Rename("A_1")
+        Assert.Equal("A_1", New clsPrisonDepartment(room.ParentDepartment.PrisonDepartmentId).PrisonDepartmentName)
+        Dim frm As New frmCreateNewDepartment
+        frm.Show()
+        frm.txtDepartmentName.Text = "AB_"
+        frm.cboxMainPrisonType.SelectedIndex = 1
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.cboxVisitGroup.SelectedIndex = 0
+        frm.btnSave.PerformClick()
+        Assert.Equal(DialogResult.OK, frm.DialogResult)
+    End Sub
+
+    <Fact>
     Public Sub PrisonerIsFoundInHisRoomAndInTheTree()
         Dim room As clsPrisonRoom = NewRoom()
         Dim prs As clsPrison = NewPrisoner(room)
