@@ -66,6 +66,14 @@ Public Class PrisonHouseTests
     End Sub
 
     <Fact>
+    Public Sub AllDepartmentsHoldARemovedOne()
+        OpenFreshApp()
+        VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B").Delete()
+        Dim names = New clsPrisonHouse(VISitorApp.MyPrisonHouse.id).AllDepartments.Cast(Of clsPrisonDepartment)().Select(Function(d) d.PrisonDepartmentName)
+        Assert.Contains("B", names)
+    End Sub
+
+    <Fact>
     Public Sub PrisonerIsFoundInHisRoomAndInTheTree()
         Dim room As clsPrisonRoom = NewRoom()
         Dim prs As clsPrison = NewPrisoner(room)
