@@ -113,10 +113,10 @@ Public Class frmCreateAdress
     If lkTextBox.Text.Length > 2 And
       (Char.IsLetter(e.KeyChar)) Then
 
-      ' KeyPress fires before the key reaches Text, so the key is appended to look up the text as
-      ' it will be. The Length > 2 test sees the old text, so lookup starts from the fourth
+      ' KeyPress fires before the key reaches Text, so the key replaces the selection to look up
+      ' the text as it will be. The Length > 2 test sees the old text, so lookup starts from the fourth
       ' letter.
-      Dim lkText As String = lkTextBox.Text & e.KeyChar
+      Dim lkText As String = lkTextBox.Text.Remove(lkTextBox.SelectionStart, lkTextBox.SelectionLength).Insert(lkTextBox.SelectionStart, e.KeyChar)
       ' Doubling quotes keeps a typed apostrophe inside the SQL string literal.
       Dim lkRs As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT adres_tblTowns.idTown, adres_tblTowns.TownName, adres_tblTowns.PSC " & _
       "FROM adres_tblTowns WHERE (((adres_tblTowns.TownName) Like '" & lkText.Replace("'", "''") & VISitorApp.MyDtb.zzAllChars & "'));")
