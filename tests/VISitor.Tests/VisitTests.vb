@@ -104,6 +104,40 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub TitulChosenForTheNextPersonLeavesThePreviousPersonsTitul()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim first As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
+        first.AddTitul(New clsTitul(4))
+        Dim second As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale)
+        Dim frm As New Form
+        Dim uc As New ucPersonTitul
+        frm.Controls.Add(uc)
+        frm.Show()
+        uc.Person = New clsPerson(first.PersonId)
+        uc.Person = second
+        uc.cboxTitulPred.SelectedItem = uc.cboxTitulPred.Items.Cast(Of clsTitul)().First(Function(t) t.TitulId = 3)
+        frm.Close()
+        Assert.True(New clsPerson(first.PersonId).PersonHasAnyTitul)
+        Assert.Equal(3, New clsPerson(second.PersonId).Titul(0).Titul.TitulId)
+    End Sub
+
+    <Fact>
+    Public Sub TitulChosenAndTakenBackForANewEmployeeLeavesNone()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
+        Dim frm As New frmCreateNewEmployee
+        frm.Show()
+        frm.UcSelectPerson1.SelectedPerson = person
+        Dim tituls As List(Of clsTitul) = frm.cboxTitulPred.Items.Cast(Of clsTitul)().ToList()
+        frm.cboxTitulPred.SelectedItem = tituls.First(Function(t) t.TitulId = 4)
+        frm.cboxTitulPred.SelectedItem = tituls.First(Function(t) t.IsNoTitul)
+        frm.Close()
+        Assert.False(New clsPerson(person.PersonId).PersonHasAnyTitul)
+    End Sub
+
+    <Fact>
     Public Sub NewAddressOfTheRelativeIsShownAndKept()
         OpenFreshApp()
         VISitorApp.SetAppUser(New clsAppUser(1))
