@@ -154,6 +154,35 @@ Public Class UserAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub ClosingTheUsersFormKeepsAnEndDateThePickerCannotShow()
+        OpenFreshApp()
+        Dim frm As New frmUsers
+        frm.Show()
+        frm.btnClose.PerformClick()
+        Assert.Equal(#12/31/9999#, New clsAppUser(1).Validity.TillDateValidity)
+    End Sub
+
+    <Fact>
+    Public Sub NewUserForTheCurrentWindowsNameKeepsItAfterAnotherNameWasTyped()
+        OpenFreshApp()
+        Dim frm As New frmCreateNewUser
+        frm.Show()
+        Dim person As clsPerson = NewPerson("Petr", "Dvořák")
+        frm.UcSelectPerson1.SelectedPerson = person
+        frm.rbtnPassCanNotBe.Checked = True
+        frm.rbtnAnotherUN.Checked = True
+        frm.txtWUN.Text = "jiny"
+        frm.rbtnCurrentWUN.Checked = True
+        Answering({"OK"}, AddressOf frm.btnSaveNewUser.PerformClick)
+        Dim login As New frmLogging
+        login.Show()
+        Dim user As clsAppUser = CType(login.cboxUsers.SelectedItem, clsAppUser)
+        login.Close()
+        Assert.NotNull(user)
+        Assert.Equal(person.PersonId, user.PersonOfuser.PersonId)
+    End Sub
+
+    <Fact>
     Public Sub EmployeeWhoseClassIsChangedIsListedOnceUnderTheNewClass()
         OpenFreshApp()
         Dim emp As clsEmployee = VISitorApp.MyGenerator.CreateNewEmployee(NewPerson("Karel", "Svoboda"), New clsEmployClass(3))

@@ -322,6 +322,20 @@ Public Class VisitTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub VisitEndPastTheMaximumLengthIsSavedAtTheMaximumLength()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        frm.cboxVistiStart.SelectedIndex = 2
+        Answering({"OK"}, Sub() frm.cboxVisitEnd.SelectedIndex = 10)
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.lboxRelatives.SelectedIndex = 0
+        Answering({"OK"}, AddressOf frm.btnSave.PerformClick)
+        Dim visit As New clsVisit(frm.NewVisit.VisitId)
+        Assert.Equal(VISitorApp.VisitMaxLen, CInt((visit.VisitEndTime - visit.VisitStartTime).TotalMinutes))
+    End Sub
+
     ''' <summary>
     ''' Runs an action that shows a print preview, closes the preview once shown and returns it. Where
     ''' no printer is set up, Mono says so in a message box over the preview; that box is closed too.
