@@ -74,7 +74,7 @@ Public Class clsSex
     End Property
 
     '#### 1 = neuvedeno
-    Public ReadOnly Property IsNotDefinited() As Boolean
+    Public ReadOnly Property IsNotDefined() As Boolean
         Get
             Return lkSexId = 1
         End Get
@@ -170,7 +170,7 @@ Public Class clsTitul
     End Property
 
     ''' <summary>
-    ''' For the no-title row both TitulIsAtFront and TituilIsAtEnd are False. For any other title
+    ''' For the no-title row both TitulIsAtFront and TitulIsAtEnd are False. For any other title
     ''' exactly one is True, decided only by AtStart.
     ''' </summary>
     ReadOnly Property TitulIsAtFront() As Boolean
@@ -178,7 +178,7 @@ Public Class clsTitul
             Return Not lkThisIsNoTitul And lkPosIsBeforeOfName
         End Get
     End Property
-    ReadOnly Property TituilIsAtEnd() As Boolean
+    ReadOnly Property TitulIsAtEnd() As Boolean
         Get
             Return Not lkThisIsNoTitul And Not lkPosIsBeforeOfName
         End Get

@@ -492,7 +492,7 @@ Public Class clsApp
             End With
         End Set
     End Property
-    Public Function GetVisitDaIdByDate(ByVal DateOfVisitDay As Date) As Integer
+    Public Function GetVisitDayIdByDate(ByVal DateOfVisitDay As Date) As Integer
         ' Looks up the visit day by its date, formatted through GetSQlDateFormat.
         Dim rec As ADODB.Recordset = lkMyDtb.GetRecForRead("SELECT visit_tblVisitDays.idVisitReal FROM visit_tblVisitDays" & _
             " WHERE (((visit_tblVisitDays.DayOfVisitReal)=" & _

@@ -46,7 +46,7 @@ Public Class clsFormControler
             Case System.Windows.Forms.Keys.F1
                 ' Shift+F1 always opens the full help; plain F1 depends on TurboHelpActive.
                 If e.Shift Then
-                    ShowHelpFormForm(lkForm)
+                    ShowHelpForForm(lkForm)
                 Else
                     If VISitorApp.TurboHelpActive Then
                         Dim xControl As System.Windows.Forms.Control
@@ -96,7 +96,7 @@ Public Class clsFormControler
                         End If
                     Else
                         VISitorApp.MainFormStatusTextForHelpMsg = "Zobrazuji hlavní nápovědu..."
-                        ShowHelpFormForm(lkForm)
+                        ShowHelpForForm(lkForm)
                     End If
                 End If
         End Select

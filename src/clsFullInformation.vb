@@ -418,7 +418,7 @@ Public Class clsVisit
         End Get
     End Property
 
-    Public ReadOnly Property VisiPrintedtWhen() As Date
+    Public ReadOnly Property VisitPrintedWhen() As Date
         Get
             Return lkPrintedWhen
         End Get
@@ -553,7 +553,7 @@ Public Class clsVisitDay
         DayOfVisitDay = DateSerial(DayOfVisitDay.Year, DayOfVisitDay.Month, DayOfVisitDay.Day)
         Dim id As Integer
 
-        id = VISitorApp.GetVisitDaIdByDate(DayOfVisitDay)
+        id = VISitorApp.GetVisitDayIdByDate(DayOfVisitDay)
 
         ' An id of 0 means no visit day exists for the date. The day is then inserted right
         ' here, so constructing by date writes to the table.
@@ -775,7 +775,7 @@ Public Class clsVisitDay
 
     Public Function ExistVisitDay(ByVal DateOfVisitDay As Date) As Boolean
 
-        Return (VISitorApp.GetVisitDaIdByDate(DateOfVisitDay) <> 0)
+        Return (VISitorApp.GetVisitDayIdByDate(DateOfVisitDay) <> 0)
 
     End Function
 

@@ -94,7 +94,7 @@ Public Class clsPrisonFoto
 
     Public ReadOnly Property Prison() As clsPrison
         Get
-            ' These Static caches are per instance, so Prison, Foto and PrisoFotoType load once.
+            ' These Static caches are per instance, so Prison, Foto and PrisonFotoType load once.
             ' After ReplaceFoto or a change of type id, the cached objects still show the old
             ' values.
             Static prs As Boolean = False
@@ -126,7 +126,7 @@ Public Class clsPrisonFoto
         End Get
     End Property
 
-    Public Property PrisoFotoType() As clsFotoType
+    Public Property PrisonFotoType() As clsFotoType
         Get
             Static prs As Boolean = False
             Static vr As clsFotoType = Nothing

@@ -23,9 +23,9 @@ Public Class clsPrisonHouse
         '-- Nacteni zakladnich dat podle id
         '-----------------------------------------------------
         '-----------------------------------------------------
-        LoaData(id)
+        LoadData(id)
     End Sub
-    Private Sub LoaData(id As Integer)
+    Private Sub LoadData(id As Integer)
         '-----------------------------------------------------
         '-----------------------------------------------------
         '-- Nacteni zakladnich dat podle id
@@ -82,7 +82,7 @@ Public Class clsPrisonHouse
                     .CancelUpdate()
                     rc.Close()
                     On Error GoTo 0
-                    LoaData(lkPrisonHouseid)
+                    LoadData(lkPrisonHouseid)
                     Throw ex
                 End If
             End If

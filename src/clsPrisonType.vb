@@ -129,7 +129,7 @@ Public Class clsPrisonType
             Return Nothing
         End Get
     End Property
-    Property ColorOfPrisnType As Color
+    Property ColorOfPrisonType As Color
         Get
             ' The color is stored as a signed 32-bit ARGB value. For example, opaque red
             ' (0xFFFF0000) is stored as -65536.

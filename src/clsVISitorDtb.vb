@@ -72,7 +72,7 @@ Public Class clsVISitorDtb
         End With
     End Sub
 
-    ReadOnly Property DatbaseName() As String
+    ReadOnly Property DatabaseName() As String
         Get
             Return lkCurrentDtbName
         End Get

@@ -518,7 +518,7 @@ Public Class frmAddNewPerson
         Me.DialogResult = DialogResult.Cancel
     End Sub
 
-    Property ShowValidatationErrorMessage() As Boolean
+    Property ShowValidationErrorMessage() As Boolean
         Get
             Return Me.lkShowValidateMsgErr
         End Get

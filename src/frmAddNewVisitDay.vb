@@ -36,7 +36,7 @@ Public Class frmAddNewVisitDay
 
     Private Function IsThisDayVisitDay(vd As Date) As Boolean
         ' An id of 0 means no visiting day exists on that date.
-        Return (0 <> VISitorApp.GetVisitDaIdByDate(vd))
+        Return (0 <> VISitorApp.GetVisitDayIdByDate(vd))
     End Function
 
     Private Sub CloseMe()
@@ -94,7 +94,7 @@ Public Class frmAddNewVisitDay
 
             UcErrIcon1.ShowErrIcon(cTimeToShowErrIcon, "Nelze vytvořit návštěvní den v minulosti", Me.dtpDateOfVisitDay)
 
-        ElseIf VISitorApp.GetVisitDaIdByDate(dtpDateOfVisitDay.Value) <> 0 Then
+        ElseIf VISitorApp.GetVisitDayIdByDate(dtpDateOfVisitDay.Value) <> 0 Then
 
             UcErrIcon1.ShowErrIcon(cTimeToShowErrIcon, "V tento den je již dříve naplánovaný den návštěv", dtpDateOfVisitDay)
 

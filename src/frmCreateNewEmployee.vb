@@ -54,7 +54,7 @@ Public Class frmCreateNewEmployee
                                 .Tag = mt
                                 .Text = mt.TitulName
                             End With
-                        ElseIf .TituilIsAtEnd Then
+                        ElseIf .TitulIsAtEnd Then
                             With cboxTitulZa
                                 .SelectedItem = mt
                                 .Tag = mt

@@ -2,7 +2,7 @@ Public Class frmLogging
 
 
     Private lkFormControler As New clsFormControler(Me)
-    Private Sub LoadInitalData()
+    Private Sub LoadInitialData()
         '' pouze pro pripad, ze jsou nejake potrebne udaje dole pod formularem
         Dim WUN As String = VISitorApp.WinUserName
         lblOSWinUser.Text = WUN
@@ -96,7 +96,7 @@ Public Class frmLogging
         Me.CancelButton = btnCancel
 
         Me.AcceptButton = btnLogginIn
-        Call LoadInitalData()
+        Call LoadInitialData()
     End Sub
 
 

@@ -135,8 +135,8 @@ Public Class frmPrisonDetail
 
     Private Sub LoadFotografie()
         lkLoading = True
-        UcPrisonFoto1.AllButtnonsVisible = True
-        UcPrisonFoto1.AllButtnonsEnable = True
+        UcPrisonFoto1.AllButtonsVisible = True
+        UcPrisonFoto1.AllButtonsEnable = True
         ' Shows the main photo if there is one, otherwise the first photo. With no photos, the
         ' prison is handed to the control instead, so it can still act on that prison.
         If lkPrison.PrisonFotos.PrisonFotosCount > 0 Then
@@ -179,7 +179,7 @@ Public Class frmPrisonDetail
         LoadFotografie()
     End Sub
 
-    Private Sub UcMarqueOfPrisonFotos1_UserCklickOnImage(img As clsPrisonFoto) Handles UcMarqueOfPrisonFotos1.UserCklickOnImage
+    Private Sub UcMarqueOfPrisonFotos1_UserClickOnImage(img As clsPrisonFoto) Handles UcMarqueOfPrisonFotos1.UserClickOnImage
         UcPrisonFoto1.PrisonFoto = img
     End Sub
 

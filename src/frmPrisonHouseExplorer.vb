@@ -251,7 +251,7 @@ Public Class frmPrisonHouseExplorer
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tviewPriosonHouse_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tviewPrisonHouse.AfterSelect
+    Private Sub tviewPrisonHouse_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tviewPrisonHouse.AfterSelect
         'reakce na vybrani uzlu ve stromovem listu
         Dim xId As Int32
         Dim xIdStr As String
@@ -272,7 +272,7 @@ Public Class frmPrisonHouseExplorer
             If xIdStr = "DP" Then
                 LoadAllPrisonOfDepartment(xId)
             ElseIf xIdStr = "RM" Then
-                LoadaAllPrisonOfRoom(xId)
+                LoadAllPrisonOfRoom(xId)
             ElseIf xIdStr = "PR" Then
                 tviewPrisonHouse.AllowDrop = True
             Else
@@ -285,7 +285,7 @@ Public Class frmPrisonHouseExplorer
     ''' </summary>
     ''' <param name="RoomId"></param>
     ''' <remarks>pokud AddMode False pak předchozí položky seznamu jsou smazány</remarks>
-    Private Function LoadaAllPrisonOfRoom(ByVal RoomId As Int32, Optional ByVal AddMode As Boolean = False) As Int32
+    Private Function LoadAllPrisonOfRoom(ByVal RoomId As Int32, Optional ByVal AddMode As Boolean = False) As Int32
         Dim xRec As ADODB.Recordset
 
         'WARNING v tomto SELECT mohou za určitých okolností zůstat neodhaleni vězni, kteří jsou na odděleních, která nemají vyplněného
@@ -321,9 +321,9 @@ Public Class frmPrisonHouseExplorer
                     ' The photo list is rebuilt only when the room has records. After that,
                     ' "nofoto" is always the first image.
                     imgListPersonFoto.Images.Clear()
-                    ' Thumbnails are 48 by 48 to match imgListPersonFoto.ImageSize. SsS only
+                    ' Thumbnails are 48 by 48 to match imgListPersonFoto.ImageSize. ThumbnailAbort only
                     ' supplies the abort callback that the call requires.
-                    imgListPersonFoto.Images.Add("nofoto", VISitorApp.GetNoImage().DtbImgImage.GetThumbnailImage(48, 48, New System.Drawing.Image.GetThumbnailImageAbort(AddressOf SsS), New IntPtr()))
+                    imgListPersonFoto.Images.Add("nofoto", VISitorApp.GetNoImage().DtbImgImage.GetThumbnailImage(48, 48, New System.Drawing.Image.GetThumbnailImageAbort(AddressOf ThumbnailAbort), New IntPtr()))
                 End If
 
                 'if prison has photo then add foto
@@ -332,7 +332,7 @@ Public Class frmPrisonHouseExplorer
                 If xprfots.PrisonFotosCount > 0 Then
                     ' Each photo is keyed by the prisoner's "PRid=" string, the same string used
                     ' as the list item key.
-                    imgListPersonFoto.Images.Add(cPrisonTAG & xRec1.Fields.Item("idPrison").Value, xprfots.MainPrisonFoto.Foto.DtbImgImage.GetThumbnailImage(48, 48, New System.Drawing.Image.GetThumbnailImageAbort(AddressOf SsS), New IntPtr()))
+                    imgListPersonFoto.Images.Add(cPrisonTAG & xRec1.Fields.Item("idPrison").Value, xprfots.MainPrisonFoto.Foto.DtbImgImage.GetThumbnailImage(48, 48, New System.Drawing.Image.GetThumbnailImageAbort(AddressOf ThumbnailAbort), New IntPtr()))
                     xListViewItem.ImageIndex = imgListPersonFoto.Images.IndexOfKey(cPrisonTAG & xRec1.Fields.Item("idPrison").Value)
                 Else
                     xListViewItem.ImageIndex = imgListPersonFoto.Images.IndexOfKey("nofoto")
@@ -354,7 +354,7 @@ Public Class frmPrisonHouseExplorer
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function SsS() As Boolean
+    Private Function ThumbnailAbort() As Boolean
         Return False
     End Function
 
@@ -449,7 +449,7 @@ Public Class frmPrisonHouseExplorer
 
         Dim xListViewItem As ListViewItem
 
-        ' Image index 3 is the prisoner icon. In room view LoadaAllPrisonOfRoom then replaces it
+        ' Image index 3 is the prisoner icon. In room view LoadAllPrisonOfRoom then replaces it
         ' with a photo index.
         xListViewItem = LiVi.Items.Add(cPrisonTAG & flds.Item("idPrison").Value, flds.Item("tmpName").Value, 3)
         'v tagu ListItem si schova ID seznamu a to načtené přímo v SELECTU
@@ -773,7 +773,7 @@ Public Class frmPrisonHouseExplorer
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tviewPriosonHouse_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tviewPrisonHouse.DragDrop
+    Private Sub tviewPrisonHouse_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tviewPrisonHouse.DragDrop
 
         Dim TargetNode As TreeNode
         Dim xPerson As clsPrison
@@ -859,7 +859,7 @@ Public Class frmPrisonHouseExplorer
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tviewPriosonHouse_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tviewPrisonHouse.DragEnter
+    Private Sub tviewPrisonHouse_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tviewPrisonHouse.DragEnter
         ' Every drag is accepted at this point. DragDrop checks whether the data and the target
         ' fit and ignores any other combination.
         e.Effect = DragDropEffects.Move
@@ -872,7 +872,7 @@ Public Class frmPrisonHouseExplorer
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tviewPriosonHouse_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tviewPrisonHouse.DragOver
+    Private Sub tviewPrisonHouse_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles tviewPrisonHouse.DragOver
 
         'sender is a TREEVIEW object
         'e is a DragEventsArgs object
@@ -892,7 +892,7 @@ Public Class frmPrisonHouseExplorer
 
     End Sub
 
-    Private Sub tviewPriosonHouse_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles tviewPrisonHouse.ItemDrag
+    Private Sub tviewPrisonHouse_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles tviewPrisonHouse.ItemDrag
         ' Check for Left button and if TAG is TypeOf Seznam
 
         Dim xRoom As clsPrisonRoom

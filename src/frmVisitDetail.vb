@@ -60,7 +60,7 @@ Public Class frmVisitDetail
             lblVisitsStatus.Text = .VisitStatus.VisitStatusName
             'tisk navstevenky    
             If .VisitPrinted Then
-                lblPrintReport.Text = "Vytisntuta " & .VisiPrintedtWhen.ToString("d")
+                lblPrintReport.Text = "Vytisntuta " & .VisitPrintedWhen.ToString("d")
             Else
                 lblPrintReport.Text = "zatím netisknuta"
             End If

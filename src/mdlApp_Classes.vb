@@ -109,7 +109,7 @@ Public Class clsCountry
             Return lkStatId
         End Get
     End Property
-    ReadOnly Property CountrName() As String
+    ReadOnly Property CountryName() As String
         Get
             Return lkStatName
         End Get
@@ -354,7 +354,7 @@ Public Class clsDtbImage
             Return Nothing
         End If
     End Function
-    ReadOnly Property DtbImgNotoaded() As Boolean
+    ReadOnly Property DtbImgNotLoaded() As Boolean
         Get
             Return lkImgNotLoaded
         End Get
@@ -469,16 +469,16 @@ Public Class clsFotoType
     End Sub
     Public Sub New(ByVal pt As clsPersonRole)
         'vytvoreni z cilove osoby
-        LoadData(GetDefaultPohoTypeForpersonRole(pt))
+        LoadData(GetDefaultPhotoTypeForPersonRole(pt))
     End Sub
-    Private Function GetDefaultPohoTypeForpersonRole(ByVal PrsRole As clsPersonRole) As Integer
+    Private Function GetDefaultPhotoTypeForPersonRole(ByVal PrsRole As clsPersonRole) As Integer
         'nacte defualt nacitany systemovy typ fotografie pro danou roli osoby
         Dim MyRS As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT iPhotoTypes.iPhotoType " &
                                                                         "FROM iPhotoTypes " &
                                                                         "WHERE (((iPhotoTypes.Level)=1) AND ((iPhotoTypes.PersonRole)=" & PrsRole.PersonRoleId & "));")
         ' The Level=1 row is the role's default type. When there are several, the first one read
         ' is used; when there are none, type 1 is the fallback.
-        If MyRS.RecordCount = 0 Then GetDefaultPohoTypeForpersonRole = 1 Else GetDefaultPohoTypeForpersonRole = Convert.ToInt32(MyRS.Fields("iPhotoType").Value)
+        If MyRS.RecordCount = 0 Then GetDefaultPhotoTypeForPersonRole = 1 Else GetDefaultPhotoTypeForPersonRole = Convert.ToInt32(MyRS.Fields("iPhotoType").Value)
         MyRS.Close()
     End Function
     Private Sub LoadData(ByVal id As Integer)
@@ -529,7 +529,7 @@ Public Class clsArmed
                 lkArmedId = id
                 lkArmedName = .Fields("Hodnost").Value & ""
                 lkArmedShort = .Fields("Shortcut").Value & ""
-                ' Level 0 means an unspecified rank (see UnspecictedArmed).
+                ' Level 0 means an unspecified rank (see UnspecifiedArmed).
                 lkArmedLevel = .Fields("Level").Value
                 lkIsArmed = .Fields("IsArmed").Value
                 'urceni sluzebni hodnosti
@@ -554,7 +554,7 @@ Public Class clsArmed
             Return lkArmedLevel
         End Get
     End Property
-    ReadOnly Property UnspecictedArmed() As Boolean
+    ReadOnly Property UnspecifiedArmed() As Boolean
         Get
             Return lkArmedLevel = 0
         End Get

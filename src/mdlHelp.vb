@@ -44,7 +44,7 @@ Module mdlHelp
     End Function
 
 
-    Public Sub ShowHelpFormForm(frm As Form)
+    Public Sub ShowHelpForForm(frm As Form)
         Dim good As Integer = 0
         If frm IsNot Nothing Then good = getTopicOfForm(frm)
         ' A missing form, a missing row or a null topic all lead to general help.

@@ -64,7 +64,7 @@ Module mdlRunModules
     Private Function AskForVisitDay(ByVal title As String) As clsVisitDay
         Dim den As String = InputBox("Datum dne návštěv:", title, Format(Today, "d"))
         If Not IsDate(den) Then Return Nothing
-        Dim id As Integer = VISitorApp.GetVisitDaIdByDate(CDate(den))
+        Dim id As Integer = VISitorApp.GetVisitDayIdByDate(CDate(den))
         If id = 0 Then Return Nothing
         Return New clsVisitDay(id)
     End Function

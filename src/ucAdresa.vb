@@ -56,7 +56,7 @@ Public Class ucAdresa
                 lblStreet.Text = .AdressStreet.StreetName & " " & .HouseNumber
                 lblTown.Text = .AdressTown.TownName
                 lblPSC.Text = .AdressPSC
-                lblCountry.Text = .AdressCountry.CountrName
+                lblCountry.Text = .AdressCountry.CountryName
             End With
         End If
     End Sub

@@ -39,10 +39,10 @@ Public Class ucMarqueOfPrisonFotos
         End Set
     End Property
 
-    Public Event UserCklickOnImage(ByVal img As clsPrisonFoto)
+    Public Event UserClickOnImage(ByVal img As clsPrisonFoto)
 
     Public Sub FotoClick(ByVal img As clsPrisonFoto)
-        RaiseEvent UserCklickOnImage(img)
+        RaiseEvent UserClickOnImage(img)
     End Sub
 
     Private Sub btnToTheRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnToTheRight.Click

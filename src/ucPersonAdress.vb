@@ -118,7 +118,7 @@ Public Class ucPersonAdress
             With lkAdressOfPerson.PersonAdress
                 lblStreet.Text = .AdressStreet.StreetName & " " & .HouseNumber
                 lblTown.Text = .AdressPSC & " " & .AdressTown.TownName
-                lblCountry.Text = .AdressCountry.CountrName
+                lblCountry.Text = .AdressCountry.CountryName
             End With
             For i As Integer = 0 To lkAdresses.AdressOfPersonCount - 1
                 If lkAdresses.AdressOfPerson(i).PersonAdressId = lkAdressOfPerson.PersonAdressId Then

@@ -2,7 +2,7 @@ Imports VISitor.mdlApp
 
 Public Class ucPrisonFoto
     Private Structure ButtonStatus
-        Public ButtonVisble As Boolean
+        Public ButtonVisible As Boolean
         Public ButtonEnable As Boolean
     End Structure
 
@@ -31,10 +31,10 @@ Public Class ucPrisonFoto
         Call LoadFotoTypeToCombo(Me.cboxFotoType)
         If pf Is Nothing = False Then
             pf.Foto.LoadToPictureBox(Me.pboxPrisonFoto)
-            gboxprisonFoto.Text = pf.Prison.PrisonName & " - " & pf.PrisoFotoType.FotoTypeName
-            Me.cboxFotoType.Text = pf.PrisoFotoType.FotoTypeName
+            gboxprisonFoto.Text = pf.Prison.PrisonName & " - " & pf.PrisonFotoType.FotoTypeName
+            Me.cboxFotoType.Text = pf.PrisonFotoType.FotoTypeName
             Me.checkMainPrisonFoto.Checked = pf.IsMainPrisonFoto
-            Me.cboxFotoType.Text = pf.PrisoFotoType.FotoTypeName
+            Me.cboxFotoType.Text = pf.PrisonFotoType.FotoTypeName
 
             lkPrisonFoto = pf
             ' New photos are added to this prison, so it always follows the loaded photo.
@@ -42,13 +42,13 @@ Public Class ucPrisonFoto
 
             ' The stored button states are reapplied here because an empty load or a delete
             ' disables Replace and Remove directly.
-            btnReplace.Visible = lkBtnReplace.ButtonVisble
+            btnReplace.Visible = lkBtnReplace.ButtonVisible
             btnReplace.Enabled = lkBtnReplace.ButtonEnable
 
-            btnRemove.Visible = lkBtnRemove.ButtonVisble
+            btnRemove.Visible = lkBtnRemove.ButtonVisible
             btnRemove.Enabled = lkBtnRemove.ButtonEnable
 
-            btnNew.Visible = lkBtnNew.ButtonVisble
+            btnNew.Visible = lkBtnNew.ButtonVisible
             btnNew.Enabled = lkBtnNew.ButtonEnable
         Else
             btnReplace.Enabled = False
@@ -125,14 +125,14 @@ Public Class ucPrisonFoto
             Call ReLoadData()
         End If
     End Sub
-    Public WriteOnly Property AllButtnonsVisible() As Boolean
+    Public WriteOnly Property AllButtonsVisible() As Boolean
         Set(ByVal value As Boolean)
             RemoveButtonVisible = value
             ReplaceButtonVisible = value
             NewButtonVisible = value
         End Set
     End Property
-    Public WriteOnly Property AllButtnonsEnable() As Boolean
+    Public WriteOnly Property AllButtonsEnable() As Boolean
         Set(ByVal value As Boolean)
             RemoveButtonEnable = value
             ReplaceButtonEnable = value
@@ -146,20 +146,20 @@ Public Class ucPrisonFoto
     ''' </summary>
     Public Property ReplaceButtonVisible() As Boolean
         Get
-            Return lkBtnReplace.ButtonVisble
+            Return lkBtnReplace.ButtonVisible
         End Get
         Set(ByVal value As Boolean)
-            lkBtnReplace.ButtonVisble = value
+            lkBtnReplace.ButtonVisible = value
             btnReplace.Visible = value
 
         End Set
     End Property
     Public Property NewButtonVisible() As Boolean
         Get
-            Return lkBtnNew.ButtonVisble
+            Return lkBtnNew.ButtonVisible
         End Get
         Set(ByVal value As Boolean)
-            lkBtnNew.ButtonVisble = value
+            lkBtnNew.ButtonVisible = value
             btnNew.Visible = value
 
         End Set
@@ -176,10 +176,10 @@ Public Class ucPrisonFoto
     End Property
     Public Property RemoveButtonVisible() As Boolean
         Get
-            Return lkBtnRemove.ButtonVisble
+            Return lkBtnRemove.ButtonVisible
         End Get
         Set(ByVal value As Boolean)
-            lkBtnRemove.ButtonVisble = value
+            lkBtnRemove.ButtonVisible = value
             btnRemove.Visible = value
         End Set
     End Property
@@ -255,7 +255,7 @@ Public Class ucPrisonFoto
 
     Private Sub cboxFotoType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboxFotoType.SelectedIndexChanged
         If lkLoading = False AndAlso lkPrisonFoto IsNot Nothing Then
-            lkPrisonFoto.PrisoFotoType = CType(cboxFotoType.SelectedItem, clsFotoType)
+            lkPrisonFoto.PrisonFotoType = CType(cboxFotoType.SelectedItem, clsFotoType)
         End If
     End Sub
 End Class

@@ -11,7 +11,7 @@ Public Class ucPrisonFotoView
             .Foto.LoadToPictureBox(pboxPrisonFoto)
 
 
-            Me.lblFotoType.Text = pf.PrisoFotoType.FotoTypeName
+            Me.lblFotoType.Text = pf.PrisonFotoType.FotoTypeName
 
             Me.lblMIsMainFoto.Text = IIf(pf.IsMainPrisonFoto = True, "hlavní", "")
 

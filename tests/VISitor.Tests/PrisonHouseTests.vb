@@ -221,7 +221,7 @@ Public Class PrisonHouseTests
         Dim first As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
         Dim second As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
         second.IsMainPrisonFoto = True
-        first.PrisoFotoType = New clsFotoType(2)
+        first.PrisonFotoType = New clsFotoType(2)
         Dim fotos As clsPrisonFotos = New clsPrison(prs.PrisonId).PrisonFotos
         Assert.Equal(second.PrisonFotoId, fotos.MainPrisonFoto.PrisonFotoId)
         Assert.Equal(2, New clsPrisonFoto(first.PrisonFotoId).PrisonFotoTypeID)

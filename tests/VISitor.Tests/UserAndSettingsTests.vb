@@ -111,22 +111,22 @@ Public Class UserAndSettingsTests
     <Fact>
     Public Sub DatabaseTickedAsDefaultIsUsedAtTheNextStart()
         OpenFreshApp()
-        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatbaseName, ".second.mdb")
-        IO.File.Copy(VISitorApp.MyDtb.DatbaseName, second)
+        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatabaseName, ".second.mdb")
+        IO.File.Copy(VISitorApp.MyDtb.DatabaseName, second)
         Dim index As Integer = VISitorApp.MyDtb.DtbSrc.WinReg.SaveDatabaseName(second)
         Dim frm As New frmSourceDatabase
         frm.Show()
         frm.lboxDtbs.SetItemChecked(index, True)
         frm.Close()
-        Assert.Equal(second, New clsApp().MyDtb.DatbaseName)
+        Assert.Equal(second, New clsApp().MyDtb.DatabaseName)
     End Sub
 
     <Fact>
     Public Sub RemovingAnEntryBeforeTheDefaultDatabaseKeepsTheDefaultOnItsFile()
         OpenFreshApp()
         Dim winReg As clsWinRegOfApp = VISitorApp.MyDtb.DtbSrc.WinReg
-        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatbaseName, ".second.mdb")
-        IO.File.Copy(VISitorApp.MyDtb.DatbaseName, second)
+        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatabaseName, ".second.mdb")
+        IO.File.Copy(VISitorApp.MyDtb.DatabaseName, second)
         winReg.SaveDatabaseNameAndSetAsDefault(second)
         Dim frm As New frmSourceDatabase
         frm.Show()

@@ -36,7 +36,7 @@ Public Class VisitTests
     <Fact>
     Public Sub PersonWithoutFirstNameIsNotCreated()
         OpenFreshApp()
-        Dim frm As New frmAddNewPerson With {.ShowValidatationErrorMessage = False}
+        Dim frm As New frmAddNewPerson With {.ShowValidationErrorMessage = False}
         frm.Show()
         frm.txtSurname.Text = "Nováková"
         frm.btnSave.PerformClick()
@@ -207,7 +207,7 @@ Public Class VisitTests
         frm.btnSave.PerformClick()
         frm.Close()
         Assert.Null(frm.VisitDay)
-        Assert.Equal(0, VISitorApp.GetVisitDaIdByDate(Today.AddDays(-1)))
+        Assert.Equal(0, VISitorApp.GetVisitDayIdByDate(Today.AddDays(-1)))
     End Sub
 
     ''' <summary>
@@ -241,7 +241,7 @@ Public Class VisitTests
         ' Disposed while its owner is open: Mono's finalizer fails on a dialog whose owner is gone.
         dlg.Dispose()
         frm.Close()
-        Dim day As New clsVisitDay(VISitorApp.GetVisitDaIdByDate(Today.AddDays(8)))
+        Dim day As New clsVisitDay(VISitorApp.GetVisitDayIdByDate(Today.AddDays(8)))
         Assert.Equal(day.VisitDayId, frm.CurrentVisitDay.VisitDayId)
         Assert.Equal(day.VisitDayName, frm.cboxVisitDay.Text)
         Assert.Equal("Návštěvy (krátké návštěvy (60 minut)) výkon trestu, vedoucí: ?", frm.lblVisitDayInfo.Text)
@@ -390,7 +390,7 @@ Public Class VisitTests
         Dim printed As New clsVisit(visit.VisitId)
         Assert.True(printed.VisitPrinted)
         Assert.Equal(1, printed.VisitPrintedBy.UserId)
-        Assert.Equal(Today, printed.VisiPrintedtWhen.Date)
+        Assert.Equal(Today, printed.VisitPrintedWhen.Date)
         Assert.Equal("Vytisntuta " & Today.ToString("d"), New frmVisitDetail With {.Visit = printed}.lblPrintReport.Text)
     End Sub
 
