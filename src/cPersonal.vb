@@ -110,7 +110,7 @@ Public Class clsTitul
     Private lkPositionDesc As String
     Private lkPosIsBeforeOfName As Boolean
     Private lkThisIsNoTitul As Boolean
-    Private lkPositonId As Integer
+    Private lkPositionId As Integer
 
 
     ''' <summary>
@@ -141,7 +141,7 @@ Public Class clsTitul
                 lkPositionDesc = .Fields("PositionDescription").Value & ""
                 lkPosIsBeforeOfName = .Fields("AtStart").Value
                 lkThisIsNoTitul = .Fields("IsNone").Value
-                lkPositonId = Convert.ToInt32(.Fields("TitulPositonId").Value)
+                lkPositionId = Convert.ToInt32(.Fields("TitulPositonId").Value)
             End With
         End If
 
@@ -196,12 +196,12 @@ Public Class clsTitul
     ''' Titul must not be Nothing.
     ''' </summary>
     Function IsSameTitulPosition(ByVal Titul As clsTitul) As Boolean
-        Return Me.lkPositonId = Titul.PositionId
+        Return Me.lkPositionId = Titul.PositionId
     End Function
 
     ReadOnly Property PositionId() As Integer
         Get
-            Return Me.lkPositonId
+            Return Me.lkPositionId
         End Get
     End Property
 

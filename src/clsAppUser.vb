@@ -3,7 +3,7 @@ Public Class clsActivityOfUser
     Private lkUserActivityName As String
     Private lkParentActivityGroup As clsGroupsOfActivity
     Property lkActivityDescription As String
-    Private lkAcitvityIconIndex As Integer
+    Private lkActivityIconIndex As Integer
     Private lkIsUserOperation As Boolean
 
     Public Sub New(ByVal id As Integer)
@@ -19,7 +19,7 @@ Public Class clsActivityOfUser
                 lkUserActivityName = .Fields("Activity").Value & ""
                 lkActivityDescription = .Fields("Popis").Value & ""
 
-                lkAcitvityIconIndex = Convert.ToInt32(.Fields("IconIdx").Value)
+                lkActivityIconIndex = Convert.ToInt32(.Fields("IconIdx").Value)
                 lkIsUserOperation = .Fields("IsUserOperation").Value
                 lkParentActivityGroup = New clsGroupsOfActivity(Convert.ToInt32(.Fields("ActivityGroup").Value))
 
@@ -60,7 +60,7 @@ Public Class clsActivityOfUser
     End Property
     ReadOnly Property ActivityIconIndex() As Integer
         Get
-            Return lkAcitvityIconIndex
+            Return lkActivityIconIndex
         End Get
 
     End Property
@@ -508,9 +508,9 @@ Public Class clsUserRole
     End Property
     Private Sub LoadActivities()
 
-        Static lkloade As Boolean
+        Static lkLoaded As Boolean
 
-        If Not lkloade Then
+        If Not lkLoaded Then
             Dim useractivity As clsActivityOfUser
             Dim usaccti As New ArrayList
             lkActivities = New ArrayList
@@ -534,7 +534,7 @@ Public Class clsUserRole
 
                     End If
                     .Close()
-                    lkloade = True
+                    lkLoaded = True
                 End With
                 If usaccti.Count > 0 Then
                     lkGActivities = New ArrayList

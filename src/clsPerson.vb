@@ -7,7 +7,7 @@ Public Class clsPerson
 
 
     Private lkDataHaveBeenChanged As Boolean = False
-    Private lkDonsAutoSaving As Boolean = False
+    Private lkDontAutoSaving As Boolean = False
     Private lkPersonNotFound As Boolean = False
     '#####################################################################
     Private lkPersonId As Integer
@@ -269,10 +269,10 @@ Public Class clsPerson
     End Function
     Public Property DontAutoSaving() As Boolean
         Get
-            Return lkDonsAutoSaving
+            Return lkDontAutoSaving
         End Get
         Set(ByVal value As Boolean)
-            lkDonsAutoSaving = value
+            lkDontAutoSaving = value
         End Set
     End Property
     ReadOnly Property AllFotos() As clsPersonFotos

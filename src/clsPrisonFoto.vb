@@ -29,7 +29,7 @@ Public Class clsPrisonFoto
     ''' </summary>
     Public Sub New(ByVal flds As ADODB.Fields)
         MyBase.New()
-        lkPrisoFotoID = Convert.ToInt32(flds("idPrisonPhoto").Value)
+        lkPrisonFotoID = Convert.ToInt32(flds("idPrisonPhoto").Value)
         lkPrisonID = Convert.ToInt32(flds("PrisonId").Value)
         lkFotoID = Convert.ToInt32(flds("PhotoId").Value)
         lkPrisonFotoTypeID = Convert.ToInt32(flds("PhotoType").Value)
@@ -38,7 +38,7 @@ Public Class clsPrisonFoto
     End Sub
 
     Private Sub SaveData()
-        With VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblPrisonPhotos.* FROM pev_tblPrisonPhotos WHERE (((pev_tblPrisonPhotos.idPrisonPhoto)=" & lkPrisoFotoID & "));")
+        With VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblPrisonPhotos.* FROM pev_tblPrisonPhotos WHERE (((pev_tblPrisonPhotos.idPrisonPhoto)=" & lkPrisonFotoID & "));")
             ' When no row exists for the current id (0 for a new photo), a row is inserted. Added
             ' and AddedBy are set only on insert.
             If .RecordCount = 0 Then
@@ -55,8 +55,8 @@ Public Class clsPrisonFoto
             .Update()
             ' The generated idPrisonPhoto is taken only after a successful insert of a new photo.
             ' An existing id is never replaced.
-            If Err.Number = 0 And lkPrisoFotoID = 0 Then
-                lkPrisoFotoID = Convert.ToInt32(.Fields("idPrisonPhoto").Value)
+            If Err.Number = 0 And lkPrisonFotoID = 0 Then
+                lkPrisonFotoID = Convert.ToInt32(.Fields("idPrisonPhoto").Value)
             End If
             .Close()
         End With
@@ -65,7 +65,7 @@ Public Class clsPrisonFoto
     Private Sub LoadData(ByVal id As Integer)
         With VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblPrisonPhotos.PhotoType, pev_tblPrisonPhotos.PrisonId, pev_tblPrisonPhotos.PhotoId, pev_tblPrisonPhotos.IsMainPhoto, pev_tblPrisonPhotos.UseAsMiniPhoto, pev_tblPrisonPhotos.Added, pev_tblPrisonPhotos.AddedBy FROM pev_tblPrisonPhotos WHERE (((pev_tblPrisonPhotos.idPrisonPhoto)=" & id & "));")
             If .RecordCount > 0 Then
-                lkPrisoFotoID = id
+                lkPrisonFotoID = id
                 lkPrisonID = Convert.ToInt32(.Fields("PrisonId").Value)
                 lkFotoID = Convert.ToInt32(.Fields("PhotoId").Value)
                 lkPrisonFotoTypeID = Convert.ToInt32(.Fields("PhotoType").Value)
@@ -78,10 +78,10 @@ Public Class clsPrisonFoto
 
 
 #Region "properties"
-    Private lkPrisoFotoID As Int32
+    Private lkPrisonFotoID As Int32
     Public ReadOnly Property PrisonFotoId() As Integer
         Get
-            Return lkPrisoFotoID
+            Return lkPrisonFotoID
         End Get
     End Property
 
@@ -192,7 +192,7 @@ Public Class clsPrisonFoto
     Public Function RemovePrisonFoto() As Boolean
         ' Returns True only when a matching row existed and Delete raised no error. With no
         ' matching row it returns False.
-        With VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblPrisonPhotos.idPrisonPhoto FROM pev_tblPrisonPhotos WHERE (((pev_tblPrisonPhotos.idPrisonPhoto)=" & lkPrisoFotoID & "));")
+        With VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblPrisonPhotos.idPrisonPhoto FROM pev_tblPrisonPhotos WHERE (((pev_tblPrisonPhotos.idPrisonPhoto)=" & lkPrisonFotoID & "));")
             If .RecordCount > 0 Then
                 On Error Resume Next
                 .Delete()

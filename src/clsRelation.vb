@@ -3,7 +3,7 @@
 ''' RelationName.
 ''' </summary>
 Public Class clsRelation
-    Dim lkRealtionShipId As Integer
+    Dim lkRelationShipId As Integer
     Dim lkRelationShipName As String
     Dim lkInverzeRelationShipId As Integer
 
@@ -18,7 +18,7 @@ Public Class clsRelation
 
         With Rs
             If .RecordCount > 0 Then
-                lkRealtionShipId = id
+                lkRelationShipId = id
                 lkRelationShipName = .Fields("xWord").Value & ""
                 ' Convert.ToInt32 throws on DBNull, so every relation row needs ReverseRelation
                 ' filled in.
@@ -32,7 +32,7 @@ Public Class clsRelation
 
     Public ReadOnly Property RelationShipId As Integer
         Get
-            Return Me.lkRealtionShipId
+            Return Me.lkRelationShipId
         End Get
     End Property
 

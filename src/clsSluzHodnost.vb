@@ -3,7 +3,7 @@ Imports VISitor.mdlApp
 Public Class clsSluzHodnost
     Private lkSluzHodnId As Integer
     Private lkSluzHodnName As String
-    Private lkSlutHodnLevel As Integer
+    Private lkSluzHodnLevel As Integer
 
     Public Sub New(ByVal id As Integer)
         LoadData(id)
@@ -26,7 +26,7 @@ Public Class clsSluzHodnost
                 lkSluzHodnName = .Fields("SluzHodn").Value & ""
 
                 'Uroven hodnesti 1 az n
-                lkSlutHodnLevel = CInt(.Fields("Level").Value)
+                lkSluzHodnLevel = CInt(.Fields("Level").Value)
 
             End If
             ' Because errors are skipped, Close still runs after a failed field read.
@@ -50,7 +50,7 @@ Public Class clsSluzHodnost
 
     Public ReadOnly Property SluzHodnLevel() As Integer
         Get
-            Return lkSlutHodnLevel
+            Return lkSluzHodnLevel
         End Get
 
     End Property

@@ -9,7 +9,7 @@ Public Class clsVISitorDtb
     Private Enum eDatabaseType
         dtbUnknow
         dtbAccess
-        dtbSQLSqrver
+        dtbSQLServer
     End Enum
     Private WithEvents lkDtbSrc As New clsDtbSrc
     Private dtb As Connection
@@ -33,7 +33,7 @@ Public Class clsVISitorDtb
                 lkZnakHvezdicka = "%"
                 lkZnakOtaznik = "_"
                 lkZnakKrizek = "#"
-            Case eDatabaseType.dtbSQLSqrver
+            Case eDatabaseType.dtbSQLServer
                 lkZnakHvezdicka = "%"
                 lkZnakOtaznik = "_"
                 lkZnakKrizek = ""

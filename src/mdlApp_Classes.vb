@@ -434,8 +434,8 @@ Public Class clsDtbImage
         lkFotoType = imgFotoType
         SaveData()
     End Sub
-    Public Sub SetData(ByVal imgDesription As String, ByVal imgTag As String)
-        lkImgDescription = imgDesription
+    Public Sub SetData(ByVal imgDescription As String, ByVal imgTag As String)
+        lkImgDescription = imgDescription
         lkImgTag = imgTag
         SaveData()
     End Sub

@@ -3,7 +3,7 @@ Imports System.IO
 
 
 Module mdlHelp
-    Private Const cHelpFilelName As String = "visitorhelp.chm"
+    Private Const cHelpFileName As String = "visitorhelp.chm"
 
     Private Const HH_DISPLAY_TOPIC = &H0
     Private Const HH_HELP_CONTEXT = &HF
@@ -40,7 +40,7 @@ Module mdlHelp
     End Function
 
     Private Function getHelpFile() As String
-        Return FileIO.FileSystem.CombinePath(My.Application.Info.DirectoryPath, cHelpFilelName)
+        Return FileIO.FileSystem.CombinePath(My.Application.Info.DirectoryPath, cHelpFileName)
     End Function
 
 

@@ -42,7 +42,7 @@ Public Class ucntrSearchPerson
     ''' One entry per search. Each entry is an ArrayList of sSearchConfiguration, one per non-label
     ''' control in the panels visible at that time.
     ''' </summary>
-    Private lkSearcHistory As New ArrayList
+    Private lkSearchHistory As New ArrayList
 
     Private lkLastSQL As String
     Private lkValidatingErrorMessage As String
@@ -401,7 +401,7 @@ Public Class ucntrSearchPerson
     Private Sub SearchNow()
         SaveThisSearch2History()
         'Set Default Position to History Index
-        lkHistoryIndex = lkSearcHistory.Count - 1
+        lkHistoryIndex = lkSearchHistory.Count - 1
         ChangeButtonLoadParamsStatus()
         DoSearch()
     End Sub
@@ -503,7 +503,7 @@ Public Class ucntrSearchPerson
                 Next
             End If
         Next
-        lkSearcHistory.Add(ctrls)
+        lkSearchHistory.Add(ctrls)
     End Sub
 
     'Vraci naposled pouzyty SQL prikaz odesany na DB pro zjistovani ID osob dle podminky
@@ -641,12 +641,12 @@ Public Class ucntrSearchPerson
         End Select
 
         Select Case lkHistoryIndex
-            Case Is > lkSearcHistory.Count - 2
+            Case Is > lkSearchHistory.Count - 2
                 btnLoadNextParam.Visible = False
                 btnLoadNextParam.Text = ">>"
             Case Else
                 btnLoadNextParam.Visible = True
-                btnLoadNextParam.Text = (lkSearcHistory.Count - lkHistoryIndex - 1) & " >>"
+                btnLoadNextParam.Text = (lkSearchHistory.Count - lkHistoryIndex - 1) & " >>"
         End Select
     End Sub
 
@@ -654,7 +654,7 @@ Public Class ucntrSearchPerson
         Dim less As Boolean
         ' An index outside the history is ignored and leaves the controls unchanged.
         less = idx >= 0 And
-        idx < lkSearcHistory.Count
+        idx < lkSearchHistory.Count
         If less Then
             lkHistoryIndex = idx
         Else
@@ -663,7 +663,7 @@ Public Class ucntrSearchPerson
 
         ChangeButtonLoadParamsStatus()
 
-        Dim params As ArrayList = lkSearcHistory(idx)
+        Dim params As ArrayList = lkSearchHistory(idx)
         Dim p As sSearchConfiguration
 
         ' Clearing first means controls whose entry is not flagged end up empty rather than
