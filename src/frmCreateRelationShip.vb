@@ -93,7 +93,7 @@ Public Class frmCreateRelationShip
         If ValidateData() Then
             ' ValidateData has already ensured the prison, person and selected relation type are
             ' non-null, so these casts and dereferences run only on a complete selection.
-            lkRelationShip = New clsRelationShip(CType(lkPrison.PersonOfPrison, clsPerson), _
+            lkRelationShip = New clsRelationShip(lkPrison.PersonOfPrison, _
                                                  lkPerson, _
                                                  CType(cboxRelationShips.SelectedItem, clsRelation), _
                                                  True)

@@ -301,9 +301,7 @@ Public Class frmNewVisit
     End Sub
 
     Private Function ValidateFormData() As Boolean
-        Dim bret As Boolean = True
-
-        Return bret
+        Return True
     End Function
 
     Private Function ValidateVisitDayData() As Boolean
