@@ -76,7 +76,7 @@ Public Class clsSex
     '#### 1 = neuvedeno
     Public ReadOnly Property IsNotDefined() As Boolean
         Get
-            Return lkSexId = 1
+            Return lkSexId = eSexTypes.estNeurceno
         End Get
     End Property
 

@@ -62,7 +62,7 @@ Public Class clsApp
     ''' Nastavení minimální délky hesla uživatele
     ''' </summary>
     ''' <remarks>Hodnota 0 zastavuje nastavení omezení velikosti hesla</remarks>
-    Private lkMinimalPassLen As Integer = 5
+    Private lkMinimalPassLen As Integer = cMinimalUserPassWordLenght
     ''' <summary>
     ''' Výchozí země bydliště
     ''' </summary>

@@ -366,7 +366,7 @@ Public Class clsVisit
     ''' single save.
     ''' </summary>
     Public Sub CancelVisit(ByVal Reason As String)
-        lkVisitStatus = New clsVisitStatus(5)
+        lkVisitStatus = New clsVisitStatus(clsVisitStatus.eVisitStatus.evsZrusena)
         lkCanceledBy = VISitorApp.CurrentAppUser
         lkCancelReason = Reason
         SaveData()
@@ -519,7 +519,7 @@ Public Class clsVisit
         SaveData()
         ' Only a visit whose status id is 1 moves to evsCekaNaRealizaci after printing. Any
         ' other status is left as it is.
-        If lkVisitStatus.VisitStatusId = 1 Then SetVisitStatus(clsVisitStatus.eVisitStatus.evsCekaNaRealizaci)
+        If lkVisitStatus.VisitStatusId = clsVisitStatus.eVisitStatus.evsPredNaplanovanim Then SetVisitStatus(clsVisitStatus.eVisitStatus.evsCekaNaRealizaci)
     End Sub
 
     Public Function ShowFormWithVisitInformation(ByVal owner As System.Windows.Forms.IWin32Window) As Boolean

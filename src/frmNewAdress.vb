@@ -10,20 +10,20 @@ Public Class frmNewAdress
     Private Function ValidateData() As Boolean
         ValidateData = False
         If txtHouseNbr.Text.Length = 0 Then
-            UcErrIcon1.ShowErrIcon("Je nutné zadat číslo domu.", txtHouseNbr, 5)
+            UcErrIcon1.ShowErrIcon("Je nutné zadat číslo domu.", txtHouseNbr, cTimeToShowErrIcon)
             Exit Function
         End If
         ' Only the length is checked, not that the characters are digits.
         If txtPSC.Text.Length <> 5 Then
-            UcErrIcon1.ShowErrIcon("Poštovní směrovací číslo je povinný údaj", txtPSC, 5)
+            UcErrIcon1.ShowErrIcon("Poštovní směrovací číslo je povinný údaj", txtPSC, cTimeToShowErrIcon)
             Exit Function
         End If
         If txtStreet.Text.Length = 0 Then
-            UcErrIcon1.ShowErrIcon("Schází název ulice", txtStreet, 5)
+            UcErrIcon1.ShowErrIcon("Schází název ulice", txtStreet, cTimeToShowErrIcon)
             Exit Function
         End If
         If txtTown.Text.Length = 0 Then
-            UcErrIcon1.ShowErrIcon("Zadejte název města", txtTown, 5)
+            UcErrIcon1.ShowErrIcon("Zadejte název města", txtTown, cTimeToShowErrIcon)
             Exit Function
         End If
         ValidateData = True

@@ -51,24 +51,24 @@ Public Class frmUserPassword
         ' failure, so only one error shows and the dialog stays open.
         If checEnabledPasswordEdit.Checked Then
             If txtOldPassWord.Text.Length = 0 Then
-                UcErrIcon1.ShowErrIcon("Je nutno zadat původní uživatelské heslo.", txtOldPassWord, 5)
+                UcErrIcon1.ShowErrIcon("Je nutno zadat původní uživatelské heslo.", txtOldPassWord, cTimeToShowErrIcon)
 
             ElseIf Not lkUser.IsValidPassword(txtOldPassWord.Text) Then
-                UcErrIcon1.ShowErrIcon("Staré heslo je neplatné.", txtOldPassWord, 5)
+                UcErrIcon1.ShowErrIcon("Staré heslo je neplatné.", txtOldPassWord, cTimeToShowErrIcon)
 
 
             ElseIf txtNewPassWord1.Text.Length < VISitorApp.MinimalUserPassWordLenght Then
                 ' Only lengths below the minimum reach here, so an empty password gets its own
                 ' message.
                 If txtNewPassWord1.Text.Length = 0 Then
-                    UcErrIcon1.ShowErrIcon("Není povoleno heslo nulové délky", txtNewPassWord1, 5)
+                    UcErrIcon1.ShowErrIcon("Není povoleno heslo nulové délky", txtNewPassWord1, cTimeToShowErrIcon)
 
                 Else
-                    UcErrIcon1.ShowErrIcon("Uživatelské heslo musí mít délku alespoň " & VISitorApp.MinimalUserPassWordLenght & " znaků.", txtNewPassWord1, 5)
+                    UcErrIcon1.ShowErrIcon("Uživatelské heslo musí mít délku alespoň " & VISitorApp.MinimalUserPassWordLenght & " znaků.", txtNewPassWord1, cTimeToShowErrIcon)
                 End If
 
             ElseIf Not (txtNewPassWord1.Text = txtNewPassWord2.Text) Then
-                UcErrIcon1.ShowErrIcon("Chybná kontrola nového hesla", txtNewPassWord2, 5)
+                UcErrIcon1.ShowErrIcon("Chybná kontrola nového hesla", txtNewPassWord2, cTimeToShowErrIcon)
 
             Else
                 ' Saving happens only after the old password, length and match checks have all

@@ -268,7 +268,7 @@ Public Class clsDtbImage
         lkImgDescription = src
         If forPerson IsNot Nothing Then lkPersonId = forPerson.PersonId Else lkPersonId = 0
         ' With no type given, photo type 1 is used, the same as the default in SaveData.
-        If tp IsNot Nothing Then lkFotoType = tp Else lkFotoType = New clsFotoType(1)
+        If tp IsNot Nothing Then lkFotoType = tp Else lkFotoType = New clsFotoType(eFotoTypy.eftMainFoto)
         lkImg = GetImageFromImageFile(src)
         SaveData()
     End Sub

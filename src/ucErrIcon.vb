@@ -14,7 +14,7 @@ Public Class ucErrIcon
         Me.Visible = False
     End Sub
 
-    Public Sub ShowErrIcon(msg As String, prnt As Control, Optional forSecond As Integer = 5)
+    Public Sub ShowErrIcon(msg As String, prnt As Control, Optional forSecond As Integer = cTimeToShowErrIcon)
         ShowErrIcon(forSecond, msg, prnt)
     End Sub
 

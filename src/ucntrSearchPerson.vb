@@ -256,11 +256,11 @@ Public Class ucntrSearchPerson
             Else
                 ' Only reached when male or female is checked, so 1 is always overwritten: 2 for
                 ' male, 3 for female.
-                operatorType = 1
+                operatorType = clsSex.eSexTypes.estNeurceno
                 If rbtnPersonIsMale.Checked Then
-                    operatorType = 2
+                    operatorType = clsSex.eSexTypes.estMale
                 ElseIf rbtnPersonIsFemale.Checked Then
-                    operatorType = 3
+                    operatorType = clsSex.eSexTypes.estFemale
                 End If
                 SearchCriteriaForUse.Add("SELECT tblPerson.idPerson FROM tblPerson WHERE (((tblPerson.Sex)=" & operatorType & ") AND ((tblPerson.idPerson)<>0))")
             End If
