@@ -43,7 +43,7 @@ Public Class clsSex
                 lkSexName = .Fields("SexType").Value
                 lkIsMale = .Fields("IsMan").Value
                 lkIsFemale = .Fields("IsWoman").Value
-                lkSexIsUnKnow = lkIsFemale Xor lkIsMale
+                lkSexIsUnKnow = Not (lkIsFemale Xor lkIsMale)
             End With
         End If
         xRec.Close()
@@ -74,9 +74,9 @@ Public Class clsSex
     End Property
 
     '#### 1 = neuvedeno
-    Public ReadOnly Property IsNotDefinited() As Boolean
+    Public ReadOnly Property IsNotDefined() As Boolean
         Get
-            Return lkSexId = 1
+            Return lkSexId = eSexTypes.estNeurceno
         End Get
     End Property
 
@@ -110,7 +110,7 @@ Public Class clsTitul
     Private lkPositionDesc As String
     Private lkPosIsBeforeOfName As Boolean
     Private lkThisIsNoTitul As Boolean
-    Private lkPositonId As Integer
+    Private lkPositionId As Integer
 
 
     ''' <summary>
@@ -141,7 +141,7 @@ Public Class clsTitul
                 lkPositionDesc = .Fields("PositionDescription").Value & ""
                 lkPosIsBeforeOfName = .Fields("AtStart").Value
                 lkThisIsNoTitul = .Fields("IsNone").Value
-                lkPositonId = Convert.ToInt32(.Fields("TitulPositonId").Value)
+                lkPositionId = Convert.ToInt32(.Fields("TitulPositonId").Value)
             End With
         End If
 
@@ -170,7 +170,7 @@ Public Class clsTitul
     End Property
 
     ''' <summary>
-    ''' For the no-title row both TitulIsAtFront and TituilIsAtEnd are False. For any other title
+    ''' For the no-title row both TitulIsAtFront and TitulIsAtEnd are False. For any other title
     ''' exactly one is True, decided only by AtStart.
     ''' </summary>
     ReadOnly Property TitulIsAtFront() As Boolean
@@ -178,7 +178,7 @@ Public Class clsTitul
             Return Not lkThisIsNoTitul And lkPosIsBeforeOfName
         End Get
     End Property
-    ReadOnly Property TituilIsAtEnd() As Boolean
+    ReadOnly Property TitulIsAtEnd() As Boolean
         Get
             Return Not lkThisIsNoTitul And Not lkPosIsBeforeOfName
         End Get
@@ -196,12 +196,12 @@ Public Class clsTitul
     ''' Titul must not be Nothing.
     ''' </summary>
     Function IsSameTitulPosition(ByVal Titul As clsTitul) As Boolean
-        Return Me.lkPositonId = Titul.PositionId
+        Return Me.lkPositionId = Titul.PositionId
     End Function
 
     ReadOnly Property PositionId() As Integer
         Get
-            Return Me.lkPositonId
+            Return Me.lkPositionId
         End Get
     End Property
 
@@ -475,6 +475,8 @@ Public Class clsTown
                 GetStreetByName = Nothing
             End If
         End With
+        xRec.Close()
+        xRec = Nothing
     End Function
 
 End Class
@@ -621,6 +623,7 @@ Public Class clsWordOfName
             End With
         Else
 
+            xRec.Close()
             xRec = VISitorApp.MyDtb.GetRecForWrite("SELECT iNames.idNamesWord, iNames.xNamesWord, iNames.SavedAs FROM iNames;")
             With xRec
                 .AddNew()

@@ -366,7 +366,7 @@ Public Class clsVisit
     ''' single save.
     ''' </summary>
     Public Sub CancelVisit(ByVal Reason As String)
-        lkVisitStatus = New clsVisitStatus(5)
+        lkVisitStatus = New clsVisitStatus(clsVisitStatus.eVisitStatus.evsZrusena)
         lkCanceledBy = VISitorApp.CurrentAppUser
         lkCancelReason = Reason
         SaveData()
@@ -418,7 +418,7 @@ Public Class clsVisit
         End Get
     End Property
 
-    Public ReadOnly Property VisiPrintedtWhen() As Date
+    Public ReadOnly Property VisitPrintedWhen() As Date
         Get
             Return lkPrintedWhen
         End Get
@@ -519,7 +519,7 @@ Public Class clsVisit
         SaveData()
         ' Only a visit whose status id is 1 moves to evsCekaNaRealizaci after printing. Any
         ' other status is left as it is.
-        If lkVisitStatus.VisitStatusId = 1 Then SetVisitStatus(clsVisitStatus.eVisitStatus.evsCekaNaRealizaci)
+        If lkVisitStatus.VisitStatusId = clsVisitStatus.eVisitStatus.evsPredNaplanovanim Then SetVisitStatus(clsVisitStatus.eVisitStatus.evsCekaNaRealizaci)
     End Sub
 
     Public Function ShowFormWithVisitInformation(ByVal owner As System.Windows.Forms.IWin32Window) As Boolean
@@ -553,7 +553,7 @@ Public Class clsVisitDay
         DayOfVisitDay = DateSerial(DayOfVisitDay.Year, DayOfVisitDay.Month, DayOfVisitDay.Day)
         Dim id As Integer
 
-        id = VISitorApp.GetVisitDaIdByDate(DayOfVisitDay)
+        id = VISitorApp.GetVisitDayIdByDate(DayOfVisitDay)
 
         ' An id of 0 means no visit day exists for the date. The day is then inserted right
         ' here, so constructing by date writes to the table.
@@ -775,7 +775,7 @@ Public Class clsVisitDay
 
     Public Function ExistVisitDay(ByVal DateOfVisitDay As Date) As Boolean
 
-        Return (VISitorApp.GetVisitDaIdByDate(DateOfVisitDay) <> 0)
+        Return (VISitorApp.GetVisitDayIdByDate(DateOfVisitDay) <> 0)
 
     End Function
 

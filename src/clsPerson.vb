@@ -7,7 +7,7 @@ Public Class clsPerson
 
 
     Private lkDataHaveBeenChanged As Boolean = False
-    Private lkDonsAutoSaving As Boolean = False
+    Private lkDontAutoSaving As Boolean = False
     Private lkPersonNotFound As Boolean = False
     '#####################################################################
     Private lkPersonId As Integer
@@ -51,6 +51,7 @@ Public Class clsPerson
             ' requested id.
             LoadTitulOfThisPerson()
             lkAllFoto = New clsPersonFotos(id)
+            .Close()
         End With
     End Sub
 
@@ -58,17 +59,22 @@ Public Class clsPerson
         ' Without Forced, a save runs only after PersonSex has set lkDataHaveBeenChanged. Nothing
         ' in this class sets that flag back to False.
         If Forced = False AndAlso lkDataHaveBeenChanged = False Then Return
+        Dim updateError As Exception = Nothing
         With VISitorApp.MyDtb.GetRecForWrite("SELECT tblPerson.idPerson, tblPerson.BDate, tblPerson.BDateIsNotKnow, tblPerson.Sex, tblPerson.Added FROM tblPerson WHERE (((tblPerson.idPerson)=" & lkPersonId & "));")
             If .RecordCount = 1 Then
                 .Fields("BDateIsNotKnow").Value = lkBDIsNotKnow
                 .Fields("BDate").Value = lkBirthDate
                 .Fields("Sex").Value = lkSex.SexId
-                ' From here on, errors are skipped. A rejected Update returns normally and the row
-                ' keeps its old values.
+                ' Errors are skipped while updating and closing. A rejected Update is raised
+                ' again after the recordset is closed.
                 On Error Resume Next
                 .Update()
+                updateError = Err.GetException()
             End If
+            .Close()
         End With
+        On Error GoTo 0
+        If updateError IsNot Nothing Then Throw updateError
     End Sub
 
     ''' <summary>
@@ -99,7 +105,7 @@ Public Class clsPerson
             lkBirthDate = value
             ' Assigning 12/31/9999 marks the date unknown. Any other date clears the flag.
             lkBDIsNotKnow = (lkBirthDate = #12/31/9999#)
-            SaveData()
+            SaveData(True)
         End Set
     End Property
     ''' <summary>
@@ -111,7 +117,7 @@ Public Class clsPerson
         End Get
         Set(ByVal value As Boolean)
             lkBDIsNotKnow = value
-            SaveData()
+            SaveData(True)
         End Set
     End Property
 
@@ -263,10 +269,10 @@ Public Class clsPerson
     End Function
     Public Property DontAutoSaving() As Boolean
         Get
-            Return lkDonsAutoSaving
+            Return lkDontAutoSaving
         End Get
         Set(ByVal value As Boolean)
-            lkDonsAutoSaving = value
+            lkDontAutoSaving = value
         End Set
     End Property
     ReadOnly Property AllFotos() As clsPersonFotos
@@ -307,8 +313,8 @@ Public Class clsPerson
                 .Fields("tmpName").Value = tmpName
                 On Error Resume Next
                 .Update()
-                .Close()
             End If
+            .Close()
         End With
     End Sub
 

@@ -9,7 +9,7 @@ Public Class clsVISitorDtb
     Private Enum eDatabaseType
         dtbUnknow
         dtbAccess
-        dtbSQLSqrver
+        dtbSQLServer
     End Enum
     Private WithEvents lkDtbSrc As New clsDtbSrc
     Private dtb As Connection
@@ -31,9 +31,9 @@ Public Class clsVISitorDtb
         Select Case lkDtbType
             Case eDatabaseType.dtbAccess
                 lkZnakHvezdicka = "%"
-                lkZnakOtaznik = "?"
+                lkZnakOtaznik = "_"
                 lkZnakKrizek = "#"
-            Case eDatabaseType.dtbSQLSqrver
+            Case eDatabaseType.dtbSQLServer
                 lkZnakHvezdicka = "%"
                 lkZnakOtaznik = "_"
                 lkZnakKrizek = ""
@@ -61,6 +61,7 @@ Public Class clsVISitorDtb
         lkDtbOpenPass = dtbPassWord
         lkDtbUser = dtbUsr
         ' A new Connection object is created on every call, including calls from ReConnect.
+        If Not dtb Is Nothing AndAlso (dtb.State And ObjectStateEnum.adStateOpen) <> 0 Then dtb.Close()
         dtb = New ADODB.Connection
         With dtb
             .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & srcdtb _
@@ -71,7 +72,7 @@ Public Class clsVISitorDtb
         End With
     End Sub
 
-    ReadOnly Property DatbaseName() As String
+    ReadOnly Property DatabaseName() As String
         Get
             Return lkCurrentDtbName
         End Get

@@ -2,7 +2,7 @@ Public Class frmLogging
 
 
     Private lkFormControler As New clsFormControler(Me)
-    Private Sub LoadInitalData()
+    Private Sub LoadInitialData()
         '' pouze pro pripad, ze jsou nejake potrebne udaje dole pod formularem
         Dim WUN As String = VISitorApp.WinUserName
         lblOSWinUser.Text = WUN
@@ -96,7 +96,7 @@ Public Class frmLogging
         Me.CancelButton = btnCancel
 
         Me.AcceptButton = btnLogginIn
-        Call LoadInitalData()
+        Call LoadInitialData()
     End Sub
 
 
@@ -159,6 +159,9 @@ Public Class frmLogging
                     If MsgBox("Neplatné uživatelké heslo!" & vbCrLf & "Opakovat zadání?", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, CStr(tryCount) & " chyba přihlášení") = MsgBoxResult.Yes Then
                         Exit Sub
                     End If
+                    DialogResult = System.Windows.Forms.DialogResult.Cancel
+                    Me.Close()
+                    Exit Sub
                 End If
             End If
         End If

@@ -10,20 +10,20 @@ Public Class frmNewAdress
     Private Function ValidateData() As Boolean
         ValidateData = False
         If txtHouseNbr.Text.Length = 0 Then
-            UcErrIcon1.ShowErrIcon("Je nutné zadat číslo domu.", txtHouseNbr, 5)
+            UcErrIcon1.ShowErrIcon("Je nutné zadat číslo domu.", txtHouseNbr, cTimeToShowErrIcon)
             Exit Function
         End If
         ' Only the length is checked, not that the characters are digits.
         If txtPSC.Text.Length <> 5 Then
-            UcErrIcon1.ShowErrIcon("Poštovní směrovací číslo je povinný údaj", txtPSC, 5)
+            UcErrIcon1.ShowErrIcon("Poštovní směrovací číslo je povinný údaj", txtPSC, cTimeToShowErrIcon)
             Exit Function
         End If
         If txtStreet.Text.Length = 0 Then
-            UcErrIcon1.ShowErrIcon("Schází název ulice", txtStreet, 5)
+            UcErrIcon1.ShowErrIcon("Schází název ulice", txtStreet, cTimeToShowErrIcon)
             Exit Function
         End If
         If txtTown.Text.Length = 0 Then
-            UcErrIcon1.ShowErrIcon("Zadejte název města", txtTown, 5)
+            UcErrIcon1.ShowErrIcon("Zadejte název města", txtTown, cTimeToShowErrIcon)
             Exit Function
         End If
         ValidateData = True
@@ -66,9 +66,9 @@ Public Class frmNewAdress
         Dim LkTB As TextBox = DirectCast(sender, TextBox)
         ' Lookup starts only once 3 characters are present and the key is a letter.
         If LkTB.Text.Length > 2 And Char.IsLetter(e.KeyChar) Then
-            ' KeyPress fires before the character reaches Text, so it is appended to search on
-            ' what the box will hold.
-            Dim lkTxtSearch As String = LkTB.Text & e.KeyChar
+            ' KeyPress fires before the character reaches Text, so it replaces the selection here
+            ' to search on what the box will hold.
+            Dim lkTxtSearch As String = LkTB.Text.Remove(LkTB.SelectionStart, LkTB.SelectionLength).Insert(LkTB.SelectionStart, e.KeyChar)
             Dim lkTable As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT adres_tblTowns.idTown, adres_tblTowns.TownName, adres_tblTowns.PSC " & _
                 "FROM adres_tblTowns " & _
                 "WHERE (((adres_tblTowns.TownName) Like '" & Replace(lkTxtSearch, "'", "''") & VISitorApp.MyDtb.zzAllChars & "'));")

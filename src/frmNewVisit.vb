@@ -233,6 +233,8 @@ Public Class frmNewVisit
             cboxVisitLen.SelectedIndex = cboxVisitEnd.SelectedIndex - cboxVistiStart.SelectedIndex
             If Err.Number <> 0 Then
                 MsgBox("Překročena maximální délka návštěvy (" & VISitorApp.VisitMaxLen & " minut.)", MsgBoxStyle.Critical, "Chyba při definici délky návštěvy")
+                cboxVisitLen.SelectedIndex = cboxVisitLen.Items.Count - 1
+                cboxVisitEnd.SelectedIndex = cboxVistiStart.SelectedIndex + cboxVisitLen.Items.Count - 1
             End If
 
         End If
@@ -299,9 +301,7 @@ Public Class frmNewVisit
     End Sub
 
     Private Function ValidateFormData() As Boolean
-        Dim bret As Boolean = True
-
-        Return bret
+        Return True
     End Function
 
     Private Function ValidateVisitDayData() As Boolean

@@ -76,8 +76,8 @@ Public Class clsAdressOfPerson
             If .RecordCount > 0 Then
                 On Error Resume Next
                 .Delete()
-                .Close()
             End If
+            .Close()
         End With
         MyRS = Nothing
     End Sub
@@ -109,7 +109,7 @@ Public Class clsCountry
             Return lkStatId
         End Get
     End Property
-    ReadOnly Property CountrName() As String
+    ReadOnly Property CountryName() As String
         Get
             Return lkStatName
         End Get
@@ -180,10 +180,11 @@ Public Class clsCountry
         With MyRs
             ' When several towns share the name, the first row read is returned.
             If .RecordCount > 0 Then
-                Return New clsTown(Convert.ToInt32(.Fields("idTown").Value))
+                GetTownByName = New clsTown(Convert.ToInt32(.Fields("idTown").Value))
             Else
-                Return Nothing
+                GetTownByName = Nothing
             End If
+            .Close()
         End With
     End Function
 End Class
@@ -267,7 +268,7 @@ Public Class clsDtbImage
         lkImgDescription = src
         If forPerson IsNot Nothing Then lkPersonId = forPerson.PersonId Else lkPersonId = 0
         ' With no type given, photo type 1 is used, the same as the default in SaveData.
-        If tp IsNot Nothing Then lkFotoType = tp Else lkFotoType = New clsFotoType(1)
+        If tp IsNot Nothing Then lkFotoType = tp Else lkFotoType = New clsFotoType(eFotoTypy.eftMainFoto)
         lkImg = GetImageFromImageFile(src)
         SaveData()
     End Sub
@@ -331,10 +332,15 @@ Public Class clsDtbImage
     End Function
     Private Function GetByteArrayFromImage(ByVal img As Image) As Byte()
         'vraci pole bytu z obrazku
+        If img Is Nothing Then Return New Byte() {}
         Dim MyMemoryStream As New System.IO.MemoryStream
         ' Saving in RawFormat keeps the image's original encoding, so a JPEG stays a JPEG in the
-        ' database.
-        img.Save(MyMemoryStream, img.RawFormat)
+        ' database. An image made in memory has no encoder for its raw format and is stored as PNG.
+        If img.RawFormat.Guid = System.Drawing.Imaging.ImageFormat.MemoryBmp.Guid Then
+            img.Save(MyMemoryStream, System.Drawing.Imaging.ImageFormat.Png)
+        Else
+            img.Save(MyMemoryStream, img.RawFormat)
+        End If
         GetByteArrayFromImage = MyMemoryStream.GetBuffer
         MyMemoryStream.Close()
     End Function
@@ -348,7 +354,7 @@ Public Class clsDtbImage
             Return Nothing
         End If
     End Function
-    ReadOnly Property DtbImgNotoaded() As Boolean
+    ReadOnly Property DtbImgNotLoaded() As Boolean
         Get
             Return lkImgNotLoaded
         End Get
@@ -428,8 +434,8 @@ Public Class clsDtbImage
         lkFotoType = imgFotoType
         SaveData()
     End Sub
-    Public Sub SetData(ByVal imgDesription As String, ByVal imgTag As String)
-        lkImgDescription = imgDesription
+    Public Sub SetData(ByVal imgDescription As String, ByVal imgTag As String)
+        lkImgDescription = imgDescription
         lkImgTag = imgTag
         SaveData()
     End Sub
@@ -442,7 +448,7 @@ Public Class clsDtbImage
             If .RecordCount = 1 Then
                 On Error Resume Next
                 .Delete()
-                Return (Err.Number = 0)
+                DeleteFromDatabase = (Err.Number = 0)
             End If
             .Close()
         End With
@@ -463,16 +469,17 @@ Public Class clsFotoType
     End Sub
     Public Sub New(ByVal pt As clsPersonRole)
         'vytvoreni z cilove osoby
-        LoadData(GetDefaultPohoTypeForpersonRole(pt))
+        LoadData(GetDefaultPhotoTypeForPersonRole(pt))
     End Sub
-    Private Function GetDefaultPohoTypeForpersonRole(ByVal PrsRole As clsPersonRole) As Integer
+    Private Function GetDefaultPhotoTypeForPersonRole(ByVal PrsRole As clsPersonRole) As Integer
         'nacte defualt nacitany systemovy typ fotografie pro danou roli osoby
         Dim MyRS As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT iPhotoTypes.iPhotoType " &
                                                                         "FROM iPhotoTypes " &
                                                                         "WHERE (((iPhotoTypes.Level)=1) AND ((iPhotoTypes.PersonRole)=" & PrsRole.PersonRoleId & "));")
         ' The Level=1 row is the role's default type. When there are several, the first one read
         ' is used; when there are none, type 1 is the fallback.
-        If MyRS.RecordCount = 0 Then Return 1 Else Return Convert.ToInt32(MyRS.Fields("iPhotoType").Value)
+        If MyRS.RecordCount = 0 Then GetDefaultPhotoTypeForPersonRole = 1 Else GetDefaultPhotoTypeForPersonRole = Convert.ToInt32(MyRS.Fields("iPhotoType").Value)
+        MyRS.Close()
     End Function
     Private Sub LoadData(ByVal id As Integer)
         'nacte atributy objektu
@@ -522,7 +529,7 @@ Public Class clsArmed
                 lkArmedId = id
                 lkArmedName = .Fields("Hodnost").Value & ""
                 lkArmedShort = .Fields("Shortcut").Value & ""
-                ' Level 0 means an unspecified rank (see UnspecictedArmed).
+                ' Level 0 means an unspecified rank (see UnspecifiedArmed).
                 lkArmedLevel = .Fields("Level").Value
                 lkIsArmed = .Fields("IsArmed").Value
                 'urceni sluzebni hodnosti
@@ -547,7 +554,7 @@ Public Class clsArmed
             Return lkArmedLevel
         End Get
     End Property
-    ReadOnly Property UnspecictedArmed() As Boolean
+    ReadOnly Property UnspecifiedArmed() As Boolean
         Get
             Return lkArmedLevel = 0
         End Get
@@ -623,6 +630,7 @@ Public Class clsEmployClass
                             .MoveNext()
                         Next
                     End If
+                    .Close()
                 End With
                 MyRS = Nothing
                 ActivitiesLoaded = True

@@ -3,7 +3,7 @@ Imports System.IO
 
 
 Module mdlHelp
-    Private Const cHelpFilelName As String = "visitorhelp.chm"
+    Private Const cHelpFileName As String = "visitorhelp.chm"
 
     Private Const HH_DISPLAY_TOPIC = &H0
     Private Const HH_HELP_CONTEXT = &HF
@@ -40,11 +40,11 @@ Module mdlHelp
     End Function
 
     Private Function getHelpFile() As String
-        Return FileIO.FileSystem.CombinePath(My.Application.Info.DirectoryPath, cHelpFilelName)
+        Return FileIO.FileSystem.CombinePath(My.Application.Info.DirectoryPath, cHelpFileName)
     End Function
 
 
-    Public Sub ShowHelpFormForm(frm As Form)
+    Public Sub ShowHelpForForm(frm As Form)
         Dim good As Integer = 0
         If frm IsNot Nothing Then good = getTopicOfForm(frm)
         ' A missing form, a missing row or a null topic all lead to general help.

@@ -50,6 +50,30 @@ Public Class PrisonHouseTests
     End Sub
 
     <Fact>
+    Public Sub DepartmentNameIsTakenOnlyByTheSameName()
+        Dim room As clsPrisonRoom = NewRoom()
+        VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("AB1")
+        room.ParentDepartment.Rename("A_1")
+        Assert.Equal("A_1", New clsPrisonDepartment(room.ParentDepartment.PrisonDepartmentId).PrisonDepartmentName)
+        Dim frm As New frmCreateNewDepartment
+        frm.Show()
+        frm.txtDepartmentName.Text = "AB_"
+        frm.cboxMainPrisonType.SelectedIndex = 1
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.cboxVisitGroup.SelectedIndex = 0
+        frm.btnSave.PerformClick()
+        Assert.Equal(DialogResult.OK, frm.DialogResult)
+    End Sub
+
+    <Fact>
+    Public Sub AllDepartmentsHoldARemovedOne()
+        OpenFreshApp()
+        VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B").Delete()
+        Dim names = New clsPrisonHouse(VISitorApp.MyPrisonHouse.id).AllDepartments.Cast(Of clsPrisonDepartment)().Select(Function(d) d.PrisonDepartmentName)
+        Assert.Contains("B", names)
+    End Sub
+
+    <Fact>
     Public Sub PrisonerIsFoundInHisRoomAndInTheTree()
         Dim room As clsPrisonRoom = NewRoom()
         Dim prs As clsPrison = NewPrisoner(room)
@@ -197,7 +221,7 @@ Public Class PrisonHouseTests
         Dim first As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
         Dim second As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
         second.IsMainPrisonFoto = True
-        first.PrisoFotoType = New clsFotoType(2)
+        first.PrisonFotoType = New clsFotoType(2)
         Dim fotos As clsPrisonFotos = New clsPrison(prs.PrisonId).PrisonFotos
         Assert.Equal(second.PrisonFotoId, fotos.MainPrisonFoto.PrisonFotoId)
         Assert.Equal(2, New clsPrisonFoto(first.PrisonFotoId).PrisonFotoTypeID)

@@ -111,22 +111,22 @@ Public Class UserAndSettingsTests
     <Fact>
     Public Sub DatabaseTickedAsDefaultIsUsedAtTheNextStart()
         OpenFreshApp()
-        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatbaseName, ".second.mdb")
-        IO.File.Copy(VISitorApp.MyDtb.DatbaseName, second)
+        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatabaseName, ".second.mdb")
+        IO.File.Copy(VISitorApp.MyDtb.DatabaseName, second)
         Dim index As Integer = VISitorApp.MyDtb.DtbSrc.WinReg.SaveDatabaseName(second)
         Dim frm As New frmSourceDatabase
         frm.Show()
         frm.lboxDtbs.SetItemChecked(index, True)
         frm.Close()
-        Assert.Equal(second, New clsApp().MyDtb.DatbaseName)
+        Assert.Equal(second, New clsApp().MyDtb.DatabaseName)
     End Sub
 
     <Fact>
     Public Sub RemovingAnEntryBeforeTheDefaultDatabaseKeepsTheDefaultOnItsFile()
         OpenFreshApp()
         Dim winReg As clsWinRegOfApp = VISitorApp.MyDtb.DtbSrc.WinReg
-        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatbaseName, ".second.mdb")
-        IO.File.Copy(VISitorApp.MyDtb.DatbaseName, second)
+        Dim second As String = IO.Path.ChangeExtension(VISitorApp.MyDtb.DatabaseName, ".second.mdb")
+        IO.File.Copy(VISitorApp.MyDtb.DatabaseName, second)
         winReg.SaveDatabaseNameAndSetAsDefault(second)
         Dim frm As New frmSourceDatabase
         frm.Show()
@@ -151,6 +151,35 @@ Public Class UserAndSettingsTests
         Assert.False(login.txtPassword.Enabled)
         login.btnLogginIn.PerformClick()
         Assert.Equal(1, login.LoggedUser.UserId)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheUsersFormKeepsAnEndDateThePickerCannotShow()
+        OpenFreshApp()
+        Dim frm As New frmUsers
+        frm.Show()
+        frm.btnClose.PerformClick()
+        Assert.Equal(#12/31/9999#, New clsAppUser(1).Validity.TillDateValidity)
+    End Sub
+
+    <Fact>
+    Public Sub NewUserForTheCurrentWindowsNameKeepsItAfterAnotherNameWasTyped()
+        OpenFreshApp()
+        Dim frm As New frmCreateNewUser
+        frm.Show()
+        Dim person As clsPerson = NewPerson("Petr", "Dvořák")
+        frm.UcSelectPerson1.SelectedPerson = person
+        frm.rbtnPassCanNotBe.Checked = True
+        frm.rbtnAnotherUN.Checked = True
+        frm.txtWUN.Text = "jiny"
+        frm.rbtnCurrentWUN.Checked = True
+        Answering({"OK"}, AddressOf frm.btnSaveNewUser.PerformClick)
+        Dim login As New frmLogging
+        login.Show()
+        Dim user As clsAppUser = CType(login.cboxUsers.SelectedItem, clsAppUser)
+        login.Close()
+        Assert.NotNull(user)
+        Assert.Equal(person.PersonId, user.PersonOfuser.PersonId)
     End Sub
 
     <Fact>

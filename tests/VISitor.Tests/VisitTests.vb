@@ -36,7 +36,7 @@ Public Class VisitTests
     <Fact>
     Public Sub PersonWithoutFirstNameIsNotCreated()
         OpenFreshApp()
-        Dim frm As New frmAddNewPerson With {.ShowValidatationErrorMessage = False}
+        Dim frm As New frmAddNewPerson With {.ShowValidationErrorMessage = False}
         frm.Show()
         frm.txtSurname.Text = "Nováková"
         frm.btnSave.PerformClick()
@@ -101,6 +101,40 @@ Public Class VisitTests
                                                     f.btnOK.PerformClick()
                                                 End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.EditPerson)))))
         Assert.Equal(person.PersonId, edited.PersonData.PersonId)
+    End Sub
+
+    <Fact>
+    Public Sub TitulChosenForTheNextPersonLeavesThePreviousPersonsTitul()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim first As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
+        first.AddTitul(New clsTitul(4))
+        Dim second As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale)
+        Dim frm As New Form
+        Dim uc As New ucPersonTitul
+        frm.Controls.Add(uc)
+        frm.Show()
+        uc.Person = New clsPerson(first.PersonId)
+        uc.Person = second
+        uc.cboxTitulPred.SelectedItem = uc.cboxTitulPred.Items.Cast(Of clsTitul)().First(Function(t) t.TitulId = 3)
+        frm.Close()
+        Assert.True(New clsPerson(first.PersonId).PersonHasAnyTitul)
+        Assert.Equal(3, New clsPerson(second.PersonId).Titul(0).Titul.TitulId)
+    End Sub
+
+    <Fact>
+    Public Sub TitulChosenAndTakenBackForANewEmployeeLeavesNone()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
+        Dim frm As New frmCreateNewEmployee
+        frm.Show()
+        frm.UcSelectPerson1.SelectedPerson = person
+        Dim tituls As List(Of clsTitul) = frm.cboxTitulPred.Items.Cast(Of clsTitul)().ToList()
+        frm.cboxTitulPred.SelectedItem = tituls.First(Function(t) t.TitulId = 4)
+        frm.cboxTitulPred.SelectedItem = tituls.First(Function(t) t.IsNoTitul)
+        frm.Close()
+        Assert.False(New clsPerson(person.PersonId).PersonHasAnyTitul)
     End Sub
 
     <Fact>
@@ -173,7 +207,7 @@ Public Class VisitTests
         frm.btnSave.PerformClick()
         frm.Close()
         Assert.Null(frm.VisitDay)
-        Assert.Equal(0, VISitorApp.GetVisitDaIdByDate(Today.AddDays(-1)))
+        Assert.Equal(0, VISitorApp.GetVisitDayIdByDate(Today.AddDays(-1)))
     End Sub
 
     ''' <summary>
@@ -207,7 +241,7 @@ Public Class VisitTests
         ' Disposed while its owner is open: Mono's finalizer fails on a dialog whose owner is gone.
         dlg.Dispose()
         frm.Close()
-        Dim day As New clsVisitDay(VISitorApp.GetVisitDaIdByDate(Today.AddDays(8)))
+        Dim day As New clsVisitDay(VISitorApp.GetVisitDayIdByDate(Today.AddDays(8)))
         Assert.Equal(day.VisitDayId, frm.CurrentVisitDay.VisitDayId)
         Assert.Equal(day.VisitDayName, frm.cboxVisitDay.Text)
         Assert.Equal("Návštěvy (krátké návštěvy (60 minut)) výkon trestu, vedoucí: ?", frm.lblVisitDayInfo.Text)
@@ -288,6 +322,20 @@ Public Class VisitTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub VisitEndPastTheMaximumLengthIsSavedAtTheMaximumLength()
+        OpenFreshApp()
+        Dim relation As clsRelationShip = Nothing
+        Dim frm As frmNewVisit = NewVisitForm(relation)
+        frm.cboxVistiStart.SelectedIndex = 2
+        Answering({"OK"}, Sub() frm.cboxVisitEnd.SelectedIndex = 10)
+        frm.cboxVisitRoom.SelectedIndex = 0
+        frm.lboxRelatives.SelectedIndex = 0
+        Answering({"OK"}, AddressOf frm.btnSave.PerformClick)
+        Dim visit As New clsVisit(frm.NewVisit.VisitId)
+        Assert.Equal(VISitorApp.VisitMaxLen, CInt((visit.VisitEndTime - visit.VisitStartTime).TotalMinutes))
+    End Sub
+
     ''' <summary>
     ''' Runs an action that shows a print preview, closes the preview once shown and returns it. Where
     ''' no printer is set up, Mono says so in a message box over the preview; that box is closed too.
@@ -342,7 +390,7 @@ Public Class VisitTests
         Dim printed As New clsVisit(visit.VisitId)
         Assert.True(printed.VisitPrinted)
         Assert.Equal(1, printed.VisitPrintedBy.UserId)
-        Assert.Equal(Today, printed.VisiPrintedtWhen.Date)
+        Assert.Equal(Today, printed.VisitPrintedWhen.Date)
         Assert.Equal("Vytisntuta " & Today.ToString("d"), New frmVisitDetail With {.Visit = printed}.lblPrintReport.Text)
     End Sub
 
