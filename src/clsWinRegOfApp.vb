@@ -114,11 +114,9 @@ Public Class clsWinRegOfApp
         ' With -1, the new index starts at the current count, so with dtb0 and dtb1 present the name
         ' is stored as dtb2. Indexes already in use are skipped.
         If index = -1 Then myindex = GetDtbsCount() Else myindex = index
-        If index = -1 Then
-            Do While GetDatabaseName(myindex) <> ""
-                myindex += 1
-            Loop
-        End If
+        Do While index = -1 AndAlso GetDatabaseName(myindex) <> ""
+            myindex += 1
+        Loop
         SetDatabaseName(dtbname, myindex)
         Return myindex
     End Function
