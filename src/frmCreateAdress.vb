@@ -116,7 +116,7 @@ Public Class frmCreateAdress
       ' KeyPress fires before the key reaches Text, so the key replaces the selection to look up
       ' the text as it will be. The Length > 2 test sees the old text, so lookup starts from the fourth
       ' letter.
-      Dim lkText As String = lkTextBox.Text.Remove(lkTextBox.SelectionStart, lkTextBox.SelectionLength).Insert(lkTextBox.SelectionStart, e.KeyChar)
+      Dim lkText As String = TextAfterKey(lkTextBox, e.KeyChar)
       ' Doubling quotes keeps a typed apostrophe inside the SQL string literal.
       Dim lkRs As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT adres_tblTowns.idTown, adres_tblTowns.TownName, adres_tblTowns.PSC " & _
       "FROM adres_tblTowns WHERE (((adres_tblTowns.TownName) Like '" & lkText.Replace("'", "''") & VISitorApp.MyDtb.zzAllChars & "'));")

@@ -68,7 +68,7 @@ Public Class frmNewAdress
         If LkTB.Text.Length > 2 And Char.IsLetter(e.KeyChar) Then
             ' KeyPress fires before the character reaches Text, so it replaces the selection here
             ' to search on what the box will hold.
-            Dim lkTxtSearch As String = LkTB.Text.Remove(LkTB.SelectionStart, LkTB.SelectionLength).Insert(LkTB.SelectionStart, e.KeyChar)
+            Dim lkTxtSearch As String = TextAfterKey(LkTB, e.KeyChar)
             Dim lkTable As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT adres_tblTowns.idTown, adres_tblTowns.TownName, adres_tblTowns.PSC " & _
                 "FROM adres_tblTowns " & _
                 "WHERE (((adres_tblTowns.TownName) Like '" & Replace(lkTxtSearch, "'", "''") & VISitorApp.MyDtb.zzAllChars & "'));")

@@ -26,4 +26,12 @@ Module mdlApp
     ''' </summary>
     Public ShowHelpBubble As Boolean = cShowHelpBubble   'Jass jestli se ukazují bubliny v nabídce
 
+    ''' <summary>
+    ''' The text a text box will hold once a typed key replaces its selection: KeyPress fires
+    ''' before the key reaches Text.
+    ''' </summary>
+    Public Function TextAfterKey(ByVal tb As TextBox, ByVal key As Char) As String
+        Return tb.Text.Remove(tb.SelectionStart, tb.SelectionLength).Insert(tb.SelectionStart, key)
+    End Function
+
 End Module
