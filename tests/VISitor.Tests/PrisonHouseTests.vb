@@ -34,18 +34,25 @@ Public Class PrisonHouseTests
         Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
     End Function
 
-    <Fact>
-    Public Sub NewDepartmentIsShownInTheExplorer()
-        OpenFreshApp()
-        VISitorApp.SetAppUser(New clsAppUser(1))
+    ''' <summary>
+    ''' Fills the new-department form with a name and the first choices, and saves it.
+    ''' </summary>
+    Private Shared Function SaveNewDepartment(ByVal name As String) As frmCreateNewDepartment
         Dim frm As New frmCreateNewDepartment
         frm.Show()
-        frm.txtDepartmentName.Text = "A"
+        frm.txtDepartmentName.Text = name
         frm.cboxMainPrisonType.SelectedIndex = 1
         frm.cboxVisitRoom.SelectedIndex = 0
         frm.cboxVisitGroup.SelectedIndex = 0
         frm.btnSave.PerformClick()
-        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub NewDepartmentIsShownInTheExplorer()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Assert.Equal(DialogResult.OK, SaveNewDepartment("A").DialogResult)
         Assert.Contains("Oddělení A", Texts(ExplorerTree().Nodes))
     End Sub
 
@@ -55,14 +62,7 @@ Public Class PrisonHouseTests
         VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("AB1")
         room.ParentDepartment.Rename("A_1")
         Assert.Equal("A_1", New clsPrisonDepartment(room.ParentDepartment.PrisonDepartmentId).PrisonDepartmentName)
-        Dim frm As New frmCreateNewDepartment
-        frm.Show()
-        frm.txtDepartmentName.Text = "AB_"
-        frm.cboxMainPrisonType.SelectedIndex = 1
-        frm.cboxVisitRoom.SelectedIndex = 0
-        frm.cboxVisitGroup.SelectedIndex = 0
-        frm.btnSave.PerformClick()
-        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        Assert.Equal(DialogResult.OK, SaveNewDepartment("AB_").DialogResult)
     End Sub
 
     <Fact>
