@@ -783,9 +783,10 @@ Public Class frmPrisonHouseExplorer
         Dim xObject As Object
 
         ' Drag coordinates are in screen space and must be converted before hit-testing. A drop on
-        ' empty space gives Nothing.
+        ' empty space gives Nothing and does nothing.
         TargetNode = tviewPrisonHouse.GetNodeAt( _
             tviewPrisonHouse.PointToClient(New Point(e.X, e.Y)))
+        If TargetNode Is Nothing Then Exit Sub
 
         ' An error occurs if you try Dropping a node on its parent.
         ' as first i wrote an error handler to catch the error and do nothing.
@@ -803,7 +804,8 @@ Public Class frmPrisonHouseExplorer
             ' On Error Resume Next stays in force up to the end of this handler. A failing
             ' statement is skipped, and when an If condition throws, execution goes on with the
             ' first statement inside that If block, not after it.
-            If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonRoom)) Then
+            ' Only a user with the MovePrison right moves a prisoner, as in the context menu.
+            If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonRoom)) AndAlso VISitorApp.CurrentAppUser.CanDoingThis(clsAppUser.uUserActivity.MovePrison) Then
                 xPerson = GetPrisonFromDragEventArgs(e) 'mame PRISON OBJEKT
                 If Not xPerson Is Nothing Then
                     ' A drop on the prisoner's current room does nothing. Only a different room
@@ -827,9 +829,10 @@ Public Class frmPrisonHouseExplorer
             xObject = e.Data.GetData(GetType(clsPrisonRoom))
 
             If Not xObject Is Nothing Then
-                ' A room can be dropped only on a department node. Nothing happens when the room
-                ' already belongs to that department.
-                If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonDepartment)) Then
+                ' A room can be dropped only on a department node, and only by a user with the
+                ' EditPrisonHouseItems right. Nothing happens when the room already belongs to that
+                ' department.
+                If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonDepartment)) AndAlso VISitorApp.CurrentAppUser.CanDoingThis(clsAppUser.uUserActivity.EditPrisonHouseItems) Then
                     Dim xRoom As clsPrisonRoom
                     xRoom = CType(xObject, clsPrisonRoom)
                     Dim xDepartment As New clsPrisonDepartment(GetIdFromTAG(TargetNode.Tag.ToString))

@@ -35,6 +35,36 @@ Public Class PrisonHouseTests
     End Function
 
     ''' <summary>
+    ''' Drops data on the explorer's tree, on the node with the given key or, for Nothing, on
+    ''' empty space below the nodes, as a mouse drop raises DragDrop there. Any question is
+    ''' answered Yes; returns how many were asked.
+    ''' </summary>
+    Private Shared Function DropOnTree(ByVal frm As frmPrisonHouseExplorer, ByVal data As Object, ByVal key As String) As Integer
+        Dim at As New System.Drawing.Point(2, frm.tviewPrisonHouse.ClientSize.Height - 2)
+        frm.tviewPrisonHouse.ExpandAll()
+        If key IsNot Nothing Then
+            Dim b As System.Drawing.Rectangle = frm.tviewPrisonHouse.Nodes.Find(key, True)(0).Bounds
+            at = New System.Drawing.Point(b.X + 2, b.Y + b.Height \ 2)
+        End If
+        at = frm.tviewPrisonHouse.PointToScreen(at)
+        Dim args As New DragEventArgs(New DataObject(data), 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.Move)
+        Return AnsweringEach("Yes", Sub() GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.tviewPrisonHouse, {args}))
+    End Function
+
+    ''' <summary>
+    ''' Takes the given rights from the administrator role.
+    ''' </summary>
+    Private Shared Sub Forbid(ByVal ParamArray activities As clsAppUser.uUserActivity())
+        For Each a As clsAppUser.uUserActivity In activities
+            With VISitorApp.MyDtb.GetRecForWrite("SELECT app_tblRolesPermissions.CanDo FROM app_tblRolesPermissions WHERE (((app_tblRolesPermissions.Role)=1) AND ((app_tblRolesPermissions.Activity)=" & CInt(a) & "));")
+                .Fields("CanDo").Value = False
+                .Update()
+                .Close()
+            End With
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Fills the new-department form with a name and the first choices, and saves it.
     ''' </summary>
     Private Shared Function SaveNewDepartment(ByVal name As String) As frmCreateNewDepartment
@@ -129,6 +159,38 @@ Public Class PrisonHouseTests
         Assert.Equal(0, room.CountOfPrisons)
         Assert.Equal(prs.PrisonId, CType(other.PrisonOnRoom(0), clsPrison).PrisonId)
         Assert.Equal(other.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
+    End Sub
+
+    <Fact>
+    Public Sub DropsMoveNothingForAUserWithoutTheRights()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim other As clsPrisonRoom = room.ParentDepartment.CreateNewPrisonRoom("102")
+        Dim dep As clsPrisonDepartment = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B")
+        Dim prs As clsPrison = NewPrisoner(room)
+        Forbid(clsAppUser.uUserActivity.MovePrison, clsAppUser.uUserActivity.EditPrisonHouseItems)
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim asked As Integer = -1
+        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
+                                                 asked = DropOnTree(f, prs, "RMid=" & other.RoomId) + DropOnTree(f, other, "DPid=" & dep.PrisonDepartmentId)
+                                                 f.Close()
+                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        Assert.Equal(0, asked)
+        Assert.Equal(room.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
+        Assert.Equal(room.ParentDepartment.PrisonDepartmentId, New clsPrisonRoom(other.RoomId).ParentDepartment.PrisonDepartmentId)
+    End Sub
+
+    <Fact>
+    Public Sub PrisonerDroppedOnEmptySpaceStaysInHisRoom()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim prs As clsPrison = NewPrisoner(room)
+        Dim asked As Integer = -1
+        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
+                                                 asked = DropOnTree(f, prs, Nothing)
+                                                 f.Close()
+                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        Assert.Equal(0, asked)
+        Assert.NotNull(New clsPrison(prs.PrisonId).CurrentRoom)
+        Assert.Equal(room.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
     End Sub
 
     <Fact>

@@ -77,6 +77,32 @@ Public Module ShownForms
     End Sub
 
     ''' <summary>
+    ''' Clicks the button named answer on each message box shown while the action runs, and
+    ''' returns how many there were.
+    ''' </summary>
+    Public Function AnsweringEach(ByVal answer As String, ByVal action As Action) As Integer
+        Dim n As Integer = 0
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = "MessageBoxForm" Then
+                                           For Each b As Button In f.Controls.OfType(Of Button)()
+                                               If b.Text = answer Then
+                                                   n += 1
+                                                   b.PerformClick()
+                                                   Exit Sub
+                                               End If
+                                           Next
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        action()
+        timer.Stop()
+        Return n
+    End Function
+
+    ''' <summary>
     ''' Types, in turn, the texts in answers into the input boxes titled title shown while the
     ''' action runs, and accepts each.
     ''' </summary>
