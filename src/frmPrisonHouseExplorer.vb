@@ -93,7 +93,7 @@ Public Class frmPrisonHouseExplorer
         'zde se naplní všechna oddělení, na kterých leží vybraná věznice
         'oddělení 1 je ale VĚZNICE, proto nezařazovat ///
         xRec = VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblOddeleni.idOddeleni, pev_tblOddeleni.OddelniName FROM pev_tblOddeleni INNER JOIN tblValidity ON pev_tblOddeleni.ValidityId = tblValidity.idValidity " & _
-                                               "WHERE (((pev_tblOddeleni.idOddeleni)>1) AND ((pev_tblOddeleni.VezniceId)=" & VISitorApp.MyPrisonHouse.id & ") AND ((pev_tblOddeleni.ActiveItem)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True) AND (((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & ") OR ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & "))) " & _
+                                               "WHERE (((pev_tblOddeleni.idOddeleni)>1) AND ((pev_tblOddeleni.VezniceId)=" & VISitorApp.MyPrisonHouse.id & ") AND ((pev_tblOddeleni.ActiveItem)=True) AND ((tblValidity.MainValidity)=True) AND (((tblValidity.ForEver)=True) OR (((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & ") AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & ")))) " & _
                                                "ORDER BY pev_tblOddeleni.OddelniName;")
         ' Rooms are loaded only when some department exists, and prisoners only when some room
         ' exists.

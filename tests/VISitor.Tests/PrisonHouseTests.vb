@@ -112,6 +112,20 @@ Public Class PrisonHouseTests
     End Sub
 
     <Fact>
+    Public Sub DepartmentValidForATimeIsShownInTheExplorer()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim dep As clsPrisonDepartment = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B")
+        Dim validity As clsValidity
+        With VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblOddeleni.ValidityId FROM pev_tblOddeleni WHERE (((pev_tblOddeleni.idOddeleni)=" & dep.PrisonDepartmentId & "));")
+            validity = New clsValidity(Convert.ToInt32(.Fields("ValidityId").Value))
+            .Close()
+        End With
+        validity.SetForEverValidity(False)
+        validity.FromDateValidity = #1/1/2020#
+        Assert.Equal({"Oddělení A", "Oddělení B"}, Texts(ExplorerTree().Nodes))
+    End Sub
+
+    <Fact>
     Public Sub NewPrisonerFormSavesAndStaysOpenForAnother()
         Dim room As clsPrisonRoom = NewRoom()
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
