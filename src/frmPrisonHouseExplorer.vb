@@ -409,7 +409,8 @@ Public Class frmPrisonHouseExplorer
     Private Sub LoadAllPrisonsInPrisonHouse()
         Dim xRec As ADODB.Recordset
 
-        xRec = VISitorApp.MyDtb.GetRecForRead(cSQlpartForPrison & " WHERE (((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True)) OR (((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & ") AND ((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & "));")
+        ' Only prisoners in departments of the selected prison house are listed.
+        xRec = VISitorApp.MyDtb.GetRecForRead(cSQlpartForPrison & " WHERE (((pev_tblOddeleni.VezniceId)=" & VISitorApp.MyPrisonHouse.id & ") AND ((((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True)) OR (((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & ") AND ((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & "))));")
 
         '
         Dim xRec1 As ADODB.Recordset

@@ -30,6 +30,25 @@ Public Class PrisonHouseTests
         Return shown.tviewPrisonHouse.Nodes(0)
     End Function
 
+    ''' <summary>
+    ''' Shows the explorer, selects the node at the given path of child indexes (none for the
+    ''' root) as a click does, and returns the rows listed for it.
+    ''' </summary>
+    Private Shared Function ListedFor(ByVal ParamArray path As Integer()) As List(Of ListViewItem)
+        Dim rows As List(Of ListViewItem) = Nothing
+        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
+                                                 Dim node As TreeNode = f.tviewPrisonHouse.Nodes(0)
+                                                 For Each i As Integer In path
+                                                     node = node.Nodes(i)
+                                                 Next
+                                                 f.tviewPrisonHouse.SelectedNode = Nothing
+                                                 f.tviewPrisonHouse.SelectedNode = node
+                                                 rows = f.lviewDetail.Items.Cast(Of ListViewItem)().ToList()
+                                                 f.Close()
+                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        Return rows
+    End Function
+
     Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
         Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
     End Function
@@ -123,6 +142,24 @@ Public Class PrisonHouseTests
         validity.SetForEverValidity(False)
         validity.FromDateValidity = #1/1/2020#
         Assert.Equal({"Oddělení A", "Oddělení B"}, Texts(ExplorerTree().Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub PrisonHouseListsOnlyItsOwnPrisoners()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        Dim houseId As Integer
+        With VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblVeznice.* FROM pev_tblVeznice;")
+            .AddNew()
+            .Fields("VezniceNazev").Value = "Druhá věznice"
+            .Fields("AdresaId").Value = 0
+            .Fields("HeadMaster").Value = 0
+            .Update()
+            houseId = Convert.ToInt32(.Fields("idVeznice").Value)
+            .Close()
+        End With
+        Dim dep As clsPrisonDepartment = New clsPrisonHouse(houseId).CreateNewPrisonDepartment("C")
+        NewPrisoner(dep.CreateNewPrisonRoom(dep.PrisonDepartmentId, "301", 2, 2))
+        Assert.Equal({"PRid=" & prs.PrisonId}, ListedFor().Select(Function(r) r.Name))
     End Sub
 
     <Fact>
