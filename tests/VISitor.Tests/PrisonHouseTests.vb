@@ -17,8 +17,8 @@ Public Class PrisonHouseTests
     ''' <summary>
     ''' A prisoner made as frmCreateNewPrison.btnOK_Click makes one.
     ''' </summary>
-    Private Shared Function NewPrisoner(ByVal room As clsPrisonRoom) As clsPrison
-        Dim prs As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Petr", "Svoboda", #12/14/1985#, clsSex.eSexTypes.estMale))
+    Private Shared Function NewPrisoner(ByVal room As clsPrisonRoom, Optional ByVal born As Date = #12/14/1985#) As clsPrison
+        Dim prs As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Petr", "Svoboda", born, clsSex.eSexTypes.estMale))
         prs.PrisonType = New clsPrisonType(3)
         prs.MovePrison(room)
         prs.VISkod = "AB1234"
@@ -160,6 +160,12 @@ Public Class PrisonHouseTests
         Dim dep As clsPrisonDepartment = New clsPrisonHouse(houseId).CreateNewPrisonDepartment("C")
         NewPrisoner(dep.CreateNewPrisonRoom(dep.PrisonDepartmentId, "301", 2, 2))
         Assert.Equal({"PRid=" & prs.PrisonId}, ListedFor().Select(Function(r) r.Name))
+    End Sub
+
+    <Fact>
+    Public Sub AgeCountsThisYearsBirthdayOnlyOnceItIsPast()
+        NewPrisoner(NewRoom(), Today.AddYears(-30).AddDays(1))
+        Assert.Equal("29", ListedFor(0)(0).SubItems(4).Text)
     End Sub
 
     <Fact>
