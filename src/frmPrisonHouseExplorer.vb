@@ -93,7 +93,7 @@ Public Class frmPrisonHouseExplorer
         'zde se naplní všechna oddělení, na kterých leží vybraná věznice
         'oddělení 1 je ale VĚZNICE, proto nezařazovat ///
         xRec = VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblOddeleni.idOddeleni, pev_tblOddeleni.OddelniName FROM pev_tblOddeleni INNER JOIN tblValidity ON pev_tblOddeleni.ValidityId = tblValidity.idValidity " & _
-                                               "WHERE (((pev_tblOddeleni.idOddeleni)>1) AND ((pev_tblOddeleni.VezniceId)=" & VISitorApp.MyPrisonHouse.id & ") AND ((pev_tblOddeleni.ActiveItem)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True) AND (((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & ") OR ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & "))) " & _
+                                               "WHERE (((pev_tblOddeleni.idOddeleni)>1) AND ((pev_tblOddeleni.VezniceId)=" & VISitorApp.MyPrisonHouse.id & ") AND ((pev_tblOddeleni.ActiveItem)=True) AND ((tblValidity.MainValidity)=True) AND (((tblValidity.ForEver)=True) OR (((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & ") AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & ")))) " & _
                                                "ORDER BY pev_tblOddeleni.OddelniName;")
         ' Rooms are loaded only when some department exists, and prisoners only when some room
         ' exists.
@@ -409,7 +409,8 @@ Public Class frmPrisonHouseExplorer
     Private Sub LoadAllPrisonsInPrisonHouse()
         Dim xRec As ADODB.Recordset
 
-        xRec = VISitorApp.MyDtb.GetRecForRead(cSQlpartForPrison & " WHERE (((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True)) OR (((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & ") AND ((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & "));")
+        ' Only prisoners in departments of the selected prison house are listed.
+        xRec = VISitorApp.MyDtb.GetRecForRead(cSQlpartForPrison & " WHERE (((pev_tblOddeleni.VezniceId)=" & VISitorApp.MyPrisonHouse.id & ") AND ((((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ForEver)=True)) OR (((prison_iPrisonStatus.IsActiveStatus)=True) AND ((tblValidity.MainValidity)=True) AND ((tblValidity.ValidityFrom)<=" & VISitorApp.MyDtb.GetSQlDateFormat & ") AND ((tblValidity.ValidityTill)>=" & VISitorApp.MyDtb.GetSQlDateFormat & "))));")
 
         '
         Dim xRec1 As ADODB.Recordset
@@ -470,9 +471,10 @@ Public Class frmPrisonHouseExplorer
                     ' An unknown birth date puts "?" in both the age and the date column, so later
                     ' subitems keep their column.
                     If flds.Item("BDateIsNotKnow").Value = False Then
-                        ' DateDiff with "yyyy" subtracts calendar years only: for someone born
-                        ' 20.6.1990 it shows 34 on 1.3.2024.
-                        xListViewItem.SubItems.Add(DateDiff("yyyy", flds.Item("BDate").Value, Now.Date))
+                        ' DateDiff with "yyyy" subtracts calendar years only, so a year is taken
+                        ' off (CInt(True) is -1) while this year's birthday is still ahead: for
+                        ' someone born 20.6.1990 it shows 33 on 1.3.2024.
+                        xListViewItem.SubItems.Add(DateDiff("yyyy", flds.Item("BDate").Value, Now.Date) + CInt(Format$(flds.Item("BDate").Value, "MMdd") > Format$(Now.Date, "MMdd")))
                     Else
                         xListViewItem.SubItems.Add("?")
                     End If
@@ -783,9 +785,10 @@ Public Class frmPrisonHouseExplorer
         Dim xObject As Object
 
         ' Drag coordinates are in screen space and must be converted before hit-testing. A drop on
-        ' empty space gives Nothing.
+        ' empty space gives Nothing and does nothing.
         TargetNode = tviewPrisonHouse.GetNodeAt( _
             tviewPrisonHouse.PointToClient(New Point(e.X, e.Y)))
+        If TargetNode Is Nothing Then Exit Sub
 
         ' An error occurs if you try Dropping a node on its parent.
         ' as first i wrote an error handler to catch the error and do nothing.
@@ -803,7 +806,8 @@ Public Class frmPrisonHouseExplorer
             ' On Error Resume Next stays in force up to the end of this handler. A failing
             ' statement is skipped, and when an If condition throws, execution goes on with the
             ' first statement inside that If block, not after it.
-            If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonRoom)) Then
+            ' Only a user with the MovePrison right moves a prisoner, as in the context menu.
+            If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonRoom)) AndAlso VISitorApp.CurrentAppUser.CanDoingThis(clsAppUser.uUserActivity.MovePrison) Then
                 xPerson = GetPrisonFromDragEventArgs(e) 'mame PRISON OBJEKT
                 If Not xPerson Is Nothing Then
                     ' A drop on the prisoner's current room does nothing. Only a different room
@@ -827,9 +831,10 @@ Public Class frmPrisonHouseExplorer
             xObject = e.Data.GetData(GetType(clsPrisonRoom))
 
             If Not xObject Is Nothing Then
-                ' A room can be dropped only on a department node. Nothing happens when the room
-                ' already belongs to that department.
-                If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonDepartment)) Then
+                ' A room can be dropped only on a department node, and only by a user with the
+                ' EditPrisonHouseItems right. Nothing happens when the room already belongs to that
+                ' department.
+                If IsNodeTagTypeOf(TargetNode, GetType(clsPrisonDepartment)) AndAlso VISitorApp.CurrentAppUser.CanDoingThis(clsAppUser.uUserActivity.EditPrisonHouseItems) Then
                     Dim xRoom As clsPrisonRoom
                     xRoom = CType(xObject, clsPrisonRoom)
                     Dim xDepartment As New clsPrisonDepartment(GetIdFromTAG(TargetNode.Tag.ToString))

@@ -17,8 +17,8 @@ Public Class PrisonHouseTests
     ''' <summary>
     ''' A prisoner made as frmCreateNewPrison.btnOK_Click makes one.
     ''' </summary>
-    Private Shared Function NewPrisoner(ByVal room As clsPrisonRoom) As clsPrison
-        Dim prs As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Petr", "Svoboda", #12/14/1985#, clsSex.eSexTypes.estMale))
+    Private Shared Function NewPrisoner(ByVal room As clsPrisonRoom, Optional ByVal born As Date = #12/14/1985#) As clsPrison
+        Dim prs As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Petr", "Svoboda", born, clsSex.eSexTypes.estMale))
         prs.PrisonType = New clsPrisonType(3)
         prs.MovePrison(room)
         prs.VISkod = "AB1234"
@@ -30,9 +30,58 @@ Public Class PrisonHouseTests
         Return shown.tviewPrisonHouse.Nodes(0)
     End Function
 
+    ''' <summary>
+    ''' Shows the explorer, selects the node at the given path of child indexes (none for the
+    ''' root) as a click does, and returns the rows listed for it.
+    ''' </summary>
+    Private Shared Function ListedFor(ByVal ParamArray path As Integer()) As List(Of ListViewItem)
+        Dim rows As List(Of ListViewItem) = Nothing
+        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
+                                                 Dim node As TreeNode = f.tviewPrisonHouse.Nodes(0)
+                                                 For Each i As Integer In path
+                                                     node = node.Nodes(i)
+                                                 Next
+                                                 f.tviewPrisonHouse.SelectedNode = Nothing
+                                                 f.tviewPrisonHouse.SelectedNode = node
+                                                 rows = f.lviewDetail.Items.Cast(Of ListViewItem)().ToList()
+                                                 f.Close()
+                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        Return rows
+    End Function
+
     Private Shared Function Texts(ByVal nodes As TreeNodeCollection) As List(Of String)
         Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
     End Function
+
+    ''' <summary>
+    ''' Drops data on the explorer's tree, on the node with the given key or, for Nothing, on
+    ''' empty space below the nodes, as a mouse drop raises DragDrop there. Any question is
+    ''' answered Yes; returns how many were asked.
+    ''' </summary>
+    Private Shared Function DropOnTree(ByVal frm As frmPrisonHouseExplorer, ByVal data As Object, ByVal key As String) As Integer
+        Dim at As New System.Drawing.Point(2, frm.tviewPrisonHouse.ClientSize.Height - 2)
+        frm.tviewPrisonHouse.ExpandAll()
+        If key IsNot Nothing Then
+            Dim b As System.Drawing.Rectangle = frm.tviewPrisonHouse.Nodes.Find(key, True)(0).Bounds
+            at = New System.Drawing.Point(b.X + 2, b.Y + b.Height \ 2)
+        End If
+        at = frm.tviewPrisonHouse.PointToScreen(at)
+        Dim args As New DragEventArgs(New DataObject(data), 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.Move)
+        Return AnsweringEach("Yes", Sub() GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.tviewPrisonHouse, {args}))
+    End Function
+
+    ''' <summary>
+    ''' Takes the given rights from the administrator role.
+    ''' </summary>
+    Private Shared Sub Forbid(ByVal ParamArray activities As clsAppUser.uUserActivity())
+        For Each a As clsAppUser.uUserActivity In activities
+            With VISitorApp.MyDtb.GetRecForWrite("SELECT app_tblRolesPermissions.CanDo FROM app_tblRolesPermissions WHERE (((app_tblRolesPermissions.Role)=1) AND ((app_tblRolesPermissions.Activity)=" & CInt(a) & "));")
+                .Fields("CanDo").Value = False
+                .Update()
+                .Close()
+            End With
+        Next
+    End Sub
 
     ''' <summary>
     ''' Fills the new-department form with a name and the first choices, and saves it.
@@ -79,6 +128,44 @@ Public Class PrisonHouseTests
         Dim prs As clsPrison = NewPrisoner(room)
         Assert.Equal(prs.PrisonId, CType(room.PrisonOnRoom(0), clsPrison).PrisonId)
         Assert.Equal({"Svoboda Petr"}, Texts(ExplorerTree().Nodes(0).Nodes(0).Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub DepartmentValidForATimeIsShownInTheExplorer()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim dep As clsPrisonDepartment = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B")
+        Dim validity As clsValidity
+        With VISitorApp.MyDtb.GetRecForRead("SELECT pev_tblOddeleni.ValidityId FROM pev_tblOddeleni WHERE (((pev_tblOddeleni.idOddeleni)=" & dep.PrisonDepartmentId & "));")
+            validity = New clsValidity(Convert.ToInt32(.Fields("ValidityId").Value))
+            .Close()
+        End With
+        validity.SetForEverValidity(False)
+        validity.FromDateValidity = #1/1/2020#
+        Assert.Equal({"Oddělení A", "Oddělení B"}, Texts(ExplorerTree().Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub PrisonHouseListsOnlyItsOwnPrisoners()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        Dim houseId As Integer
+        With VISitorApp.MyDtb.GetRecForWrite("SELECT pev_tblVeznice.* FROM pev_tblVeznice;")
+            .AddNew()
+            .Fields("VezniceNazev").Value = "Druhá věznice"
+            .Fields("AdresaId").Value = 0
+            .Fields("HeadMaster").Value = 0
+            .Update()
+            houseId = Convert.ToInt32(.Fields("idVeznice").Value)
+            .Close()
+        End With
+        Dim dep As clsPrisonDepartment = New clsPrisonHouse(houseId).CreateNewPrisonDepartment("C")
+        NewPrisoner(dep.CreateNewPrisonRoom(dep.PrisonDepartmentId, "301", 2, 2))
+        Assert.Equal({"PRid=" & prs.PrisonId}, ListedFor().Select(Function(r) r.Name))
+    End Sub
+
+    <Fact>
+    Public Sub AgeCountsThisYearsBirthdayOnlyOnceItIsPast()
+        NewPrisoner(NewRoom(), Today.AddYears(-30).AddDays(1))
+        Assert.Equal("29", ListedFor(0)(0).SubItems(4).Text)
     End Sub
 
     <Fact>
@@ -129,6 +216,38 @@ Public Class PrisonHouseTests
         Assert.Equal(0, room.CountOfPrisons)
         Assert.Equal(prs.PrisonId, CType(other.PrisonOnRoom(0), clsPrison).PrisonId)
         Assert.Equal(other.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
+    End Sub
+
+    <Fact>
+    Public Sub DropsMoveNothingForAUserWithoutTheRights()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim other As clsPrisonRoom = room.ParentDepartment.CreateNewPrisonRoom("102")
+        Dim dep As clsPrisonDepartment = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("B")
+        Dim prs As clsPrison = NewPrisoner(room)
+        Forbid(clsAppUser.uUserActivity.MovePrison, clsAppUser.uUserActivity.EditPrisonHouseItems)
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim asked As Integer = -1
+        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
+                                                 asked = DropOnTree(f, prs, "RMid=" & other.RoomId) + DropOnTree(f, other, "DPid=" & dep.PrisonDepartmentId)
+                                                 f.Close()
+                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        Assert.Equal(0, asked)
+        Assert.Equal(room.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
+        Assert.Equal(room.ParentDepartment.PrisonDepartmentId, New clsPrisonRoom(other.RoomId).ParentDepartment.PrisonDepartmentId)
+    End Sub
+
+    <Fact>
+    Public Sub PrisonerDroppedOnEmptySpaceStaysInHisRoom()
+        Dim room As clsPrisonRoom = NewRoom()
+        Dim prs As clsPrison = NewPrisoner(room)
+        Dim asked As Integer = -1
+        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
+                                                 asked = DropOnTree(f, prs, Nothing)
+                                                 f.Close()
+                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        Assert.Equal(0, asked)
+        Assert.NotNull(New clsPrison(prs.PrisonId).CurrentRoom)
+        Assert.Equal(room.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
     End Sub
 
     <Fact>
