@@ -530,7 +530,7 @@ Public Class clsUserRole
                         Next
 
                     Else
-                        lkActivities = Nothing
+                        lkActivities = New ArrayList
 
                     End If
                     .Close()

@@ -18,6 +18,18 @@ Public Module TestDb
         VISitorApp = New clsApp
         Return VISitorApp
     End Function
+
+    ''' <summary>
+    ''' Runs sql with sqlite3 on the database file the application has open.
+    ''' </summary>
+    Public Sub RunSql(ByVal sql As String)
+        Dim psi As New ProcessStartInfo("sqlite3", """" & VISitorApp.MyDtb.DatabaseName & """ """ & sql & """")
+        psi.UseShellExecute = False
+        Using p As Process = Process.Start(psi)
+            p.WaitForExit()
+            Assert.Equal(0, p.ExitCode)
+        End Using
+    End Sub
 End Module
 
 ''' <summary>

@@ -229,4 +229,12 @@ Public Class UserAndSettingsTests
         Assert.Equal(0, frm.lviewModule.Items.Count)
         frm.Close()
     End Sub
+
+    <Fact>
+    Public Sub UserWhoseRoleGrantsNothingMayDoNothing()
+        OpenFreshApp()
+        RunSql("INSERT INTO app_iUserRoles (idURole, RoleName, Popis, IsDefault, IsUnSpecific) VALUES (3, 'Host', 'Bez oprávnění', 0, 0);")
+        Dim user As clsAppUser = VISitorApp.MyGenerator.CreateNewUser(NewPerson("Karel", "Svoboda"), New clsUserRole(3), New clsValidity(True, True, #12/31/9999#))
+        Assert.False(user.CanDoingThis(clsAppUser.uUserActivity.ExplorePrisonHouse))
+    End Sub
 End Class
