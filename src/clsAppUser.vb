@@ -161,7 +161,9 @@ Public Class clsAppUser
         Get
             Static lkLoaded As Boolean
             If Not lkLoaded Then
-                If lkUserRole.IsDefaultRole Then
+                ' A default-role user who is no employee has no class and takes the role's own
+                ' list, which is empty for a default role.
+                If lkUserRole.IsDefaultRole AndAlso Not lkEmployClass Is Nothing Then
                     lkActivities = lkEmployClass.Activities
                 Else
                     lkActivities = lkUserRole.Activities

@@ -231,6 +231,13 @@ Public Class UserAndSettingsTests
     End Sub
 
     <Fact>
+    Public Sub UserWithDefaultRoleWhoIsNoEmployeeMayDoNothing()
+        OpenFreshApp()
+        Dim user As clsAppUser = VISitorApp.MyGenerator.CreateNewUser(NewPerson("Karel", "Svoboda"), New clsUserRole(2), New clsValidity(True, True, #12/31/9999#))
+        Assert.False(user.CanDoingThis(clsAppUser.uUserActivity.ExplorePrisonHouse))
+    End Sub
+
+    <Fact>
     Public Sub UserWhoseRoleGrantsNothingMayDoNothing()
         OpenFreshApp()
         RunSql("INSERT INTO app_iUserRoles (idURole, RoleName, Popis, IsDefault, IsUnSpecific) VALUES (3, 'Host', 'Bez oprávnění', 0, 0);")
