@@ -120,9 +120,14 @@ Public Class clsAppUser
                 .Fields("AutoLogged").Value = lkAutoLogged
                 .Fields("PassHash").Value = lkPassHASH
                 .Fields("WinUsrName").Value = lkWUN
-                On Error Resume Next
-
-                rs.Update()
+                Try
+                    rs.Update()
+                Catch
+                    .CancelUpdate()
+                    .Close()
+                    LoadData(lkUserId)
+                    Throw
+                End Try
             End If
             .Close()
         End With

@@ -244,4 +244,13 @@ Public Class UserAndSettingsTests
         Dim user As clsAppUser = VISitorApp.MyGenerator.CreateNewUser(NewPerson("Karel", "Svoboda"), New clsUserRole(3), New clsValidity(True, True, #12/31/9999#))
         Assert.False(user.CanDoingThis(clsAppUser.uUserActivity.ExplorePrisonHouse))
     End Sub
+
+    <Fact>
+    Public Sub PasswordTheDatabaseRefusesIsNotTakenAsChanged()
+        OpenFreshApp()
+        RunSql("CREATE TRIGGER refused BEFORE UPDATE ON app_tblUsers BEGIN SELECT RAISE(ABORT, 'refused'); END;")
+        Dim user As New clsAppUser(1)
+        Assert.Contains("refused", Assert.ThrowsAny(Of Exception)(Sub() user.SaveUserPassword("nove1")).Message)
+        Assert.True(user.IsValidPassword("admin"))
+    End Sub
 End Class
