@@ -283,8 +283,16 @@ Public Class clsVisit
             !VisitCancelInfo = lkCancelReason & ""
             On Error Resume Next
             .Update()
-            ' The new key is read back only for an insert that raised no error. A failed
-            ' insert leaves lkVisitId at 0.
+            ' A failed Update reloads the stored values and passes the error on; a failed insert
+            ' leaves lkVisitId at 0. The new key is read back only for an insert that succeeded.
+            If Err.Number <> 0 Then
+                Dim ex As Exception = Err.GetException()
+                .CancelUpdate()
+                .Close()
+                On Error GoTo 0
+                LoadData(lkVisitId)
+                Throw ex
+            End If
             If lkVisitId = 0 AndAlso Err.Number = 0 Then
                 lkVisitId = CInt(.Fields("idVisit").Value)
             End If

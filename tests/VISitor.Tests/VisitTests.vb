@@ -410,6 +410,16 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub VisitStatusTheDatabaseRefusesIsNotTakenAsChanged()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim visit As clsVisit = VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7)).AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1))
+        RunSql("CREATE TRIGGER refused BEFORE UPDATE ON visit_tblVisits BEGIN SELECT RAISE(ABORT, 'refused'); END;")
+        Assert.Contains("refused", Assert.ThrowsAny(Of Exception)(Sub() visit.SetVisitStatus(clsVisitStatus.eVisitStatus.evsRealizovana)).Message)
+        Assert.Equal(clsVisitStatus.eVisitStatus.evsPredNaplanovanim, CType(visit.VisitStatus.VisitStatusId, clsVisitStatus.eVisitStatus))
+    End Sub
+
+    <Fact>
     Public Sub VisitDayListShowsItsPreviewFromTheModules()
         OpenFreshApp()
         Dim prison As clsPrison = NewPrisoner()
