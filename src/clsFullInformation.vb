@@ -649,6 +649,16 @@ Public Class clsVisitDay
 
             On Error Resume Next
             .Update()
+            ' A failed Update reloads the stored values and passes the error on, so a failed
+            ' insert reads back no id and sets no creation flag.
+            If Err.Number <> 0 Then
+                Dim ex As Exception = Err.GetException()
+                .CancelUpdate()
+                .Close()
+                On Error GoTo 0
+                LoadData(lkVisitDayId)
+                Throw ex
+            End If
             ' When lkVisitDayId is 0, the WHERE matches no row and AddNew appends one. The new
             ' key is read back here, so later saves target that row.
             If lkVisitDayId = 0 Then

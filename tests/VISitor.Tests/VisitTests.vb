@@ -420,6 +420,14 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub VisitDayTheDatabaseRefusesIsNotCreated()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        RunSql("CREATE TRIGGER refused BEFORE INSERT ON visit_tblVisitDays BEGIN SELECT RAISE(ABORT, 'refused'); END;")
+        Assert.Contains("refused", Assert.ThrowsAny(Of Exception)(Sub() VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7))).Message)
+    End Sub
+
+    <Fact>
     Public Sub VisitDayListShowsItsPreviewFromTheModules()
         OpenFreshApp()
         Dim prison As clsPrison = NewPrisoner()
