@@ -120,9 +120,14 @@ Public Class clsAppUser
                 .Fields("AutoLogged").Value = lkAutoLogged
                 .Fields("PassHash").Value = lkPassHASH
                 .Fields("WinUsrName").Value = lkWUN
-                On Error Resume Next
-
-                rs.Update()
+                Try
+                    rs.Update()
+                Catch
+                    .CancelUpdate()
+                    .Close()
+                    LoadData(lkUserId)
+                    Throw
+                End Try
             End If
             .Close()
         End With
@@ -161,7 +166,9 @@ Public Class clsAppUser
         Get
             Static lkLoaded As Boolean
             If Not lkLoaded Then
-                If lkUserRole.IsDefaultRole Then
+                ' A default-role user who is no employee has no class and takes the role's own
+                ' list, which is empty for a default role.
+                If lkUserRole.IsDefaultRole AndAlso Not lkEmployClass Is Nothing Then
                     lkActivities = lkEmployClass.Activities
                 Else
                     lkActivities = lkUserRole.Activities
@@ -530,7 +537,7 @@ Public Class clsUserRole
                         Next
 
                     Else
-                        lkActivities = Nothing
+                        lkActivities = New ArrayList
 
                     End If
                     .Close()

@@ -229,4 +229,28 @@ Public Class UserAndSettingsTests
         Assert.Equal(0, frm.lviewModule.Items.Count)
         frm.Close()
     End Sub
+
+    <Fact>
+    Public Sub UserWithDefaultRoleWhoIsNoEmployeeMayDoNothing()
+        OpenFreshApp()
+        Dim user As clsAppUser = VISitorApp.MyGenerator.CreateNewUser(NewPerson("Karel", "Svoboda"), New clsUserRole(2), New clsValidity(True, True, #12/31/9999#))
+        Assert.False(user.CanDoingThis(clsAppUser.uUserActivity.ExplorePrisonHouse))
+    End Sub
+
+    <Fact>
+    Public Sub UserWhoseRoleGrantsNothingMayDoNothing()
+        OpenFreshApp()
+        RunSql("INSERT INTO app_iUserRoles (idURole, RoleName, Popis, IsDefault, IsUnSpecific) VALUES (3, 'Host', 'Bez oprávnění', 0, 0);")
+        Dim user As clsAppUser = VISitorApp.MyGenerator.CreateNewUser(NewPerson("Karel", "Svoboda"), New clsUserRole(3), New clsValidity(True, True, #12/31/9999#))
+        Assert.False(user.CanDoingThis(clsAppUser.uUserActivity.ExplorePrisonHouse))
+    End Sub
+
+    <Fact>
+    Public Sub PasswordTheDatabaseRefusesIsNotTakenAsChanged()
+        OpenFreshApp()
+        RunSql("CREATE TRIGGER refused BEFORE UPDATE ON app_tblUsers BEGIN SELECT RAISE(ABORT, 'refused'); END;")
+        Dim user As New clsAppUser(1)
+        Assert.Contains("refused", Assert.ThrowsAny(Of Exception)(Sub() user.SaveUserPassword("nove1")).Message)
+        Assert.True(user.IsValidPassword("admin"))
+    End Sub
 End Class
