@@ -76,8 +76,8 @@ Public Class clsPrisonData
         End If
         With Rec
             .Fields("VISkod").Value = lkVISkod
-            .Fields("PrisonType").Value = lkPrisonType.PrisonTypeId
-            .Fields("PrisonStatus").Value = lkPrisonStatus.PrisonStatusId
+            If Not lkPrisonType Is Nothing Then .Fields("PrisonType").Value = lkPrisonType.PrisonTypeId
+            If Not lkPrisonStatus Is Nothing Then .Fields("PrisonStatus").Value = lkPrisonStatus.PrisonStatusId
             .Fields("PersonId").Value = lkPersonId
             Try
                 .Update()
@@ -87,6 +87,8 @@ Public Class clsPrisonData
                 LoadData(lkPrisonId)
                 Throw
             End Try
+            ' A row just inserted keeps its id, so the next save updates it instead of adding another.
+            If lkPrisonId = 0 Then lkPrisonId = Convert.ToInt32(.Fields("idPrison").Value)
             .Close()
         End With
     End Sub
@@ -114,7 +116,7 @@ Public Class clsPrisonData
         Set(ByVal value As clsPrisonStatus)
             ' Statuses are compared by id, not by reference, so an equal status loaded separately
             ' does not trigger a save.
-            If lkPrisonStatus.PrisonStatusId <> value.PrisonStatusId Then
+            If lkPrisonStatus Is Nothing OrElse lkPrisonStatus.PrisonStatusId <> value.PrisonStatusId Then
                 lkPrisonStatus = value
                 SaveData()
             End If
@@ -128,7 +130,7 @@ Public Class clsPrisonData
         Set(ByVal value As clsPrisonType)
             ' The type only moves upward. A value whose id is not greater than the current one is
             ' ignored and nothing is saved.
-            If lkPrisonType.PrisonTypeId < value.PrisonTypeId Then
+            If lkPrisonType Is Nothing OrElse lkPrisonType.PrisonTypeId < value.PrisonTypeId Then
                 lkPrisonType = value
                 SaveData()
             End If

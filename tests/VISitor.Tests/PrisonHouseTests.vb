@@ -230,4 +230,16 @@ Public Class PrisonHouseTests
         Assert.Equal(1, fotos.PrisonFotosCount)
         Assert.Equal(first.PrisonFotoId, fotos.MainPrisonFoto.PrisonFotoId)
     End Sub
+
+    <Fact>
+    Public Sub StatusAndTypeAreSavedForARecordWithNoRow()
+        OpenFreshApp()
+        Dim data As New clsPrisonData(1)
+        data.PrisonStatus = New clsPrisonStatus(2)
+        data.PrisonType = New clsPrisonType(3)
+        Dim rs As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT prison_tblPrisons.PrisonStatus, prison_tblPrisons.PrisonType FROM prison_tblPrisons;")
+        Assert.Equal(1, rs.RecordCount)
+        Assert.Equal(2, Convert.ToInt32(rs.Fields("PrisonStatus").Value))
+        Assert.Equal(3, Convert.ToInt32(rs.Fields("PrisonType").Value))
+    End Sub
 End Class
