@@ -152,8 +152,10 @@ Public Class ucFotka
             Return btnAction.Visible
         End Get
         Set(value As Boolean)
+            ' Kept for the loads, which set the button's visibility again from it.
+            lkShowOperationButton = value
             btnAction.Visible = value
-            If btnAction.Visible Then
+            If value Then
                 ' At designer size this is 132 + 23 + 16 = 171 with the button, and 142 + 16 = 158
                 ' without it.
                 Me.Height = btnAction.Top + btnAction.Height + pboxPhoto.Top

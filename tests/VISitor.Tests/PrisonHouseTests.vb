@@ -242,4 +242,23 @@ Public Class PrisonHouseTests
         Assert.Equal(2, Convert.ToInt32(rs.Fields("PrisonStatus").Value))
         Assert.Equal(3, Convert.ToInt32(rs.Fields("PrisonType").Value))
     End Sub
+
+    <Fact>
+    Public Sub PhotoButtonHiddenByTheCallerStaysHiddenForAPerson()
+        OpenFreshApp()
+        Dim uc As New ucFotka
+        uc.OperationButtonVisiblity = False
+        uc.Person = New clsPerson(1)
+        Assert.False(uc.btnAction.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PhotoButtonShownBeforeTheFormIsShownKeepsItsRoom()
+        Dim uc As New ucFotka
+        Dim frm As New Form
+        frm.Controls.Add(uc)
+        Dim withButton As Integer = uc.btnAction.Top + uc.btnAction.Height + uc.pboxPhoto.Top
+        uc.OperationButtonVisiblity = True
+        Assert.Equal(withButton, uc.Height)
+    End Sub
 End Class
