@@ -31,11 +31,18 @@ Public Class ucFotka
         ' A prison shows its prison name as the caption and its main prison photo.
         gboxPhoto.Text = forPrison.PrisonName
         If forPrison.PrisonFotos.HasMainFoto Then
-            forPrison.PrisonFotos.MainPrisonFoto.Foto.LoadToPictureBox(pboxPhoto)
+            lkImg = forPrison.PrisonFotos.MainPrisonFoto.Foto
+            lkImg.LoadToPictureBox(pboxPhoto)
             lbNoPhoto.Visible = False
         Else
+            lkImg = Nothing
+            pboxPhoto.Visible = False
             lbNoPhoto.Visible = True
         End If
+        ' Change and remove act on lkImg, so they follow the prison's photo, not an earlier owner's.
+        mnuAddNewPhoto.Enabled = lkImg Is Nothing
+        mnuChangePhoto.Enabled = Not lkImg Is Nothing
+        mnuRemovePhoto.Enabled = Not lkImg Is Nothing
     End Sub
 
     Private Sub LoadData(forEmployee As clsEmployee)

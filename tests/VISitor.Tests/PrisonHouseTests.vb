@@ -243,6 +243,31 @@ Public Class PrisonHouseTests
         Assert.Equal(3, Convert.ToInt32(rs.Fields("PrisonType").Value))
     End Sub
 
+    Private Shared Function PhotoFile() As String
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        IO.File.WriteAllBytes(file, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub PhotoControlActsOnThePrisonerShownAfterAnotherPerson()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        Dim other As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
+        Dim otherImg As New clsDtbImage(PhotoFile(), New clsFotoType(clsDtbImage.eFotoTypy.eftMainFoto), other)
+        Dim uc As New ucFotka
+        uc.Person = New clsPerson(other.PersonId)
+        uc.Prison = prs
+        Assert.False(uc.pboxPhoto.Visible)
+        Assert.False(uc.mnuRemovePhoto.Enabled)
+        Dim prsImg As New clsDtbImage(PhotoFile())
+        prs.PrisonFotos.AddNewPrisonFoto(prsImg, 1)
+        uc.Person = New clsPerson(other.PersonId)
+        uc.Prison = New clsPrison(prs.PrisonId)
+        Answering({"Yes"}, AddressOf uc.mnuRemovePhoto.PerformClick)
+        Assert.Equal(otherImg.DtbImgId, New clsDtbImage(otherImg.DtbImgId).DtbImgId)
+        Assert.Equal(0, New clsDtbImage(prsImg.DtbImgId).DtbImgId)
+    End Sub
+
     <Fact>
     Public Sub PhotoButtonHiddenByTheCallerStaysHiddenForAPerson()
         OpenFreshApp()
