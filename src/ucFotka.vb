@@ -31,11 +31,18 @@ Public Class ucFotka
         ' A prison shows its prison name as the caption and its main prison photo.
         gboxPhoto.Text = forPrison.PrisonName
         If forPrison.PrisonFotos.HasMainFoto Then
-            forPrison.PrisonFotos.MainPrisonFoto.Foto.LoadToPictureBox(pboxPhoto)
+            lkImg = forPrison.PrisonFotos.MainPrisonFoto.Foto
+            lkImg.LoadToPictureBox(pboxPhoto)
             lbNoPhoto.Visible = False
         Else
+            lkImg = Nothing
+            pboxPhoto.Visible = False
             lbNoPhoto.Visible = True
         End If
+        ' Change and remove act on lkImg, so they follow the prison's photo, not an earlier owner's.
+        mnuAddNewPhoto.Enabled = lkImg Is Nothing
+        mnuChangePhoto.Enabled = Not lkImg Is Nothing
+        mnuRemovePhoto.Enabled = Not lkImg Is Nothing
     End Sub
 
     Private Sub LoadData(forEmployee As clsEmployee)
@@ -152,8 +159,10 @@ Public Class ucFotka
             Return btnAction.Visible
         End Get
         Set(value As Boolean)
+            ' Kept for the loads, which set the button's visibility again from it.
+            lkShowOperationButton = value
             btnAction.Visible = value
-            If btnAction.Visible Then
+            If value Then
                 ' At designer size this is 132 + 23 + 16 = 171 with the button, and 142 + 16 = 158
                 ' without it.
                 Me.Height = btnAction.Top + btnAction.Height + pboxPhoto.Top

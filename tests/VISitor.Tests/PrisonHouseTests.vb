@@ -349,4 +349,60 @@ Public Class PrisonHouseTests
         Assert.Equal(1, fotos.PrisonFotosCount)
         Assert.Equal(first.PrisonFotoId, fotos.MainPrisonFoto.PrisonFotoId)
     End Sub
+
+    <Fact>
+    Public Sub StatusAndTypeAreSavedForARecordWithNoRow()
+        OpenFreshApp()
+        Dim data As New clsPrisonData(1)
+        data.PrisonStatus = New clsPrisonStatus(2)
+        data.PrisonType = New clsPrisonType(3)
+        Dim rs As ADODB.Recordset = VISitorApp.MyDtb.GetRecForRead("SELECT prison_tblPrisons.PrisonStatus, prison_tblPrisons.PrisonType FROM prison_tblPrisons;")
+        Assert.Equal(1, rs.RecordCount)
+        Assert.Equal(2, Convert.ToInt32(rs.Fields("PrisonStatus").Value))
+        Assert.Equal(3, Convert.ToInt32(rs.Fields("PrisonType").Value))
+    End Sub
+
+    Private Shared Function PhotoFile() As String
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        IO.File.WriteAllBytes(file, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub PhotoControlActsOnThePrisonerShownAfterAnotherPerson()
+        Dim prs As clsPrison = NewPrisoner(NewRoom())
+        Dim other As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", #1/2/1980#, clsSex.eSexTypes.estMale)
+        Dim otherImg As New clsDtbImage(PhotoFile(), New clsFotoType(clsDtbImage.eFotoTypy.eftMainFoto), other)
+        Dim uc As New ucFotka
+        uc.Person = New clsPerson(other.PersonId)
+        uc.Prison = prs
+        Assert.False(uc.pboxPhoto.Visible)
+        Assert.False(uc.mnuRemovePhoto.Enabled)
+        Dim prsImg As New clsDtbImage(PhotoFile())
+        prs.PrisonFotos.AddNewPrisonFoto(prsImg, 1)
+        uc.Person = New clsPerson(other.PersonId)
+        uc.Prison = New clsPrison(prs.PrisonId)
+        Answering({"Yes"}, AddressOf uc.mnuRemovePhoto.PerformClick)
+        Assert.Equal(otherImg.DtbImgId, New clsDtbImage(otherImg.DtbImgId).DtbImgId)
+        Assert.Equal(0, New clsDtbImage(prsImg.DtbImgId).DtbImgId)
+    End Sub
+
+    <Fact>
+    Public Sub PhotoButtonHiddenByTheCallerStaysHiddenForAPerson()
+        OpenFreshApp()
+        Dim uc As New ucFotka
+        uc.OperationButtonVisiblity = False
+        uc.Person = New clsPerson(1)
+        Assert.False(uc.btnAction.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PhotoButtonShownBeforeTheFormIsShownKeepsItsRoom()
+        Dim uc As New ucFotka
+        Dim frm As New Form
+        frm.Controls.Add(uc)
+        Dim withButton As Integer = uc.btnAction.Top + uc.btnAction.Height + uc.pboxPhoto.Top
+        uc.OperationButtonVisiblity = True
+        Assert.Equal(withButton, uc.Height)
+    End Sub
 End Class
