@@ -605,15 +605,15 @@ Public Class clsWordOfName
     End Sub
 
     ''' <summary>
-    ''' Looks the word up with Like (apostrophes doubled). If no row matches, it inserts one with
-    ''' type TypJmena (default 1). WordWasCreated is True only in that case.
+    ''' Looks the word up by its exact text (apostrophes doubled). If no row matches, it inserts
+    ''' one with type TypJmena (default 1). WordWasCreated is True only in that case.
     ''' </summary>
     Sub New(ByVal slovo As String, Optional ByVal TypJmena As Integer = 1)
         Dim xRec As ADODB.Recordset
         lkWordNotFound = False
         lkWordWasCreated = False
 
-        xRec = VISitorApp.MyDtb.GetRecForRead("SELECT iNames.idNamesWord, iNames.xNamesWord, iNames.SavedAs FROM iNames WHERE (((iNames.xNamesWord) Like '" & Replace(slovo, "'", "''") & "'));")
+        xRec = VISitorApp.MyDtb.GetRecForRead("SELECT iNames.idNamesWord, iNames.xNamesWord, iNames.SavedAs FROM iNames WHERE (((iNames.xNamesWord)='" & Replace(slovo, "'", "''") & "'));")
         If xRec.RecordCount > 0 Then
             With Me
                 .lkWordNotFound = True

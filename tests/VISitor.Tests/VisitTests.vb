@@ -34,6 +34,14 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub SurnameWithAnUnreadLetterIsKeptAsTyped()
+        OpenFreshApp()
+        VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novak", , clsSex.eSexTypes.estMale)
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Petr", "Nov_k", , clsSex.eSexTypes.estMale)
+        Assert.Equal("Nov_k Petr", New clsPerson(person.PersonId).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+    End Sub
+
+    <Fact>
     Public Sub PersonWithoutFirstNameIsNotCreated()
         OpenFreshApp()
         Dim frm As New frmAddNewPerson With {.ShowValidationErrorMessage = False}
