@@ -244,7 +244,7 @@ Public Class ucntrSearchPerson
                 SearchCriteriaForUse.Add("SELECT tblPerson.idPerson FROM tblPerson INNER JOIN (iNames INNER JOIN tblNameOfPersons ON iNames.idNamesWord = tblNameOfPersons.xName) ON tblPerson.idPerson = tblNameOfPersons.PersonIdx WHERE (((iNames.xNamesWord) Like '" & SqlSafeText(txtJmeno.Text) & lcAllChars & "') AND ((tblNameOfPersons.NameType)=2))")
 
             If dtpDatumNarozeni.Checked Then _
-                SearchCriteriaForUse.Add("SELECT tblPerson.idPerson FROM tblPerson WHERE (((tblPerson.BDate)=" & VISitorApp.MyDtb.GetSQlDateFormat(dtpDatumNarozeni.Value) & ") AND ((tblPerson.BDateIsNotKnow)=True))")
+                SearchCriteriaForUse.Add("SELECT tblPerson.idPerson FROM tblPerson WHERE (((tblPerson.BDate)=" & VISitorApp.MyDtb.GetSQlDateFormat(dtpDatumNarozeni.Value) & ") AND ((tblPerson.BDateIsNotKnow)=False))")
         End If
 
         ' Both radio buttons unchecked (for example after ClearAll) counts the same as "any sex",

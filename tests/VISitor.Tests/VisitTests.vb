@@ -69,6 +69,20 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub PersonSearchFindsAKnownBirthDate()
+        OpenFreshApp()
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jana", "Nováková", #1/2/1980#, clsSex.eSexTypes.estFemale)
+        VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale)
+        Dim frm As New frmSelectPerson
+        frm.Show()
+        frm.PanelHledani.dtpDatumNarozeni.Value = #1/2/1980#
+        frm.PanelHledani.dtpDatumNarozeni.Checked = True
+        frm.PanelHledani.btnSearchNow.PerformClick()
+        frm.Close()
+        Assert.Equal({person.PersonId}, frm.PanelHledani.SearchingResult.Cast(Of Integer)())
+    End Sub
+
+    <Fact>
     Public Sub RenamedPersonGetsOneNewNamePartPerClick()
         OpenFreshApp()
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
