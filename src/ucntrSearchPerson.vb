@@ -338,16 +338,17 @@ Public Class ucntrSearchPerson
             Case 1
                 sqlForQueryPerson = SearchCriteriaForUse.Item(0).ToString
             Case Else
-                sqlForQueryPerson = SearchCriteriaForUse.Item(0).ToString
+                ' The first query goes whole into a frame that ends with its own "AND", so a
+                ' first query with no "AND" or with an OR still gets every further criterion.
+                sqlForQueryPerson = "SELECT tblPerson.idPerson FROM tblPerson WHERE (((tblPerson.idPerson) IN (" & SearchCriteriaForUse.Item(0).ToString & ")) AND ((tblPerson.idPerson)<>0))"
                 For i = 1 To SearchCriteriaForUse.Count - 1
                     ' Merges criteria by splicing each further query into the accumulated one at
-                    ' its last "AND". Example: surname query "...Like 'X…') AND ((NameType)=3))"
-                    ' plus the sex query becomes "...Like 'X…') AND (tblPerson.idPerson IN (sex
-                    ' query)) AND ((NameType)=3))".
+                    ' its last "AND". Example: surname query plus the sex query becomes
+                    ' "...IN (surname query)) AND (tblPerson.idPerson IN (sex query)) AND
+                    ' ((tblPerson.idPerson)<>0))".
                     idx = sqlForQueryPerson.LastIndexOf("AND")
                     ' The spliced text ends with "AND", so on the next pass the last "AND" is that
-                    ' one and the next criterion goes right after it. When the text so far has no
-                    ' "AND", idx is -1 and that criterion is not added.
+                    ' one and the next criterion goes right after it.
                     If idx > 0 Then sqlForQueryPerson = sqlForQueryPerson.Substring(0, idx) & "AND (tblPerson.idPerson IN (" & SearchCriteriaForUse.Item(i).ToString & ")) AND" & sqlForQueryPerson.Substring(idx + "AND".Length)
                 Next
         End Select

@@ -82,6 +82,52 @@ Public Class VisitTests
         Assert.Equal({person.PersonId}, frm.PanelHledani.SearchingResult.Cast(Of Integer)())
     End Sub
 
+    ''' <summary>
+    ''' A prisoner of the given prison type and VIS code in room.
+    ''' </summary>
+    Private Shared Function NewPrisonerOfType(ByVal room As clsPrisonRoom, ByVal visKod As String, ByVal type As Integer) As clsPrison
+        Dim prison As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Josef", "Vězeň", #3/4/1970#, clsSex.eSexTypes.estMale))
+        prison.PrisonType = New clsPrisonType(type)
+        prison.MovePrison(room)
+        prison.VISkod = visKod
+        Return prison
+    End Function
+
+    ''' <summary>
+    ''' With a prisoner of type 5 (the one wanted) and one of type 6 in room A1 of section A,
+    ''' searches for prisoners of type 5 with the further criterion that setCriterion sets, and
+    ''' returns the persons found.
+    ''' </summary>
+    Private Shared Function PrisonersOfType5Found(ByVal setCriterion As Action(Of ucntrSearchPerson), ByRef wanted As Integer) As Integer()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim room As clsPrisonRoom = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("A").CreateNewPrisonRoom("A1")
+        wanted = NewPrisonerOfType(room, "ABC123", 5).PersonOfPrison.PersonId
+        NewPrisonerOfType(room, "ABC456", 6)
+        Dim frm As New frmSelectPerson
+        frm.Show()
+        frm.PanelHledani.SetForSearching(clsPersonRole.ePersonRoles.eprPrison)
+        frm.PanelHledani.cboxSubPrisonType.SelectedItem = frm.PanelHledani.cboxSubPrisonType.Items.Cast(Of clsPrisonType)().First(Function(t) t.PrisonTypeId = 5)
+        setCriterion(frm.PanelHledani)
+        frm.PanelHledani.btnSearchNow.PerformClick()
+        frm.Close()
+        Return frm.PanelHledani.SearchingResult.Cast(Of Integer)().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PrisonerSearchByVisCodeKeepsThePrisonType()
+        Dim wanted As Integer
+        Dim found As Integer() = PrisonersOfType5Found(Sub(p) p.txtVISid.Text = "ABC", wanted)
+        Assert.Equal({wanted}, found)
+    End Sub
+
+    <Fact>
+    Public Sub PrisonerSearchBySectionKeepsThePrisonType()
+        Dim wanted As Integer
+        Dim found As Integer() = PrisonersOfType5Found(Sub(p) p.txtPrisonHouseSection.Text = "A", wanted)
+        Assert.Equal({wanted}, found)
+    End Sub
+
     <Fact>
     Public Sub RenamedPersonGetsOneNewNamePartPerClick()
         OpenFreshApp()
