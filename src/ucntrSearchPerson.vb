@@ -195,8 +195,10 @@ Public Class ucntrSearchPerson
         On Error Resume Next
         rst.Close()
 
-        lblInfo.Top = lastControlPos
-        lastControlPos = lastControlPos + lblInfo.Height + 8
+        If lastControlPos > 0 Then
+            lblInfo.Top = lastControlPos
+            lastControlPos = lastControlPos + lblInfo.Height + 8
+        End If
 
         'pokud to nejsou vsechny prvky viditelne
         'ponechej vychozi velikost

@@ -129,6 +129,17 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub PrisonerSearchKeepsItsPanelsInView()
+        OpenFreshApp()
+        Dim frm As New frmSelectPerson
+        frm.Show()
+        frm.PanelHledani.SetForSearching(clsPersonRole.ePersonRoles.eprPrison)
+        frm.Close()
+        Assert.True(frm.PanelHledani.Height > frm.PanelHledani.gboxBasic.Bottom)
+        Assert.True(frm.PanelHledani.lblInfo.Top > frm.PanelHledani.gboxBasic.Bottom)
+    End Sub
+
+    <Fact>
     Public Sub RenamedPersonGetsOneNewNamePartPerClick()
         OpenFreshApp()
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novák", , clsSex.eSexTypes.estMale)
