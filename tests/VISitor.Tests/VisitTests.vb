@@ -34,6 +34,14 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub SurnameWithAnUnreadLetterIsKeptAsTyped()
+        OpenFreshApp()
+        VISitorApp.MyGenerator.CreateNewPerson("Jan", "Novak", , clsSex.eSexTypes.estMale)
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Petr", "Nov_k", , clsSex.eSexTypes.estMale)
+        Assert.Equal("Nov_k Petr", New clsPerson(person.PersonId).Jmeno.FullName(clsPersonName.eStylZobrazeniJmena.szjPrijmeniJmeno))
+    End Sub
+
+    <Fact>
     Public Sub PersonWithoutFirstNameIsNotCreated()
         OpenFreshApp()
         Dim frm As New frmAddNewPerson With {.ShowValidationErrorMessage = False}
@@ -58,6 +66,77 @@ Public Class VisitTests
         Assert.False(frm.PanelHledani.gboxEmployee.Visible)
         Assert.True(frm.PanelHledani.Height > frm.PanelHledani.gboxSex.Bottom)
         Assert.Equal({person.PersonId}, frm.PanelHledani.SearchingResult.Cast(Of Integer)())
+    End Sub
+
+    <Fact>
+    Public Sub PersonSearchFindsAKnownBirthDate()
+        OpenFreshApp()
+        Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jana", "Nováková", #1/2/1980#, clsSex.eSexTypes.estFemale)
+        VISitorApp.MyGenerator.CreateNewPerson("Eva", "Nová", , clsSex.eSexTypes.estFemale)
+        Dim frm As New frmSelectPerson
+        frm.Show()
+        frm.PanelHledani.dtpDatumNarozeni.Value = #1/2/1980#
+        frm.PanelHledani.dtpDatumNarozeni.Checked = True
+        frm.PanelHledani.btnSearchNow.PerformClick()
+        frm.Close()
+        Assert.Equal({person.PersonId}, frm.PanelHledani.SearchingResult.Cast(Of Integer)())
+    End Sub
+
+    ''' <summary>
+    ''' A prisoner of the given prison type and VIS code in room.
+    ''' </summary>
+    Private Shared Function NewPrisonerOfType(ByVal room As clsPrisonRoom, ByVal visKod As String, ByVal type As Integer) As clsPrison
+        Dim prison As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Josef", "Vězeň", #3/4/1970#, clsSex.eSexTypes.estMale))
+        prison.PrisonType = New clsPrisonType(type)
+        prison.MovePrison(room)
+        prison.VISkod = visKod
+        Return prison
+    End Function
+
+    ''' <summary>
+    ''' With a prisoner of type 5 (the one wanted) and one of type 6 in room A1 of section A,
+    ''' searches for prisoners of type 5 with the further criterion that setCriterion sets, and
+    ''' returns the persons found.
+    ''' </summary>
+    Private Shared Function PrisonersOfType5Found(ByVal setCriterion As Action(Of ucntrSearchPerson), ByRef wanted As Integer) As Integer()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim room As clsPrisonRoom = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("A").CreateNewPrisonRoom("A1")
+        wanted = NewPrisonerOfType(room, "ABC123", 5).PersonOfPrison.PersonId
+        NewPrisonerOfType(room, "ABC456", 6)
+        Dim frm As New frmSelectPerson
+        frm.Show()
+        frm.PanelHledani.SetForSearching(clsPersonRole.ePersonRoles.eprPrison)
+        frm.PanelHledani.cboxSubPrisonType.SelectedItem = frm.PanelHledani.cboxSubPrisonType.Items.Cast(Of clsPrisonType)().First(Function(t) t.PrisonTypeId = 5)
+        setCriterion(frm.PanelHledani)
+        frm.PanelHledani.btnSearchNow.PerformClick()
+        frm.Close()
+        Return frm.PanelHledani.SearchingResult.Cast(Of Integer)().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PrisonerSearchByVisCodeKeepsThePrisonType()
+        Dim wanted As Integer
+        Dim found As Integer() = PrisonersOfType5Found(Sub(p) p.txtVISid.Text = "ABC", wanted)
+        Assert.Equal({wanted}, found)
+    End Sub
+
+    <Fact>
+    Public Sub PrisonerSearchBySectionKeepsThePrisonType()
+        Dim wanted As Integer
+        Dim found As Integer() = PrisonersOfType5Found(Sub(p) p.txtPrisonHouseSection.Text = "A", wanted)
+        Assert.Equal({wanted}, found)
+    End Sub
+
+    <Fact>
+    Public Sub PrisonerSearchKeepsItsPanelsInView()
+        OpenFreshApp()
+        Dim frm As New frmSelectPerson
+        frm.Show()
+        frm.PanelHledani.SetForSearching(clsPersonRole.ePersonRoles.eprPrison)
+        frm.Close()
+        Assert.True(frm.PanelHledani.Height > frm.PanelHledani.gboxBasic.Bottom)
+        Assert.True(frm.PanelHledani.lblInfo.Top > frm.PanelHledani.gboxBasic.Bottom)
     End Sub
 
     <Fact>
