@@ -13,6 +13,8 @@ Module mdlPrint
     Private _NavstevniDen As clsVisitDay
     ' pro tisk skontrace se bude použiíout toto oddělení
     Private _Oddeleni As clsPrisonDepartment
+    ' The visit the next page of the visit-day list starts with; each printing starts at 0.
+    Private _PrvniNavstevaStranky As Integer
 
     Private Const ZacatekTiskuZleva As Integer = 20
     Private Const ZacatekTiskuZeZhora As Integer = 50
@@ -65,6 +67,10 @@ Module mdlPrint
         PrintPDialog.PrintPreviewControl.Zoom = 1
         PrintPDialog.ShowDialog()
 
+    End Sub
+
+    Private Sub PrintDocSeznamNavstev_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocSeznamNavstev.BeginPrint
+        _PrvniNavstevaStranky = 0
     End Sub
 
     Private Sub PrintDocSeznamNavstev_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocSeznamNavstev.PrintPage
@@ -169,9 +175,14 @@ Module mdlPrint
 
         If _NavstevniDen.AllVisits.Count > 0 Then
             TextBuney = ""
-            For RadaJmenaOdsudnych = 0 To _NavstevniDen.AllVisits.Count - 1
-                ' The whole list is drawn on this one page, with one 20-high row per visit.
-                ' HasMorePages is never set in this handler.
+            For RadaJmenaOdsudnych = _PrvniNavstevaStranky To _NavstevniDen.AllVisits.Count - 1
+                ' One 20-high row per visit. A row that would leave no room below it for the
+                ' closing rules and the total (65 high) starts the next page, under the same header.
+                If Ypodkladu + 20 + _dolnimezeraprosoucet + 20 > OkrajNahore + VyskaVytiskovyobsazritKolem Then
+                    _PrvniNavstevaStranky = RadaJmenaOdsudnych
+                    e.HasMorePages = True
+                    Exit Sub
+                End If
                 NavstevaNavstevy = CType(_NavstevniDen.AllVisits(RadaJmenaOdsudnych), clsVisit)
                 For y = 0 To SirkyBunekZahlavi.GetUpperBound(0)
                     Select Case y

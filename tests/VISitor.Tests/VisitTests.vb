@@ -422,4 +422,35 @@ Public Class VisitTests
         Assert.Equal("Seznam návštěvního dne " & New clsVisitDay(day.VisitDayId).VisitDayName, preview.Text)
     End Sub
 
+    ''' <summary>
+    ''' Prints again, on A7 paper, the visit-day list of the preview shown, and returns its pages.
+    ''' The list reads the day's visits anew, so visits added after the preview are printed too.
+    ''' </summary>
+    Private Shared Function PrintedOnA7(ByVal preview As PrintPreviewDialog) As Drawing.Printing.PreviewPageInfo()
+        Dim controller As New Drawing.Printing.PreviewPrintController
+        With preview.Document
+            Dim shownWith As Drawing.Printing.PrintController = .PrintController
+            Dim paper As Drawing.Printing.PaperSize = .DefaultPageSettings.PaperSize
+            .PrintController = controller
+            .DefaultPageSettings.PaperSize = New Drawing.Printing.PaperSize("A7", 291, 413)
+            .Print()
+            .DefaultPageSettings.PaperSize = paper
+            .PrintController = shownWith
+        End With
+        Return controller.GetPreviewPageInfo()
+    End Function
+
+    <Fact>
+    Public Sub VisitDayListGoesOnOnTheNextPageWithTheVisitsThatDoNotFit()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner()
+        Dim day As New clsVisitDay(VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7)).VisitDayId)
+        Dim preview As PrintPreviewDialog = ShownPreview(AddressOf day.PrintVisitDayReport)
+        For i As Integer = 1 To 8
+            day.AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1)).SetVisitStatus(clsVisitStatus.eVisitStatus.evsNaplanovana)
+        Next
+        Assert.Equal(2, PrintedOnA7(preview).Length)
+        Assert.Equal(2, PrintedOnA7(preview).Length)
+    End Sub
+
 End Class
