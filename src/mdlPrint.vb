@@ -203,7 +203,7 @@ Module mdlPrint
                         Case 6
                             TextBuney = IIf(NavstevaNavstevy.VisitBox, "Balík", "")
                             MnozstviTextB = IIf(NavstevaNavstevy.VisitToPrison.PrisonType.ForTypeVazba.VazbaB, "B", "")
-                            If MnozstviTextB.Length > 2 Then
+                            If MnozstviTextB.Length > 0 Then
                                 If TextBuney.Length > 0 Then
                                     TextBuney += ", " & MnozstviTextB
                                 Else

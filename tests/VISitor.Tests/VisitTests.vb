@@ -5,13 +5,14 @@
 Public Class VisitTests
 
     ''' <summary>
-    ''' A prisoner of type 5 (with invitations) in a new room, made as frmCreateNewPrison makes one.
+    ''' A prisoner of the given type (by default 5, with invitations) in a new room, made as
+    ''' frmCreateNewPrison makes one.
     ''' </summary>
-    Private Shared Function NewPrisoner() As clsPrison
+    Private Shared Function NewPrisoner(Optional ByVal type As Integer = 5) As clsPrison
         VISitorApp.SetAppUser(New clsAppUser(1))
         Dim room As clsPrisonRoom = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("A").CreateNewPrisonRoom("A1")
         Dim prison As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Josef", "Vězeň", #3/4/1970#, clsSex.eSexTypes.estMale))
-        prison.PrisonType = New clsPrisonType(5)
+        prison.PrisonType = New clsPrisonType(type)
         prison.MovePrison(room)
         prison.VISkod = "ABC123"
         Return New clsPrison(prison.PrisonId)
@@ -451,6 +452,30 @@ Public Class VisitTests
         Next
         Assert.Equal(2, PrintedOnA7(preview).Length)
         Assert.Equal(2, PrintedOnA7(preview).Length)
+    End Sub
+
+    ''' <summary>
+    ''' The number of dark pixels on a printed page.
+    ''' </summary>
+    Private Shared Function Ink(ByVal page As Drawing.Bitmap) As Integer
+        For x As Integer = 0 To page.Width - 1
+            For y As Integer = 0 To page.Height - 1
+                If page.GetPixel(x, y).GetBrightness() < 0.5 Then Ink += 1
+            Next
+        Next
+    End Function
+
+    <Fact>
+    Public Sub VisitDayListMarksTheVisitOfAPrisonerInCustodyOfTypeB()
+        OpenFreshApp()
+        Dim prison As clsPrison = NewPrisoner(2)
+        Dim day As New clsVisitDay(VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7)).VisitDayId)
+        day.AddNewVisit(prison, #9:00:00 AM#, 60, New clsVisitRoom(1)).SetVisitStatus(clsVisitStatus.eVisitStatus.evsNaplanovana)
+        Dim preview As PrintPreviewDialog = ShownPreview(AddressOf day.PrintVisitDayReport)
+        Dim custodyA As Integer = Ink(PrintedOnA7(preview)(0).Image)
+        prison.PrisonType = New clsPrisonType(3)
+        Assert.True(New clsPrison(prison.PrisonId).PrisonType.ForTypeVazba.VazbaB)
+        Assert.True(Ink(PrintedOnA7(preview)(0).Image) > custodyA)
     End Sub
 
 End Class
