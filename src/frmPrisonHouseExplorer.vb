@@ -471,10 +471,10 @@ Public Class frmPrisonHouseExplorer
                     ' An unknown birth date puts "?" in both the age and the date column, so later
                     ' subitems keep their column.
                     If flds.Item("BDateIsNotKnow").Value = False Then
-                        ' DateDiff with "yyyy" subtracts calendar years only, so a year is taken
-                        ' off (CInt(True) is -1) while this year's birthday is still ahead: for
-                        ' someone born 20.6.1990 it shows 33 on 1.3.2024.
-                        xListViewItem.SubItems.Add(DateDiff("yyyy", flds.Item("BDate").Value, Now.Date) + CInt(Format$(flds.Item("BDate").Value, "MMdd") > Format$(Now.Date, "MMdd")))
+                        ' DateDiff with "yyyy" subtracts calendar years only, so a year is taken off
+                        ' while this year's birthday is still ahead: for someone born 20.6.1990 it
+                        ' shows 33 on 1.3.2024.
+                        xListViewItem.SubItems.Add(DateDiff("yyyy", flds.Item("BDate").Value, Now.Date) - IIf(Format$(flds.Item("BDate").Value, "MMdd") > Format$(Now.Date, "MMdd"), 1, 0))
                     Else
                         xListViewItem.SubItems.Add("?")
                     End If
