@@ -64,42 +64,17 @@ Public Module ShownForms
     End Function
 
     ''' <summary>
-    ''' Clicks, in turn, the buttons named in answers on the message boxes shown while the action runs.
+    ''' Clicks, on each message box shown while the action runs, the button that answerFor names
+    ''' for the count of boxes answered so far (none for Nothing), and returns that count.
     ''' </summary>
-    Public Sub Answering(ByVal answers As String(), ByVal action As Action)
+    Private Function Clicking(ByVal answerFor As Func(Of Integer, String), ByVal action As Action) As Integer
         Dim n As Integer = 0
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso n < answers.Length Then
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso answerFor(n) IsNot Nothing Then
                                            For Each b As Button In f.Controls.OfType(Of Button)()
-                                               If b.Text = answers(n) Then
-                                                   n += 1
-                                                   b.PerformClick()
-                                                   Exit Sub
-                                               End If
-                                           Next
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        action()
-        timer.Stop()
-        Assert.Equal(answers.Length, n)
-    End Sub
-
-    ''' <summary>
-    ''' Clicks the button named answer on each message box shown while the action runs, and
-    ''' returns how many there were.
-    ''' </summary>
-    Public Function AnsweringEach(ByVal answer As String, ByVal action As Action) As Integer
-        Dim n As Integer = 0
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" Then
-                                           For Each b As Button In f.Controls.OfType(Of Button)()
-                                               If b.Text = answer Then
+                                               If b.Text = answerFor(n) Then
                                                    n += 1
                                                    b.PerformClick()
                                                    Exit Sub
@@ -112,6 +87,21 @@ Public Module ShownForms
         action()
         timer.Stop()
         Return n
+    End Function
+
+    ''' <summary>
+    ''' Clicks, in turn, the buttons named in answers on the message boxes shown while the action runs.
+    ''' </summary>
+    Public Sub Answering(ByVal answers As String(), ByVal action As Action)
+        Assert.Equal(answers.Length, Clicking(Function(n) If(n < answers.Length, answers(n), Nothing), action))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the button named answer on each message box shown while the action runs, and
+    ''' returns how many there were.
+    ''' </summary>
+    Public Function AnsweringEach(ByVal answer As String, ByVal action As Action) As Integer
+        Return Clicking(Function(n) answer, action)
     End Function
 
     ''' <summary>
