@@ -11,11 +11,18 @@ Public Class VisitTests
     Private Shared Function NewPrisoner(Optional ByVal type As Integer = 5) As clsPrison
         VISitorApp.SetAppUser(New clsAppUser(1))
         Dim room As clsPrisonRoom = VISitorApp.MyPrisonHouse.CreateNewPrisonDepartment("A").CreateNewPrisonRoom("A1")
+        Return New clsPrison(NewPrisonerOfType(room, "ABC123", type).PrisonId)
+    End Function
+
+    ''' <summary>
+    ''' A prisoner of the given prison type and VIS code in room.
+    ''' </summary>
+    Private Shared Function NewPrisonerOfType(ByVal room As clsPrisonRoom, ByVal visKod As String, ByVal type As Integer) As clsPrison
         Dim prison As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Josef", "Vězeň", #3/4/1970#, clsSex.eSexTypes.estMale))
         prison.PrisonType = New clsPrisonType(type)
         prison.MovePrison(room)
-        prison.VISkod = "ABC123"
-        Return New clsPrison(prison.PrisonId)
+        prison.VISkod = visKod
+        Return prison
     End Function
 
     <Fact>
@@ -82,17 +89,6 @@ Public Class VisitTests
         frm.Close()
         Assert.Equal({person.PersonId}, frm.PanelHledani.SearchingResult.Cast(Of Integer)())
     End Sub
-
-    ''' <summary>
-    ''' A prisoner of the given prison type and VIS code in room.
-    ''' </summary>
-    Private Shared Function NewPrisonerOfType(ByVal room As clsPrisonRoom, ByVal visKod As String, ByVal type As Integer) As clsPrison
-        Dim prison As clsPrison = VISitorApp.MyGenerator.CreatePrison(VISitorApp.MyGenerator.CreateNewPerson("Josef", "Vězeň", #3/4/1970#, clsSex.eSexTypes.estMale))
-        prison.PrisonType = New clsPrisonType(type)
-        prison.MovePrison(room)
-        prison.VISkod = visKod
-        Return prison
-    End Function
 
     ''' <summary>
     ''' With a prisoner of type 5 (the one wanted) and one of type 6 in room A1 of section A,
