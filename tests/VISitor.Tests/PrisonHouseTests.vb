@@ -31,21 +31,30 @@ Public Class PrisonHouseTests
     End Function
 
     ''' <summary>
+    ''' Shows the explorer as its module does, runs the action on it and closes it.
+    ''' </summary>
+    Private Shared Sub InExplorer(ByVal action As Action(Of frmPrisonHouseExplorer))
+        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
+                                                 action(f)
+                                                 f.Close()
+                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+    End Sub
+
+    ''' <summary>
     ''' Shows the explorer, selects the node at the given path of child indexes (none for the
     ''' root) as a click does, and returns the rows listed for it.
     ''' </summary>
     Private Shared Function ListedFor(ByVal ParamArray path As Integer()) As List(Of ListViewItem)
         Dim rows As List(Of ListViewItem) = Nothing
-        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
-                                                 Dim node As TreeNode = f.tviewPrisonHouse.Nodes(0)
-                                                 For Each i As Integer In path
-                                                     node = node.Nodes(i)
-                                                 Next
-                                                 f.tviewPrisonHouse.SelectedNode = Nothing
-                                                 f.tviewPrisonHouse.SelectedNode = node
-                                                 rows = f.lviewDetail.Items.Cast(Of ListViewItem)().ToList()
-                                                 f.Close()
-                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        InExplorer(Sub(f)
+                       Dim node As TreeNode = f.tviewPrisonHouse.Nodes(0)
+                       For Each i As Integer In path
+                           node = node.Nodes(i)
+                       Next
+                       f.tviewPrisonHouse.SelectedNode = Nothing
+                       f.tviewPrisonHouse.SelectedNode = node
+                       rows = f.lviewDetail.Items.Cast(Of ListViewItem)().ToList()
+                   End Sub)
         Return rows
     End Function
 
@@ -227,10 +236,7 @@ Public Class PrisonHouseTests
         Forbid(clsAppUser.uUserActivity.MovePrison, clsAppUser.uUserActivity.EditPrisonHouseItems)
         VISitorApp.SetAppUser(New clsAppUser(1))
         Dim asked As Integer = -1
-        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
-                                                 asked = DropOnTree(f, prs, "RMid=" & other.RoomId) + DropOnTree(f, other, "DPid=" & dep.PrisonDepartmentId)
-                                                 f.Close()
-                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        InExplorer(Sub(f) asked = DropOnTree(f, prs, "RMid=" & other.RoomId) + DropOnTree(f, other, "DPid=" & dep.PrisonDepartmentId))
         Assert.Equal(0, asked)
         Assert.Equal(room.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
         Assert.Equal(room.ParentDepartment.PrisonDepartmentId, New clsPrisonRoom(other.RoomId).ParentDepartment.PrisonDepartmentId)
@@ -241,10 +247,7 @@ Public Class PrisonHouseTests
         Dim room As clsPrisonRoom = NewRoom()
         Dim prs As clsPrison = NewPrisoner(room)
         Dim asked As Integer = -1
-        WhenShown(Of frmPrisonHouseExplorer)(Sub(f)
-                                                 asked = DropOnTree(f, prs, Nothing)
-                                                 f.Close()
-                                             End Sub, Sub() RunModule(New clsActivityOfUser(clsAppUser.uUserActivity.ExplorePrisonHouse)))
+        InExplorer(Sub(f) asked = DropOnTree(f, prs, Nothing))
         Assert.Equal(0, asked)
         Assert.NotNull(New clsPrison(prs.PrisonId).CurrentRoom)
         Assert.Equal(room.RoomId, New clsPrison(prs.PrisonId).CurrentRoom.RoomId)
