@@ -334,11 +334,19 @@ Public Class PrisonHouseTests
         Assert.Equal(2, New clsPrison(prs.PrisonId).PrisonStatus.PrisonStatusId)
     End Sub
 
+    ''' <summary>
+    ''' A new one-pixel PNG file in the temporary folder.
+    ''' </summary>
+    Private Shared Function PhotoFile() As String
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        IO.File.WriteAllBytes(file, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
+        Return file
+    End Function
+
     <Fact>
     Public Sub PhotosAreAddedMadeMainTypedAndRemoved()
         Dim prs As clsPrison = NewPrisoner(NewRoom())
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
-        IO.File.WriteAllBytes(file, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
+        Dim file As String = PhotoFile()
         ' As ucPrisonFoto makes, marks, types and removes photos.
         Dim first As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
         Dim second As clsPrisonFoto = prs.PrisonFotos.AddNewPrisonFoto(New clsDtbImage(file), 1)
@@ -364,12 +372,6 @@ Public Class PrisonHouseTests
         Assert.Equal(2, Convert.ToInt32(rs.Fields("PrisonStatus").Value))
         Assert.Equal(3, Convert.ToInt32(rs.Fields("PrisonType").Value))
     End Sub
-
-    Private Shared Function PhotoFile() As String
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
-        IO.File.WriteAllBytes(file, Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAYAAAAfFcSJAAAADUlEQVR42mP8z8BQDwAEhQGAhKmMIQAAAABJRU5ErkJggg=="))
-        Return file
-    End Function
 
     <Fact>
     Public Sub PhotoControlActsOnThePrisonerShownAfterAnotherPerson()
