@@ -627,10 +627,12 @@ Public Class clsVisitDay
             Else
                 !HeadMasterId = 0
             End If
-            ' An unset group is stored as id 1, and an unset interval likewise as id 1.
+            ' An unset group is stored as id 1 and becomes the day's group, and an unset interval
+            ' is likewise stored as id 1.
             If Not lkVisitGroup Is Nothing Then
                 !VisitGroupId = lkVisitGroup.VisitGroupId
             Else
+                lkVisitGroup = New clsVisitGroup(1)
                 !VisitGroupId = 1
             End If
             If Not lkVisitDayInterval Is Nothing Then

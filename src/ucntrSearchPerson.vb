@@ -519,7 +519,8 @@ Public Class ucntrSearchPerson
     <System.ComponentModel.Browsable(True)> _
     Public Property SearchingFor As clsPersonRole.ePersonRoles
         Get
-            ' Read only after a role has been set. Until then lkLooking4Group is Nothing.
+            ' Until a role is set, lkLooking4Group is Nothing and 0 is returned.
+            If lkLooking4Group Is Nothing Then Return Nothing
             Return lkLooking4Group.PersonRoleId
         End Get
         Set(value As clsPersonRole.ePersonRoles)

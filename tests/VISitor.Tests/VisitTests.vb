@@ -77,6 +77,11 @@ Public Class VisitTests
     End Sub
 
     <Fact>
+    Public Sub PersonSearchTellsNoRoleBeforeOneIsSet()
+        Assert.Equal(0, CInt(New ucntrSearchPerson().SearchingFor))
+    End Sub
+
+    <Fact>
     Public Sub PersonSearchFindsAKnownBirthDate()
         OpenFreshApp()
         Dim person As clsPerson = VISitorApp.MyGenerator.CreateNewPerson("Jana", "Nováková", #1/2/1980#, clsSex.eSexTypes.estFemale)
@@ -501,6 +506,14 @@ Public Class VisitTests
         VISitorApp.SetAppUser(New clsAppUser(1))
         RunSql("CREATE TRIGGER refused BEFORE INSERT ON visit_tblVisitDays BEGIN SELECT RAISE(ABORT, 'refused'); END;")
         Assert.Contains("refused", Assert.ThrowsAny(Of Exception)(Sub() VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7))).Message)
+    End Sub
+
+    <Fact>
+    Public Sub VisitDayCreatedByDateIsNamedByItsStoredGroup()
+        OpenFreshApp()
+        VISitorApp.SetAppUser(New clsAppUser(1))
+        Dim day As clsVisitDay = VISitorApp.MyGenerator.CreateVisitDay(Today.AddDays(7))
+        Assert.Equal(New clsVisitDay(day.VisitDayId).VisitDayName, day.VisitDayName)
     End Sub
 
     <Fact>
